@@ -1,0 +1,55 @@
+Partial Class frm_AIAE
+  Inherits System.Windows.Forms.Form
+
+  Friend WithEvents Label23 As System.Windows.Forms.Label
+  Friend WithEvents Label22 As System.Windows.Forms.Label
+  Friend WithEvents Label21 As System.Windows.Forms.Label
+  Friend WithEvents Label18 As System.Windows.Forms.Label
+  Friend WithEvents Label20 As System.Windows.Forms.Label
+  Friend WithEvents Label19 As System.Windows.Forms.Label
+  Friend WithEvents GroupBox13 As System.Windows.Forms.GroupBox
+  Friend WithEvents TableLayoutPanel6 As System.Windows.Forms.TableLayoutPanel
+  Friend WithEvents txt_CountOwlPanel As System.Windows.Forms.TextBox
+  Friend WithEvents cmd_ShowSelection As System.Windows.Forms.Button
+  Friend WithEvents txt_CountPanel As System.Windows.Forms.TextBox
+  Friend WithEvents cmd_HideSelection As System.Windows.Forms.Button
+  Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+  Friend WithEvents TableLayoutPanel12 As System.Windows.Forms.TableLayoutPanel
+  Friend WithEvents btn_ui_createdby As System.Windows.Forms.Button
+  Friend WithEvents btn_ui_typerole As System.Windows.Forms.Button
+  Friend WithEvents btn_ui_manufacturer As System.Windows.Forms.Button
+  Friend WithEvents btn_ui_variation As System.Windows.Forms.Button
+  Friend WithEvents btn_ui_type As System.Windows.Forms.Button
+  Friend WithEvents btn_prop_anim_ratio As System.Windows.Forms.Button
+  Friend WithEvents txt_prop_anim_ratio As System.Windows.Forms.TextBox
+  Friend WithEvents txt_ui_type As System.Windows.Forms.TextBox
+  Friend WithEvents txt_ui_variation As System.Windows.Forms.TextBox
+  Friend WithEvents txt_ui_manufacturer As System.Windows.Forms.TextBox
+  Friend WithEvents txt_ui_createdby As System.Windows.Forms.TextBox
+  Friend WithEvents txt_ui_typerole As System.Windows.Forms.TextBox
+  Friend WithEvents Label3 As System.Windows.Forms.Label
+  Friend WithEvents Label11 As System.Windows.Forms.Label
+  Friend WithEvents Label9 As System.Windows.Forms.Label
+  Friend WithEvents Label10 As System.Windows.Forms.Label
+  Friend WithEvents Label12 As System.Windows.Forms.Label
+  Friend WithEvents Label17 As System.Windows.Forms.Label
+  Friend WithEvents TableLayoutPanel5 As System.Windows.Forms.TableLayoutPanel
+  Friend WithEvents GroupBox15 As System.Windows.Forms.GroupBox
+  Friend WithEvents TableLayoutPanel17 As System.Windows.Forms.TableLayoutPanel
+  Friend WithEvents TableLayoutPanel18 As System.Windows.Forms.TableLayoutPanel
+  Friend WithEvents cmd_ShowLog As System.Windows.Forms.Button
+  Friend WithEvents btn_MCXViewer As System.Windows.Forms.Button
+  Friend WithEvents TableLayoutPanel19 As TableLayoutPanel
+  Friend WithEvents btn_Save As Button
+  Friend WithEvents Btn_Reload As Button
+  Friend WithEvents TableLayoutPanel20 As TableLayoutPanel
+  Friend WithEvents txt_general_atc_type As TextBox
+  Friend WithEvents txt_general_atc_model As TextBox
+  Friend WithEvents Label43 As Label
+  Friend WithEvents Label42 As Label
+  Friend WithEvents GroupBox10 As GroupBox
+  Friend WithEvents TableLayoutPanel9 As TableLayoutPanel
+  Friend WithEvents txt_Exit_0_0 As TextBox
+  Friend WithEvents txt_Exit_0_1 As TextBox
+  Friend WithEvents txt_Exit_0_2 As TextBox
+End Class

@@ -1,0 +1,54 @@
+Partial Class frm_AIAE
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txt_Exit_0_3 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_0_4 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_1_0 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_1_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_1_2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_1_3 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_1_4 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_2_0 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_2_1 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_2_2 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_2_4 As System.Windows.Forms.TextBox
+    Friend WithEvents txt_Exit_2_3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents Label55 As System.Windows.Forms.Label
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label32 As System.Windows.Forms.Label
+    Friend WithEvents Label53 As System.Windows.Forms.Label
+    Friend WithEvents Label52 As System.Windows.Forms.Label
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents Label26 As System.Windows.Forms.Label
+    Friend WithEvents chk_Exit_2 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Exit_0 As System.Windows.Forms.CheckBox
+    Friend WithEvents chk_Exit_1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Label25 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox7 As System.Windows.Forms.GroupBox
+    Friend WithEvents GroupBox9 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel8 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents fsx_is_wingspan As System.Windows.Forms.TextBox
+    Friend WithEvents fsx_is_meter As System.Windows.Forms.TextBox
+    Friend WithEvents fsx_is_half As System.Windows.Forms.TextBox
+    Friend WithEvents fsx_is_spotsize As System.Windows.Forms.TextBox
+    Friend WithEvents fsx_new_wingspan As System.Windows.Forms.TextBox
+    Friend WithEvents fsx_new_spotsize As System.Windows.Forms.TextBox
+    Friend WithEvents fsx_new_meter As System.Windows.Forms.TextBox
+    Friend WithEvents fsx_new_half As System.Windows.Forms.TextBox
+    Friend WithEvents Label51 As System.Windows.Forms.Label
+    Friend WithEvents Label50 As System.Windows.Forms.Label
+    Friend WithEvents Label49 As System.Windows.Forms.Label
+    Friend WithEvents Label48 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Friend WithEvents Label29 As System.Windows.Forms.Label
+    Friend WithEvents Label28 As System.Windows.Forms.Label
+    Friend WithEvents Label27 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox8 As System.Windows.Forms.GroupBox
+    Friend WithEvents TableLayoutPanel10 As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents cmd_ChangeFS9Radius As System.Windows.Forms.Button
+    Friend WithEvents cmb_fs9_models As System.Windows.Forms.ComboBox
+    Friend WithEvents txt_AC_Radius As System.Windows.Forms.TextBox
+    Friend WithEvents txt_AC_NewRadius As System.Windows.Forms.TextBox
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+End Class
