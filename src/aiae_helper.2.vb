@@ -253,7 +253,6 @@ Partial Module aiae_helper
         Return False
     End Function
 
-    Public Declare Unicode Function WritePrivateProfileString Lib "kernel32" Alias "WritePrivateProfileStringW" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpString As String, ByVal lpFileName As String) As Integer
     Public Sub Ini_Write(ByVal iniFileName As String, ByVal Section As String, ByVal ParamName As String, ByVal ParamVal As String)
         ' The return value is ignored, and zero from the API means failure. Passing Nothing as
         ' ParamVal removes the key, and Nothing as ParamName removes the whole section.

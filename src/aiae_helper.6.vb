@@ -6,13 +6,13 @@ Imports Newtonsoft.Json
 
 Partial Module aiae_helper
     ''' <summary>
-    ''' These lists are only appended to here and are never created or cleared, so the caller must
-    ''' create them before each check.
+    ''' These lists are only appended to here and are never cleared, so the caller must
+    ''' clear them before each check.
     ''' </summary>
-    Public new_airlist As List(Of Airlist)
-    Public new_configlist As List(Of Configlist)
-    Public new_effectslist As List(Of Effectslist)
-    Public new_sectionlist As List(Of Sectionlist)
+    Public new_airlist As New List(Of Airlist)
+    Public new_configlist As New List(Of Configlist)
+    Public new_effectslist As New List(Of Effectslist)
+    Public new_sectionlist As New List(Of Sectionlist)
 
     'Used by Aircraftfolder Check
     Public SectionMax As Integer

@@ -241,7 +241,7 @@ Partial Public Class frm_AIAE
         frm_ExtModelViewer.TabControl1.TabPages.Remove(TabPage3)
     End Sub
 
-    Public Sub ToolStripMenuTools_ValidateAllAircraftBelow_Click(sender As Object, e As EventArgs)
+    Public Sub ToolStripMenuTools_ValidateAllAircraftBelow_Click(sender As Object, e As EventArgs) Handles ToolStripMenuTools_ValidateAllAircraftBelow.Click
 
         If IsNothing(ExpTree1.SelectedItem) Then Exit Sub
         If IsNothing(ExpTree1.SelectedItem.Path) Then Exit Sub
@@ -330,7 +330,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Public Sub ToolStripStatusMCX_SetColor_Click(sender As Object, e As EventArgs)
+    Public Sub ToolStripStatusMCX_SetColor_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_SetColor.Click
 
         If ColorDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
 
@@ -359,6 +359,51 @@ Partial Public Class frm_AIAE
         ' Each IsDirty flag is 0 or 1, so a sum of 0 means no general field has changed.
         If IsDirty_Exit_0_0 + IsDirty_Exit_0_1 + IsDirty_Exit_0_2 + IsDirty_Exit_0_3 + IsDirty_Exit_0_4 + IsDirty_Exit_1_0 + IsDirty_Exit_1_1 + IsDirty_Exit_1_2 + IsDirty_Exit_1_3 + IsDirty_Exit_1_4 + IsDirty_Exit_2_0 + IsDirty_Exit_2_1 + IsDirty_Exit_2_2 + IsDirty_Exit_2_3 + IsDirty_Exit_2_4 + IsDirty_General_ATC_Model + IsDirty_General_ATC_Type + IsDirty_WingSpan = 0 Then
             ' The indicator returns to green only if the detail fields are also unchanged.
+            If IsDetailDirty = False Then
+                txt_Dirty.Text = "<data unchanged>"
+                txt_Dirty.BackColor = LightGreen
+            End If
+            IsGeneralDirty = False
+        Else
+            txt_Dirty.Text = "<data changed>"
+            txt_Dirty.BackColor = Red
+            IsGeneralDirty = True
+        End If
+
+    End Sub
+
+    Public Sub txt_Exit_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt_Exit_0_0.TextChanged, txt_Exit_0_1.TextChanged, txt_Exit_0_2.TextChanged, txt_Exit_0_3.TextChanged, txt_Exit_0_4.TextChanged, txt_Exit_1_0.TextChanged, txt_Exit_1_1.TextChanged, txt_Exit_1_2.TextChanged, txt_Exit_1_3.TextChanged, txt_Exit_1_4.TextChanged, txt_Exit_2_0.TextChanged, txt_Exit_2_1.TextChanged, txt_Exit_2_2.TextChanged, txt_Exit_2_3.TextChanged, txt_Exit_2_4.TextChanged
+
+        If FormIsLoading = True Then Exit Sub
+
+        ' Tag holds the value as loaded, as for atc_type.
+        Dim Dirty As Integer = 0
+        If sender.Text <> sender.Tag Then
+            sender.BackColor = LightSalmon
+            Dirty = 1
+        Else
+            sender.BackColor = White
+        End If
+
+        Select Case sender.Name
+            Case "txt_Exit_0_0" : IsDirty_Exit_0_0 = Dirty
+            Case "txt_Exit_0_1" : IsDirty_Exit_0_1 = Dirty
+            Case "txt_Exit_0_2" : IsDirty_Exit_0_2 = Dirty
+            Case "txt_Exit_0_3" : IsDirty_Exit_0_3 = Dirty
+            Case "txt_Exit_0_4" : IsDirty_Exit_0_4 = Dirty
+            Case "txt_Exit_1_0" : IsDirty_Exit_1_0 = Dirty
+            Case "txt_Exit_1_1" : IsDirty_Exit_1_1 = Dirty
+            Case "txt_Exit_1_2" : IsDirty_Exit_1_2 = Dirty
+            Case "txt_Exit_1_3" : IsDirty_Exit_1_3 = Dirty
+            Case "txt_Exit_1_4" : IsDirty_Exit_1_4 = Dirty
+            Case "txt_Exit_2_0" : IsDirty_Exit_2_0 = Dirty
+            Case "txt_Exit_2_1" : IsDirty_Exit_2_1 = Dirty
+            Case "txt_Exit_2_2" : IsDirty_Exit_2_2 = Dirty
+            Case "txt_Exit_2_3" : IsDirty_Exit_2_3 = Dirty
+            Case "txt_Exit_2_4" : IsDirty_Exit_2_4 = Dirty
+        End Select
+
+        If IsDirty_Exit_0_0 + IsDirty_Exit_0_1 + IsDirty_Exit_0_2 + IsDirty_Exit_0_3 + IsDirty_Exit_0_4 + IsDirty_Exit_1_0 + IsDirty_Exit_1_1 + IsDirty_Exit_1_2 + IsDirty_Exit_1_3 + IsDirty_Exit_1_4 + IsDirty_Exit_2_0 + IsDirty_Exit_2_1 + IsDirty_Exit_2_2 + IsDirty_Exit_2_3 + IsDirty_Exit_2_4 + IsDirty_General_ATC_Model + IsDirty_General_ATC_Type + IsDirty_WingSpan = 0 Then
             If IsDetailDirty = False Then
                 txt_Dirty.Text = "<data unchanged>"
                 txt_Dirty.BackColor = LightGreen
@@ -482,7 +527,7 @@ Again:
 
     End Sub
 
-    Private Sub Btn_airfile_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Btn_airfile_Click(sender As System.Object, e As System.EventArgs) Handles btn_airfile.Click
 
         Dim y As Integer = 0
 
@@ -517,7 +562,7 @@ Again:
 
     End Sub
 
-    Private Sub Btn_atc_airline_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Btn_atc_airline_Click(sender As System.Object, e As System.EventArgs) Handles btn_atc_airline.Click
 
         Dim y As Integer = 0
 
@@ -548,7 +593,7 @@ Again:
 
     End Sub
 
-    Private Sub Btn_atc_flight_number_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub Btn_atc_flight_number_Click(sender As System.Object, e As System.EventArgs) Handles btn_atc_flight_number.Click
 
         Dim y As Integer = 0
 

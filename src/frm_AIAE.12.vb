@@ -18,7 +18,7 @@ Partial Public Class frm_AIAE
     ''' heavy, 14 created by, 15 type role, 16 manufacturer, 17 type, 19 description. Moving a
     ''' column silently writes values into the wrong field.
     ''' </summary>
-    Private Sub Btn_atc_heavy_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_atc_heavy_Click(sender As Object, e As EventArgs) Handles btn_atc_heavy.Click
         Dim Z As Integer = 0 'counter
 
         ' With no rows there is nothing to change, so the handler leaves before the cursor changes
@@ -78,7 +78,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Btn_atc_id_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_atc_id_Click(sender As Object, e As EventArgs) Handles btn_atc_id.Click
         Dim Z As Integer = 0 'counter
 
         If DataGridView1.Rows.Count < 1 Then
@@ -109,7 +109,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Btn_atc_model_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_atc_model_Click(sender As Object, e As EventArgs) Handles btn_atc_model.Click
         Dim Z As Integer = 0 'counter
 
         If DataGridView1.Rows.Count < 1 Then
@@ -138,7 +138,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Btn_atc_parking_codes_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_atc_parking_codes_Click(sender As Object, e As EventArgs) Handles btn_atc_parking_codes.Click
         Dim Z As Integer = 0 'counter
 
         If DataGridView1.Rows.Count < 1 Then
@@ -167,7 +167,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Btn_atc_parking_types_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_atc_parking_types_Click(sender As Object, e As EventArgs) Handles btn_atc_parking_types.Click
         Dim V As String = Nothing
         Dim Z As Integer = 0 'counter
 
@@ -208,7 +208,7 @@ Partial Public Class frm_AIAE
         frm_LogViewer.txt_error_log.AppendText("Sections [*.*] --> All ATC_Parking_Types changed from «" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Tag & "»" & " to «" & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(7).Value & "»" & vbCrLf)
     End Sub
 
-    Private Sub Btn_description_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_description_Click(sender As Object, e As EventArgs) Handles btn_description.Click
         Dim Z As Integer = 0 'counter
 
         If DataGridView1.Rows.Count < 1 Then
@@ -268,7 +268,7 @@ Partial Public Class frm_AIAE
 
 #Region "[ AC-More ]"
 
-    Private Sub Btn_model_Click(sender As Object, e As EventArgs)
+    Private Sub Btn_model_Click(sender As Object, e As EventArgs) Handles btn_model.Click
         Dim Z As Integer = 0 'counter
 
         If DataGridView1.Rows.Count < 1 Then

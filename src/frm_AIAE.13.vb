@@ -50,7 +50,7 @@ Partial Public Class frm_AIAE
     End Sub
 
 
-    Private Sub Chk_atc_heavy_CheckStateChanged(sender As Object, e As EventArgs)
+    Private Sub Chk_atc_heavy_CheckStateChanged(sender As Object, e As EventArgs) Handles chk_atc_heavy.CheckStateChanged
         If FormIsLoading Then Exit Sub
         Try
             If DataGridView1.Rows.Count = 0 Then Exit Sub
@@ -81,7 +81,7 @@ Partial Public Class frm_AIAE
     ''' The three touchdown sizes act as one exclusive group. Clearing the other two raises this
     ''' handler for them, but they are unchecked, so nothing cascades.
     ''' </summary>
-    Private Sub chk_Effect_Touchdown_CheckStateChanged(sender As Object, e As EventArgs)
+    Private Sub chk_Effect_Touchdown_CheckStateChanged(sender As Object, e As EventArgs) Handles chk_Effect_Touchdown_S.CheckStateChanged, chk_Effect_Touchdown_M.CheckStateChanged, chk_Effect_Touchdown_L.CheckStateChanged
 
         Select Case sender.name
             Case "chk_Effect_Touchdown_S"
@@ -102,7 +102,7 @@ Partial Public Class frm_AIAE
         End Select
     End Sub
 
-    Private Sub Cmb_ATC_ParkingTypes_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub Cmb_ATC_ParkingTypes_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_ATC_ParkingTypes.SelectedValueChanged
         ' Events raised before this form appears in Application.OpenForms are ignored.
         If Application.OpenForms.OfType(Of frm_AIAE)().Any Then
             ' form is open
@@ -182,7 +182,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub cmb_modelMulti_SelectedValueChanged(sender As Object, e As EventArgs)
+    Private Sub cmb_modelMulti_SelectedValueChanged(sender As Object, e As EventArgs) Handles cmb_modelMulti.SelectedValueChanged
         If FormIsLoading Then Exit Sub
         If cmb_modelMulti.Text IsNot Nothing Then
             If cmb_modelMulti.Text <> "" Then
@@ -199,7 +199,7 @@ Partial Public Class frm_AIAE
         End If
     End Sub
 
-    Private Sub cmd_ApplyEffects_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub cmd_ApplyEffects_Click(ByVal sender As Object, ByVal e As EventArgs) Handles cmd_ApplyEffects.Click
         Dim file1 As New IniFile
         Dim testpath As String
 

@@ -21,7 +21,7 @@ Partial Public Class frm_AIAE
     ''' folders. ThisAircraftPath must end with a path separator, because folder names are appended
     ''' to it directly.
     ''' </summary>
-    Private Sub Cmd_LoadTextures_Click(sender As Object, e As EventArgs)
+    Private Sub Cmd_LoadTextures_Click(sender As Object, e As EventArgs) Handles cmd_LoadTextures.Click
         ShowLoaderAnimation("Loading textures...")
         Dim FileCount As Integer = 0
         Dim TextureName As String = Nothing
@@ -157,7 +157,7 @@ Partial Public Class frm_AIAE
     ''' <summary>
     ''' The effects window needs a selected aircraft and opens modally.
     ''' </summary>
-    Private Sub cmd_OpenEffects_Click(sender As Object, e As EventArgs)
+    Private Sub cmd_OpenEffects_Click(sender As Object, e As EventArgs) Handles cmd_OpenEffects.Click
         If ThisAircraftPath = vbNullString Then
             MsgBox("You have to select an aircraft to chose this option!", CType(MsgBoxStyle.Information + 262144, MsgBoxStyle))
             Exit Sub
@@ -260,7 +260,7 @@ Partial Public Class frm_AIAE
         End If
     End Sub
 
-    Private Sub cmd_SimObjectsRefresh_Click(sender As Object, e As EventArgs)
+    Private Sub cmd_SimObjectsRefresh_Click(sender As Object, e As EventArgs) Handles cmd_SimObjectsRefresh.Click
         RefreshP3DAutodiscover(True)
     End Sub
 

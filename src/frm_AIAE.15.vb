@@ -151,7 +151,7 @@ Partial Public Class frm_AIAE
     ' ######################################################################################################################################
     ' ###### ComboSimFolders ###############################################################################################################
     ' ######################################################################################################################################
-    Private Sub ComboSimFolders_SelectedIndexChanged(sender As Object, e As EventArgs)
+    Private Sub ComboSimFolders_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboSimFolders.SelectedIndexChanged
         ' The path is looked up from the chosen simulator and folder name, and the tree is then
         ' expanded to it.
         Dim SimPath As String = Nothing
@@ -198,7 +198,7 @@ Partial Public Class frm_AIAE
     ' ######################################################################################################################################
     ' ###### ContextMenuStrip ##############################################################################################################
     ' ######################################################################################################################################
-    Private Sub ContextMenuGrid_Opening(ByVal sender As Object, ByVal e As CancelEventArgs)
+    Private Sub ContextMenuGrid_Opening(ByVal sender As Object, ByVal e As CancelEventArgs) Handles ContextMenuGrid.Opening
         ' With no rows there is no current row to name in the menu text, so the menu is not
         ' opened.
         If DataGridView1.RowCount = 0 Then
@@ -209,7 +209,7 @@ Partial Public Class frm_AIAE
     ' ######################################################################################################################################
     ' ###### DataGridView1 #################################################################################################################
     ' ######################################################################################################################################
-    Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
         ' A click on column 0 toggles the checkbox in code, so the value flips at once instead of
         ' waiting for the edit to commit.
         If IsNothing(e) Then Exit Sub
@@ -235,7 +235,7 @@ Partial Public Class frm_AIAE
     ''' The whole row is painted light blue while its checkbox in column 0 is True, and white when
     ''' it is False.
     ''' </summary>
-    Private Sub DataGridView1_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs)
+    Private Sub DataGridView1_CellFormatting(sender As Object, e As DataGridViewCellFormattingEventArgs) Handles DataGridView1.CellFormatting
         Dim row As DataGridViewRow = DataGridView1.Rows(e.RowIndex)
         Dim cellValue As Object = row.Cells(0).Value
 
@@ -250,7 +250,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub DataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView1_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView1.CellValueChanged
         Dim i As Integer = 0  ' RowIndex
 
         ' Changes raised while no frm_AIAE is in Application.OpenForms are ignored.
@@ -410,7 +410,7 @@ Partial Public Class frm_AIAE
     ''' Keeps the context menu text in step with the current row. Nothing is done while the form
     ''' loads or while DataGridViewClear is set.
     ''' </summary>
-    Private Sub DataGridView1_CurrentCellChanged(sender As Object, e As EventArgs)
+    Private Sub DataGridView1_CurrentCellChanged(sender As Object, e As EventArgs) Handles DataGridView1.CurrentCellChanged
         If aiae_helper.FormIsLoading Then Exit Sub
         If aiae_helper.DataGridViewClear Then Exit Sub
 
@@ -438,7 +438,7 @@ Partial Public Class frm_AIAE
     ''' <summary>
     ''' This lets the keyboard mark rows for multi-selection from any data cell.
     ''' </summary>
-    Private Sub DataGridView1_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs)
+    Private Sub DataGridView1_PreviewKeyDown(sender As Object, e As PreviewKeyDownEventArgs) Handles DataGridView1.PreviewKeyDown
         ' Stops at once on an empty grid, before CurrentCell is read.
         If DataGridView1.Rows.Count = 0 Then Exit Sub
         ' Space on the checkbox column is left to the grid's own checkbox cell, which toggles on

@@ -11,7 +11,7 @@ Partial Public Class frm_AIAE
     Inherits System.Windows.Forms.Form
     Implements IReceiveObjectChanged, ITransmitObjectChanged, IReceiveEventLogMessage
 
-    Private Sub DataGridView1_SelectionChanged(sender As Object, e As EventArgs)
+    Private Sub DataGridView1_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView1.SelectionChanged
 
         ' While the grid is being cleared, rows may be gone, so reading CurrentRow cells below
         ' could fail.
@@ -45,7 +45,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub DataGridView2_CellContentClick(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DataGridView2_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellContentClick
 
         Dim mySender As DataGridView = CType(sender, DataGridView)
 
@@ -95,16 +95,16 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub DataGridView2_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs)
+    Private Sub DataGridView2_RowsAdded(sender As Object, e As DataGridViewRowsAddedEventArgs) Handles DataGridView2.RowsAdded
         ' The count is refreshed on both add and remove, so it tracks the grid row count.
         txt_CountTextures.Text = DataGridView2.RowCount.ToString & " texture(s)"
     End Sub
 
-    Private Sub DataGridView2_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs)
+    Private Sub DataGridView2_RowsRemoved(sender As Object, e As DataGridViewRowsRemovedEventArgs) Handles DataGridView2.RowsRemoved
         txt_CountTextures.Text = DataGridView2.RowCount.ToString & " texture(s)"
     End Sub
 
-    Private Sub DataGridView2_SelectionChanged(sender As Object, e As EventArgs)
+    Private Sub DataGridView2_SelectionChanged(sender As Object, e As EventArgs) Handles DataGridView2.SelectionChanged
 
         ' The viewer follows the selection only while it is open; this handler never opens it.
         If Application.OpenForms.OfType(Of frm_textureViewer).Any Then ' 2.1.10.3
@@ -125,7 +125,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Detail_Enter(sender As Object, e As EventArgs) Handles txt_prop_anim_ratio.Enter, txt_ui_type.Enter, txt_ui_variation.Enter, txt_ui_manufacturer.Enter, txt_ui_createdby.Enter, txt_ui_typerole.Enter
+    Private Sub Detail_Enter(sender As Object, e As EventArgs) Handles txt_prop_anim_ratio.Enter, txt_ui_type.Enter, txt_ui_variation.Enter, txt_ui_manufacturer.Enter, txt_ui_createdby.Enter, txt_ui_typerole.Enter, txt_title.Enter, txt_description.Enter, txt_atc_parking_codes.Enter, txt_atc_model.Enter, txt_atc_id.Enter, txt_atc_airline.Enter, txt_atc_flight_number.Enter
 
         If aiae_helper.FormIsLoading Then
             Return
@@ -149,7 +149,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Detail_Leave(sender As Object, e As EventArgs) Handles txt_prop_anim_ratio.Leave, txt_ui_type.Leave, txt_ui_variation.Leave, txt_ui_manufacturer.Leave, txt_ui_createdby.Leave, txt_ui_typerole.Leave
+    Private Sub Detail_Leave(sender As Object, e As EventArgs) Handles txt_prop_anim_ratio.Leave, txt_ui_type.Leave, txt_ui_variation.Leave, txt_ui_manufacturer.Leave, txt_ui_createdby.Leave, txt_ui_typerole.Leave, txt_title.Leave, txt_description.Leave, txt_atc_parking_codes.Leave, txt_atc_model.Leave, txt_atc_id.Leave, txt_atc_airline.Leave, txt_atc_flight_number.Leave
 
         If aiae_helper.FormIsLoading Then
             Return
@@ -228,7 +228,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Details_TextChanged(sender As Object, e As EventArgs) Handles txt_prop_anim_ratio.TextChanged, txt_ui_type.TextChanged, txt_ui_variation.TextChanged, txt_ui_manufacturer.TextChanged, txt_ui_createdby.TextChanged, txt_ui_typerole.TextChanged
+    Private Sub Details_TextChanged(sender As Object, e As EventArgs) Handles txt_prop_anim_ratio.TextChanged, txt_ui_type.TextChanged, txt_ui_variation.TextChanged, txt_ui_manufacturer.TextChanged, txt_ui_createdby.TextChanged, txt_ui_typerole.TextChanged, txt_title.TextChanged, txt_description.TextChanged, txt_atc_parking_codes.TextChanged, txt_atc_model.TextChanged, txt_atc_id.TextChanged, txt_atc_airline.TextChanged, txt_atc_flight_number.TextChanged
 
         If aiae_helper.FormIsLoading Then
             Return

@@ -43,7 +43,7 @@ Partial Public Class frm_AIAE
     ''' grid row. The cell's Tag is taken as the earlier value and its Value as the new one, and a
     ''' log line is written only when they differ.
     ''' </summary>
-    Private Sub Details_Validate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_ui_variation.Validated, txt_ui_type.Validated, txt_ui_typerole.Validated, txt_ui_createdby.Validated, txt_ui_manufacturer.Validated, txt_prop_anim_ratio.Validated
+    Private Sub Details_Validate(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txt_ui_variation.Validated, txt_ui_type.Validated, txt_ui_typerole.Validated, txt_ui_createdby.Validated, txt_ui_manufacturer.Validated, txt_prop_anim_ratio.Validated, txt_title.Validated, txt_description.Validated, txt_atc_parking_codes.Validated, txt_atc_model.Validated, txt_atc_id.Validated, txt_atc_airline.Validated, txt_atc_flight_number.Validated
         ' Changes made while the form fills its fields are not logged.
         If Not aiae_helper.FormIsLoading Then
             Dim txtbox As TextBox = CType(sender, TextBox)

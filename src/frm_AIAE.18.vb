@@ -23,7 +23,7 @@ Partial Public Class frm_AIAE
 	''' Runs on every tree selection. Pending edits belong to the previously loaded aircraft, so
 	''' they are saved or discarded before GeneralSectionReset and ReadINIFile replace that state.
 	''' </summary>
-	Private Sub ExpTree1_ExpTreeNodeSelected(ByVal SelPath As String, ByVal Item As ExpTreeLib.CShItem)
+	Private Sub ExpTree1_ExpTreeNodeSelected(ByVal SelPath As String, ByVal Item As ExpTreeLib.CShItem) Handles ExpTree1.ExpTreeNodeSelected
 
 		Dim general_save As Boolean = False
 		Dim IsFolderReadable As Boolean = True
@@ -306,7 +306,7 @@ Partial Public Class frm_AIAE
 	''' </summary>
 	Private Function FillSimObjectStruct(ThisVersion As Integer)
 
-		Dim ThisSimObjectList As List(Of ASToFra.Object.Reader.SimObjectStruct)
+		Dim ThisSimObjectList As List(Of SimObjectStruct)
 
 		Select Case ThisVersion
 			Case 3

@@ -54,7 +54,7 @@ Partial Public Class frm_AIAE
         aiae_helper.ThisAppData = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "\AI-Aircraft Editor"
 
         'This will create a global mutex that AI-A Editor does not run multiple times and could be used by other tools to indicate it the AIAE is active - for data sync
-        aiae_helper.CreateMutex(CType(0, IntPtr), False, "AIAEIsRunning")
+        CreateMutex(CType(0, IntPtr), False, "AIAEIsRunning")
 
         'Save Splitter Position - available
         If My.Settings.AIAE_SplitterDistance <> 0 Then
@@ -489,7 +489,7 @@ Partial Public Class frm_AIAE
     End Sub
 
 
-    Private Sub Opt_ac_AI_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub Opt_ac_AI_CheckedChanged(sender As Object, e As EventArgs) Handles opt_ac_AI.CheckedChanged
 
         If aiae_helper.FormIsLoading = True Then Exit Sub
 
@@ -498,7 +498,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Opt_ac_Helicopter_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub Opt_ac_Helicopter_CheckedChanged(sender As Object, e As EventArgs) Handles opt_ac_Helicopter.CheckedChanged
 
         If aiae_helper.FormIsLoading = True Then Exit Sub
         If opt_ac_Helicopter.Checked = False Then Exit Sub
@@ -506,7 +506,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Opt_ac_Normal_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub Opt_ac_Normal_CheckedChanged(sender As Object, e As EventArgs) Handles opt_ac_Normal.CheckedChanged
 
         If aiae_helper.FormIsLoading = True Then Exit Sub
         If opt_ac_Normal.Checked = False Then Exit Sub

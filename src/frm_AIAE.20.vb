@@ -287,12 +287,12 @@ Partial Public Class frm_AIAE
         End If
         My.Settings.Save()
     End Sub
-    Private Sub TabControl1_Deselecting(sender As Object, e As System.Windows.Forms.TabControlCancelEventArgs)
+    Private Sub TabControl1_Deselecting(sender As Object, e As System.Windows.Forms.TabControlCancelEventArgs) Handles TabControl1.Deselecting
         ' The renderer is hidden while the tab changes, unless the external model viewer is open.
         ' TabControl1_Selected shows it again.
         If Not Application.OpenForms().OfType(Of frm_ExtModelViewer).Any Then Renderer3DControl1.Visible = False
     End Sub
-    Private Sub TabControl1_Selected(sender As System.Object, e As System.Windows.Forms.TabControlEventArgs)
+    Private Sub TabControl1_Selected(sender As System.Object, e As System.Windows.Forms.TabControlEventArgs) Handles TabControl1.Selected
 
         'load the selected texture in the Texture file list
         'or load the model in the model viewer (tab 3)
@@ -344,15 +344,15 @@ Partial Public Class frm_AIAE
         frm_LogViewer.txt_error_log.Refresh()
 
     End Sub
-    Private Sub ToolStripGrid_CopyClipboard_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_CopyClipboard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_CopyClipboard.Click
         'if complete grid is requested
         DataGridView1.ExportToClipboard(True)
     End Sub
-    Private Sub ToolStripGrid_CopyRowClipboard_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_CopyRowClipboard_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_CopyRowClipboard.Click
         'if only current row is requested
         DataGridView1.CurrentRow.ExportToClipboardCurrentRow()
     End Sub
-    Private Sub ToolStripGrid_DeleteSection_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_DeleteSection_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_DeleteSection.Click
 
         Dim i As Integer = 0
 
@@ -420,7 +420,7 @@ nextIteration:
         ReadINIFile(ThisAircraftPath & "aircraft.cfg")
 
     End Sub
-    Private Sub ToolStripGrid_DeleteSectionTexture_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_DeleteSectionTexture_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_DeleteSectionTexture.Click
 
         Dim i As Integer = 0
 
@@ -565,7 +565,7 @@ nextIteration:
         ReadINIFile(ThisAircraftPath & "aircraft.cfg")
 
     End Sub
-    Private Sub ToolStripGrid_Find_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_Find_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_Find.Click
 
         'Let user enter a search criterion for the [fltsim.x] grid
         Dim f As String
@@ -590,7 +590,7 @@ nextIteration:
         End If
 
     End Sub
-    Private Sub ToolStripGrid_RenumberSections_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_RenumberSections_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_RenumberSections.Click
 
         'renumber all sections according to their order in the grid
 
@@ -619,7 +619,7 @@ nextIteration:
         MsgBox("All [fltsim.x] sections have been renumbered", vbInformation + vbOKOnly)
 
     End Sub
-    Private Sub ToolStripGrid_SelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_SelectAll_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_SelectAll.Click
 
         'used to select checkboxes in grid
 
@@ -633,7 +633,7 @@ nextIteration:
         End If
 
     End Sub
-    Private Sub ToolStripGrid_SelectionToggle_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_SelectionToggle_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_SelectionToggle.Click
 
         'used to toggle checkboxes in grid
 
@@ -648,7 +648,7 @@ nextIteration:
         End If
 
     End Sub
-    Private Sub ToolStripGrid_SelectNone_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripGrid_SelectNone_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_SelectNone.Click
 
         'used to clear checkboxes in grid
 

@@ -7,7 +7,7 @@ Partial Public Class frm_AIAE
     Inherits Form
     Implements IReceiveObjectChanged, ITransmitObjectChanged, IReceiveEventLogMessage
 
-    Private Sub ToolStripGrid_SortSections_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripGrid_SortSections_Click(sender As Object, e As EventArgs) Handles ToolStripGrid_SortSections.Click
         'Check if the [flt] data is still in dirty state (unsaved changes)
         If FormDirtyCounter > 0 Then
             'You need to save changed data before you can sort section values
@@ -84,34 +84,34 @@ Partial Public Class frm_AIAE
         End With
     End Sub
 
-    Private Sub ToolStripMenuHelp_About_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuHelp_About_Click(sender As Object, e As EventArgs) Handles ToolStripMenuHelp_About.Click
         Dim frm As New frm_About
         With frm
             .StartPosition = FormStartPosition.CenterScreen
             .ShowDialog()
         End With
     End Sub
-    Private Sub ToolStripMenuHelp_CheckForUpdate_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuHelp_CheckForUpdate_Click(sender As Object, e As EventArgs) Handles ToolStripMenuHelp_CheckForUpdate.Click
         If CheckForInternetConnection() Then
             AutoUpdater.Start("http://www.appvendor.example/app_patches/aiae_update.xml")
             AddHandler AutoUpdater.CheckForUpdateEvent,
             AddressOf AutoUpdater_AutoUpdaterEvent
         End If
     End Sub
-    Private Sub ToolStripMenuHelp_OpenManual_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuHelp_OpenManual_Click(sender As Object, e As EventArgs) Handles ToolStripMenuHelp_OpenManual.Click
         ShellExecute(My.Application.Info.DirectoryPath & "\Manual\AI-Editor-Readme.pdf")
     End Sub
-    Private Sub ToolStripMenuHelp_ReleaseNotes_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuHelp_ReleaseNotes_Click(sender As Object, e As EventArgs) Handles ToolStripMenuHelp_ReleaseNotes.Click
         If CheckForInternetConnection() Then
             ShellExecute("http://www.appvendor.example/app_patches/aiae-releasenotes.html")
         End If
     End Sub
-    Private Sub ToolStripMenuHelp_VisitGalraFen_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuHelp_VisitGalraFen_Click(sender As Object, e As EventArgs) Handles ToolStripMenuHelp_VisitGalraFen.Click
         If CheckForInternetConnection() Then
             ShellExecute("http://www.appvendor.example/")
         End If
     End Sub
-    Private Sub ToolStripMenuHelp_WebFeedback_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuHelp_WebFeedback_Click(sender As Object, e As EventArgs) Handles ToolStripMenuHelp_WebFeedback.Click
         If CheckForInternetConnection() Then
             ShellExecute("https://forms.office.com/Pages/ResponsePage.aspx?id=YOUR_FORM_ID")
         End If
@@ -357,7 +357,7 @@ Partial Public Class frm_AIAE
             .ShowDialog()
         End With
     End Sub
-    Private Sub ToolStripMenuTools_FormatComments_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuTools_FormatComments_Click(sender As Object, e As EventArgs) Handles ToolStripMenuTools_FormatComments.Click
         If MsgBox("Format this aircraft.cfg?", CType(262144 + MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, MsgBoxStyle)) = MsgBoxResult.Yes Then
             FormatAircraftCFG(True)
         End If
@@ -425,7 +425,7 @@ Partial Public Class frm_AIAE
         MsgBox("All [fltsim.x] sections have been sorted", MsgBoxStyle.Information)
     End Sub
 
-    Private Sub ToolStripMenuTools_ValidateAircraft_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuTools_ValidateAircraft_Click(sender As Object, e As EventArgs) Handles ToolStripMenuTools_ValidateAircraft.Click
         new_texturelist.Clear()
         new_modellist.Clear()
         new_airlist.Clear()
@@ -474,7 +474,7 @@ Partial Public Class frm_AIAE
         CloseLoaderAnimation()
     End Sub
 
-    Private Sub ToolStripStatusLabel_ShowError_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusLabel_ShowError_Click(sender As Object, e As EventArgs) Handles ToolStripStatusAIAE_ShowError.Click
         If ThisErrorList Is Nothing Then
             MsgBox("Congratulations! No errors detected for this aircraft", 262208)
         Else
@@ -499,7 +499,7 @@ Partial Public Class frm_AIAE
             End If
         End If
     End Sub
-    Private Sub ToolStripStatusMCX_AboutMCX_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_AboutMCX_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_AboutMCX.Click
         Dim AppPath As String = Application.StartupPath + "\ASToFra.Object.Renderer.dll"
         Dim mvi As FileVersionInfo = FileVersionInfo.GetVersionInfo(AppPath)
         Dim myText As String = CStr(File.GetLastWriteTime(AppPath))

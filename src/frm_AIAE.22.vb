@@ -27,7 +27,7 @@ Partial Public Class frm_AIAE
     Implements IReceiveEventLogMessage
 
 
-    Private Sub ToolStripStatusMCX_LodInfo_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_LodInfo_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_LodInfo.Click
         Dim _ThisInfoBox As New frm_ModelViewerDialog
         Dim ThisCounter As Integer
         If _currentObject Is Nothing = False Then
@@ -55,7 +55,7 @@ Partial Public Class frm_AIAE
     End Sub
 
 
-    Private Sub ToolStripStatusMCX_Log_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_Log_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_Log.Click
         ' Dir$ returns an empty string when the log does not exist. A zero-length log is reported
         ' instead of opened.
         If Dir$(MCXLogPath) <> vbNullString Then
@@ -76,7 +76,7 @@ Partial Public Class frm_AIAE
     End Sub
 
 
-    Private Sub ToolStripStatusMCX_TextureInfo_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_TextureInfo_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_TextureInfo.Click
 
         Dim _ThisInfoBox As New frm_ModelViewerDialog
         Dim ThisCounter As Integer
@@ -98,7 +98,7 @@ Partial Public Class frm_AIAE
         _ThisInfoBox = Nothing
     End Sub
 
-    Private Sub ToolStripStatusMCX_Toolbar_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_Toolbar_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_Toolbar.Click
 
         ' The toolbar is toggled, and the new state is saved so it persists across sessions.
         Renderer3DControl1.ShowToolbar = (Renderer3DControl1.ShowToolbar = False)
@@ -106,48 +106,48 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub ToolStripStatusMCX_ViewBack_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_ViewBack_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_ViewBack.Click
         Renderer3DControl1.SetViewMode(ViewMode.Back)
         Renderer3DControl1.Refresh()
     End Sub
 
-    Private Sub ToolStripStatusMCX_ViewBottom_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_ViewBottom_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_ViewBottom.Click
         Renderer3DControl1.SetViewMode(ViewMode.Bottom)
         Renderer3DControl1.Refresh()
     End Sub
 
-    Private Sub ToolStripStatusMCX_ViewFreeRotate_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_ViewFreeRotate_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_ViewFreeRotate.Click
         Renderer3DControl1.SetViewMode(ViewMode.Dynamic)
         Renderer3DControl1.Refresh()
     End Sub
 
-    Private Sub ToolStripStatusMCX_ViewFront_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_ViewFront_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_ViewFront.Click
         Renderer3DControl1.SetViewMode(ViewMode.Front)
         Renderer3DControl1.Refresh()
     End Sub
 
-    Private Sub ToolStripStatusMCX_ViewLeft_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_ViewLeft_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_ViewLeft.Click
         Renderer3DControl1.SetViewMode(ViewMode.Left)
         Renderer3DControl1.Refresh()
     End Sub
 
-    Private Sub ToolStripStatusMCX_ViewRight_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_ViewRight_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_ViewRight.Click
         Renderer3DControl1.SetViewMode(ViewMode.Right)
         Renderer3DControl1.Refresh()
     End Sub
 
-    Private Sub ToolStripStatusMCX_ViewTop_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripStatusMCX_ViewTop_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_ViewTop.Click
         Renderer3DControl1.SetViewMode(ViewMode.Top)
         Renderer3DControl1.Refresh()
     End Sub
 
 #Region "Change the Explorer Tree start dir"
 
-    Private Sub tree_drive_view_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub tree_drive_view_CheckedChanged(sender As Object, e As EventArgs) Handles tree_drive_view.CheckedChanged
         ExpTree1.StartUpDirectory = ExpTree.StartDir.MyComputer
     End Sub
 
-    Private Sub tree_folder_view_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub tree_folder_view_CheckedChanged(sender As Object, e As EventArgs) Handles tree_folder_view.CheckedChanged
         ExpTree1.StartUpDirectory = ExpTree.StartDir.Desktop
     End Sub
 
@@ -363,7 +363,7 @@ Partial Public Class frm_AIAE
         Catch ex As Exception
         End Try
     End Sub
-    Private Sub ToolStripMenuTools_RepairRadio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuTools_RepairRadio_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuTools_RepairRadio.Click
         Dim GoodCount As Integer
         GoodCount = 0
         Dim sbText As New System.Text.StringBuilder(500)
@@ -508,7 +508,7 @@ Partial Public Class frm_AIAE
     End Sub
 
 
-    Private Sub ToolStripMenuTools_RemoveAllComments_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub ToolStripMenuTools_RemoveAllComments_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuTools_RemoveAllComments.Click
         If ThisAircraftPath = Nothing Then
             MsgBox("You have to select an aircraft to chose this option!", vbOKOnly + vbInformation + &H40000)
 
@@ -597,7 +597,7 @@ Partial Public Class frm_AIAE
 
     End Sub
 
-    Private Sub Btn_DeleteAllBackups_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Btn_DeleteAllBackups_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_DeleteAllBackups.Click
         DeleteAllBackups()
     End Sub
 End Class

@@ -7,11 +7,6 @@ Partial Public Class frm_AIAE
     Implements ASToFra.Interfaces.ITransmitObjectChanged
     Implements ASToFra.Interfaces.IReceiveEventLogMessage
 
-    ''' <summary>
-    ''' Private, so listeners reach this event only through ITransmitObjectChanged; the public
-    ''' ObjectChanged below is a separate event.
-    ''' </summary>
-    Private Event ITransmitObjectChanged_ObjectChanged As ASToFra.Interfaces.ObjectChanged Implements ASToFra.Interfaces.ITransmitObjectChanged.ObjectChanged
 
     ''' <summary>
     ''' Shared, so any code can report an exception without a form instance.

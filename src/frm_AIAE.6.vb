@@ -479,7 +479,7 @@ Partial Public Class frm_AIAE
     ''' the designer silently stops its updates. Grid columns used: 3 model, 4 texture, 5 flight
     ''' model.
     ''' </summary>
-    Public Sub Details_ComboValueChanged(sender As Object, e As EventArgs)
+    Public Sub Details_ComboValueChanged(sender As Object, e As EventArgs) Handles cmb_texture.SelectedIndexChanged, cmb_sim.SelectedIndexChanged
         ' Programmatic filling of the combos raises this event too; those changes must not be
         ' written back to the grid.
         If FormIsLoading Then Exit Sub

@@ -363,7 +363,7 @@ Partial Class frm_AIAE
         Me.ToolStripMenu_Help = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuHelp_OpenManual = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuHelp_Separator1 = New System.Windows.Forms.ToolStripSeparator()
-        Me.ToolStripMenuHelp_VisitOwlsNest = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuHelp_VisitGalraFen = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuHelp_CheckForUpdate = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuHelp_ReleaseNotes = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuHelp_WebFeedback = New System.Windows.Forms.ToolStripMenuItem()
@@ -850,26 +850,31 @@ Partial Class frm_AIAE
         '
         'ui_createdby
         '
+        Me.ui_createdby.HeaderText = "ui_createdby"
         Me.ui_createdby.Name = "ui_createdby"
         Me.ui_createdby.Width = 93
         '
         'ui_typerole
         '
+        Me.ui_typerole.HeaderText = "ui_typerole"
         Me.ui_typerole.Name = "ui_typerole"
         Me.ui_typerole.Width = 83
         '
         'ui_manufacturer
         '
+        Me.ui_manufacturer.HeaderText = "ui_manufacturer"
         Me.ui_manufacturer.Name = "ui_manufacturer"
         Me.ui_manufacturer.Width = 108
         '
         'ui_type
         '
+        Me.ui_type.HeaderText = "ui_type"
         Me.ui_type.Name = "ui_type"
         Me.ui_type.Width = 66
         '
         'ui_variation
         '
+        Me.ui_variation.HeaderText = "ui_variation"
         Me.ui_variation.Name = "ui_variation"
         Me.ui_variation.Width = 86
         '

@@ -1,7 +1,7 @@
 Partial Public Class frm_Effects
     Inherits System.Windows.Forms.Form
 
-    Private Sub frm_Effects_Load(sender As Object, e As EventArgs)
+    Private Sub frm_Effects_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' While this flag is set, chk_CheckedChanged returns at once, so ticks set by LoadEffects
         ' do not trigger the missing-name warning.
         Isloading = True
@@ -20,15 +20,15 @@ Partial Public Class frm_Effects
         LoadEffects("P3D")
     End Sub
 
-    Private Sub cmd_Load_FS9_Click(sender As Object, e As EventArgs)
+    Private Sub cmd_Load_FS9_Click(sender As Object, e As EventArgs) Handles cmd_Load_FS9.Click
         LoadEffects("FS9")
     End Sub
 
-    Private Sub cmd_Load_FSX_Click(sender As Object, e As EventArgs)
+    Private Sub cmd_Load_FSX_Click(sender As Object, e As EventArgs) Handles cmd_Load_FSX.Click
         LoadEffects("FSX")
     End Sub
 
-    Private Sub cmd_Apply_FS9_Click(sender As Object, e As EventArgs)
+    Private Sub cmd_Apply_FS9_Click(sender As Object, e As EventArgs) Handles cmd_Apply_FS9.Click
         Dim objIniFile As New IniFile()
         Dim ThisString As String = Nothing
         Dim IstlookalikeChecked As Boolean
@@ -98,7 +98,7 @@ Partial Public Class frm_Effects
         MsgBox("The effect section has been updated", vbOKOnly + vbInformation)
     End Sub
 
-    Private Sub cmd_Apply_FSX_Click(sender As Object, e As EventArgs)
+    Private Sub cmd_Apply_FSX_Click(sender As Object, e As EventArgs) Handles cmd_Apply_FSX.Click
         Dim objIniFile As New IniFile()
         Dim ThisString As String = Nothing
         Dim IstlookalikeChecked As Boolean

@@ -150,7 +150,7 @@ Partial Public Class frm_Effects
         Isloading = False
     End Sub
 
-    Private Sub frm_Effects_Shown(sender As Object, e As EventArgs)
+    Private Sub frm_Effects_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         Isloading = False
     End Sub
 End Class

@@ -19,7 +19,7 @@ Partial Public Class frm_AIAE
     ''' Column 3 restores and column 4 deletes the backup whose file path is in cell 2 of the row.
     ''' Header clicks are ignored.
     ''' </summary>
-    Private Sub DataGridView3_CellContentClick(ByVal sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs)
+    Private Sub DataGridView3_CellContentClick(ByVal sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView3.CellContentClick
         Dim ThisGrid As DataGridView = DirectCast(sender, DataGridView)
 
         If TypeOf ThisGrid.Columns(e.ColumnIndex) Is DataGridViewButtonColumn AndAlso e.RowIndex >= 0 Then

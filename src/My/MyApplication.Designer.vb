@@ -22,7 +22,7 @@ Namespace My
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _
         Protected Overrides Sub OnCreateSplashScreen()
-            Me.SplashScreen = Global.AI_Aircraft_Editor.frm_SplashScreen
+            Me.SplashScreen = Global.AI_Aircraft_Editor.frm_LoadScreen
         End Sub
         
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()>  _

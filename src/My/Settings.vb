@@ -1,0 +1,16 @@
+Namespace My
+
+    ' Partial part of MySettings (Settings.Designer.vb): code run on the settings class's events.
+    Partial Friend NotInheritable Class MySettings
+
+        ' Mono's settings provider writes a setting that was never assigned as an empty value, so a
+        ' default such as AIAE_AppCommentSeparator "//" or AIA_KeySort_1 "title" would read back as ""
+        ' after a Save. Assigning every setting its own value before each save writes them all in full.
+        Private Sub MySettings_SettingsSaving(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me(p.Name) = Me(p.Name)
+            Next
+        End Sub
+
+    End Class
+End Namespace

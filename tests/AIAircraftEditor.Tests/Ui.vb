@@ -1,0 +1,103 @@
+Imports System.Reflection
+Imports System.Threading
+
+''' <summary>
+''' Runs test code on one UI thread with a message loop, as the program's own loop does (the
+''' default form instances belong to that thread), and answers the program's message boxes and
+''' dialogs with the buttons a test queues. Every answered dialog's caption and text is kept.
+''' </summary>
+Public Module Ui
+    Private ReadOnly Started As New ManualResetEvent(False)
+    Private Host As Control
+    Private ReadOnly Answers As New Queue(Of String)
+    Public ReadOnly Dialogs As New List(Of String)
+    Public InputText As String
+
+    Private Sub EnsureThread()
+        If Host IsNot Nothing Then Return
+        Dim t As New Thread(Sub()
+                                Host = New Control()
+                                Dim h = Host.Handle
+                                Dim tick As New Windows.Forms.Timer With {.Interval = 100}
+                                AddHandler tick.Tick, AddressOf AnswerDialogs
+                                tick.Start()
+                                Started.Set()
+                                Application.Run()
+                            End Sub)
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Started.WaitOne()
+    End Sub
+
+    ''' <summary>Runs the action on the UI thread; queued answers are given to the dialogs it opens.</summary>
+    Public Sub Run(action As Action, ParamArray answersInOrder As String())
+        EnsureThread()
+        SyncLock Answers
+            Answers.Clear()
+            For Each a In answersInOrder
+                Answers.Enqueue(a)
+            Next
+        End SyncLock
+        Dialogs.Clear()
+        Dim failure As Exception = Nothing
+        Host.Invoke(Sub()
+                        Try
+                            action()
+                        Catch ex As Exception
+                            failure = ex
+                        End Try
+                    End Sub)
+        If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
+    End Sub
+
+    Public Function [Get](Of T)(f As Func(Of T)) As T
+        Dim result As T
+        Run(Sub() result = f())
+        Return result
+    End Function
+
+    ''' <summary>Lets the UI thread handle what is queued (events, timers, painting).</summary>
+    Public Sub Pump(Optional milliseconds As Integer = 200)
+        Dim until = DateTime.Now.AddMilliseconds(milliseconds)
+        Do
+            Run(Sub() Application.DoEvents())
+            Thread.Sleep(20)
+        Loop While DateTime.Now < until
+    End Sub
+
+    Public Function DialogText() As String
+        Return String.Join(vbLf, Dialogs)
+    End Function
+
+    Private Sub AnswerDialogs(sender As Object, e As EventArgs)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not f.Modal OrElse Not f.Visible Then Continue For
+            Dim message = TryCast(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), String)
+            Dim buttons = AllControls(f).OfType(Of Button)().Where(Function(b) b.Visible).ToList()
+            Dim boxes = AllControls(f).OfType(Of TextBox)().ToList()
+            Dim wanted As String = Nothing
+            SyncLock Answers
+                If Answers.Count > 0 Then wanted = Answers.Dequeue()
+            End SyncLock
+            Dialogs.Add(f.Text & ": " & If(message, String.Join(" ", AllControls(f).OfType(Of Label)().Select(Function(l) l.Text))))
+            If boxes.Count = 1 AndAlso InputText IsNot Nothing AndAlso message Is Nothing Then boxes(0).Text = InputText
+            Dim button = buttons.FirstOrDefault(Function(b) wanted IsNot Nothing AndAlso b.Text.Replace("&", "").Equals(wanted, StringComparison.OrdinalIgnoreCase))
+            If button Is Nothing Then button = buttons.FirstOrDefault(Function(b) {"OK", "Yes", "Close"}.Contains(b.Text.Replace("&", "")))
+            If button IsNot Nothing Then
+                button.PerformClick()
+            Else
+                f.DialogResult = DialogResult.Cancel
+            End If
+        Next
+    End Sub
+
+    Private Iterator Function AllControls(parent As Control) As IEnumerable(Of Control)
+        For Each c As Control In parent.Controls
+            Yield c
+            For Each d In AllControls(c)
+                Yield d
+            Next
+        Next
+    End Function
+End Module
