@@ -19,7 +19,12 @@ Public Class CheckedComboBox
         DropDownStyle = ComboBoxStyle.DropDownList
         Popup.Items.Add(Host)
         AddHandler List.ItemCheck, AddressOf List_ItemCheck
-        AddHandler Popup.Closed, Sub(sender, e) Invalidate()
+        Dim filter As New OutsideClickFilter(Me)
+        AddHandler Popup.Opened, Sub(sender, e) Application.AddMessageFilter(filter)
+        AddHandler Popup.Closed, Sub(sender, e)
+                                     Application.RemoveMessageFilter(filter)
+                                     Invalidate()
+                                 End Sub
     End Sub
 
     ''' <summary>
@@ -99,4 +104,30 @@ Public Class CheckedComboBox
                               TextFormatFlags.Left Or TextFormatFlags.VerticalCenter Or TextFormatFlags.EndEllipsis)
         MyBase.OnDrawItem(e)
     End Sub
+
+    ' Mono's drop-down stays open on a click outside it; this closes it then. A click on the box
+    ' itself only closes it.
+    Private Class OutsideClickFilter
+        Implements IMessageFilter
+
+        Private ReadOnly Box As CheckedComboBox
+
+        Public Sub New(box As CheckedComboBox)
+            Me.Box = box
+        End Sub
+
+        Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
+            Select Case m.Msg
+                Case &H201, &H204, &H207, &HA1, &HA4, &HA7 ' left, right, middle button down (client, non-client)
+                    Dim target As Control = Control.FromChildHandle(m.HWnd)
+                    If target Is Box Then
+                        Box.Popup.Close()
+                        Return True
+                    ElseIf target Is Nothing OrElse Not (target Is Box.Popup OrElse Box.Popup.Contains(target)) Then
+                        Box.Popup.Close()
+                    End If
+            End Select
+            Return False
+        End Function
+    End Class
 End Class

@@ -51,6 +51,11 @@ Public Module Ui
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 
+    ''' <summary>The program's default main form instance (of the UI thread).</summary>
+    Public Function MainForm() As frm_AIAE
+        Return AI_Aircraft_Editor.My.MyProject.Forms.frm_AIAE
+    End Function
+
     Public Function [Get](Of T)(f As Func(Of T)) As T
         Dim result As T
         Run(Sub() result = f())
