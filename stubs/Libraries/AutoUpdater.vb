@@ -44,9 +44,10 @@ Namespace AutoUpdaterDotNET
         ''' </summary>
         Public Shared Sub Start(appCastUrl As String)
             Dim context As SynchronizationContext = SynchronizationContext.Current
+            Dim running As Version = Assembly.GetCallingAssembly().GetName().Version
             ThreadPool.QueueUserWorkItem(
                 Sub(state)
-                    Dim args As UpdateInfoEventArgs = Check(appCastUrl)
+                    Dim args As UpdateInfoEventArgs = Check(appCastUrl, running)
                     If context Is Nothing Then
                         Report(args)
                     Else
@@ -55,7 +56,7 @@ Namespace AutoUpdaterDotNET
                 End Sub)
         End Sub
 
-        Private Shared Function Check(appCastUrl As String) As UpdateInfoEventArgs
+        Private Shared Function Check(appCastUrl As String, running As Version) As UpdateInfoEventArgs
             Dim args As New UpdateInfoEventArgs
             Try
                 Dim feed As New XmlDocument
@@ -65,7 +66,7 @@ Namespace AutoUpdaterDotNET
                 Dim item As XmlNode = feed.SelectSingleNode("//item")
                 args.CurrentVersion = item("version").InnerText.Trim
                 If item("url") IsNot Nothing Then args.DownloadURL = item("url").InnerText.Trim
-                args.IsUpdateAvailable = New Version(args.CurrentVersion) > Assembly.GetEntryAssembly().GetName().Version
+                args.IsUpdateAvailable = New Version(args.CurrentVersion) > running
             Catch ex As Exception
                 args.Error = ex
             End Try

@@ -9,8 +9,8 @@ Imports System.Windows.Forms
 Public Class CheckedComboBox
     Inherits ComboBox
 
-    Private ReadOnly List As New CheckedListBox With {.CheckOnClick = True, .BorderStyle = BorderStyle.None}
-    Private ReadOnly Host As New ToolStripControlHost(List) With {.AutoSize = False, .Margin = Padding.Empty, .Padding = Padding.Empty}
+    Private ReadOnly CheckList As New CheckedListBox With {.CheckOnClick = True, .BorderStyle = BorderStyle.None}
+    Private ReadOnly Host As New ToolStripControlHost(CheckList) With {.AutoSize = False, .Margin = Padding.Empty, .Padding = Padding.Empty}
     Private ReadOnly Popup As New ToolStripDropDown With {.Padding = Padding.Empty}
     Private SettingChecks As Boolean
 
@@ -18,7 +18,7 @@ Public Class CheckedComboBox
         DrawMode = DrawMode.OwnerDrawFixed
         DropDownStyle = ComboBoxStyle.DropDownList
         Popup.Items.Add(Host)
-        AddHandler List.ItemCheck, AddressOf List_ItemCheck
+        AddHandler CheckList.ItemCheck, AddressOf CheckList_ItemCheck
         Dim filter As New OutsideClickFilter(Me)
         AddHandler Popup.Opened, Sub(sender, e) Application.AddMessageFilter(filter)
         AddHandler Popup.Closed, Sub(sender, e)
@@ -32,7 +32,7 @@ Public Class CheckedComboBox
     ''' </summary>
     Public ReadOnly Property CheckedComboboxItems As CheckedListBox.ObjectCollection
         Get
-            Return List.Items
+            Return CheckList.Items
         End Get
     End Property
 
@@ -41,14 +41,14 @@ Public Class CheckedComboBox
     ''' </summary>
     Public ReadOnly Property CheckedItems As CheckedListBox.CheckedItemCollection
         Get
-            Return List.CheckedItems
+            Return CheckList.CheckedItems
         End Get
     End Property
 
     Public Sub SetCheckRange(indices As Integer(), checked As Boolean)
         SettingChecks = True
         For Each i As Integer In indices
-            List.SetItemChecked(i, checked)
+            CheckList.SetItemChecked(i, checked)
         Next
         SettingChecks = False
         Invalidate()
@@ -56,8 +56,8 @@ Public Class CheckedComboBox
 
     Public Sub ClearAllChecks()
         SettingChecks = True
-        For i As Integer = 0 To List.Items.Count - 1
-            List.SetItemChecked(i, False)
+        For i As Integer = 0 To CheckList.Items.Count - 1
+            CheckList.SetItemChecked(i, False)
         Next
         SettingChecks = False
         Invalidate()
@@ -72,12 +72,13 @@ Public Class CheckedComboBox
     Private Sub ShowCheckList()
         DroppedDown = False
         Host.Font = Font
-        Host.Size = New Size(Width, List.ItemHeight * Math.Max(List.Items.Count, 1) + 4)
+        Host.Size = New Size(Width, CheckList.ItemHeight * Math.Max(CheckList.Items.Count, 1) + 4)
         Popup.Show(Me, 0, Height)
+        CheckList.Focus()
     End Sub
 
     ' ItemCheck comes before CheckedItems changes, so the change is reported once it has.
-    Private Sub List_ItemCheck(sender As Object, e As ItemCheckEventArgs)
+    Private Sub CheckList_ItemCheck(sender As Object, e As ItemCheckEventArgs)
         If SettingChecks Then Return
         BeginInvoke(New MethodInvoker(AddressOf ReportCheck))
     End Sub
@@ -93,8 +94,8 @@ Public Class CheckedComboBox
         Dim text As String
         If e.Index < 0 OrElse (e.State And DrawItemState.ComboBoxEdit) <> 0 Then
             Dim names As New List(Of String)
-            For Each item As Object In List.CheckedItems
-                names.Add(List.GetItemText(item))
+            For Each item As Object In CheckList.CheckedItems
+                names.Add(CheckList.GetItemText(item))
             Next
             text = String.Join(",", names)
         Else

@@ -32,7 +32,7 @@ Namespace CrashReporterDotNET
         ''' in a dialog.
         ''' </summary>
         Public Sub Send(exception As Exception)
-            Dim program As AssemblyName = Assembly.GetEntryAssembly().GetName()
+            Dim program As AssemblyName = Assembly.GetCallingAssembly().GetName()
             Dim report As String = "Program: " & program.Name & " " & program.Version.ToString & vbCrLf &
                                    "Time: " & DateTime.Now.ToString("yyyy-MM-dd HH:mm:ss") & vbCrLf &
                                    "Report address: " & m_ToEmail & vbCrLf & vbCrLf &

@@ -9,11 +9,16 @@ Public Module Explorer
         Dim folder As String = If(args.Length > 0, args(0).Trim(""""c), Environment.CurrentDirectory)
         If Path.DirectorySeparatorChar = "/"c Then folder = folder.Replace("\"c, "/"c)
 
+        ' Folders first (marked by a trailing separator), then files, each sorted by name.
+        Dim folders As String() = Directory.GetDirectories(folder)
+        Dim files As String() = Directory.GetFiles(folder)
+        Array.Sort(folders, StringComparer.OrdinalIgnoreCase)
+        Array.Sort(files, StringComparer.OrdinalIgnoreCase)
         Dim entries As New ListBox With {.Dock = DockStyle.Fill, .IntegralHeight = False}
-        For Each entry As String In Directory.GetDirectories(folder)
+        For Each entry As String In folders
             entries.Items.Add(Path.GetFileName(entry) & Path.DirectorySeparatorChar)
         Next
-        For Each entry As String In Directory.GetFiles(folder)
+        For Each entry As String In files
             entries.Items.Add(Path.GetFileName(entry))
         Next
 

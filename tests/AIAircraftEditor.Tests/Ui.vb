@@ -40,6 +40,11 @@ Public Module Ui
             Next
         End SyncLock
         Dialogs.Clear()
+        Invoke(action)
+    End Sub
+
+    Private Sub Invoke(action As Action)
+        EnsureThread()
         Dim failure As Exception = Nothing
         Host.Invoke(Sub()
                         Try
@@ -51,14 +56,42 @@ Public Module Ui
         If failure IsNot Nothing Then Throw New Exception(failure.ToString(), failure)
     End Sub
 
-    ''' <summary>The program's default main form instance (of the UI thread).</summary>
+    ''' <summary>The program's default main form instance, which belongs to the UI thread.</summary>
     Public Function MainForm() As frm_AIAE
-        Return AI_Aircraft_Editor.My.MyProject.Forms.frm_AIAE
+        Return [Get](Function() AI_Aircraft_Editor.My.MyProject.Forms.frm_AIAE)
+    End Function
+
+    ''' <summary>
+    ''' Shows the main form (once) and selects the folder in its tree, as a click does; a prompt to
+    ''' save a previous aircraft's edits is answered as given.
+    ''' </summary>
+    Public Sub SelectFolder(folder As String, ParamArray answers As String())
+        Run(Sub()
+                If Not MainForm().Visible Then MainForm().Show()
+                MainForm().ExpTree1.ExpandANode(ExpTreeLib.CShItem.GetCShItem(folder), True)
+            End Sub, answers)
+        WaitFor(Function() Not MainForm().UseWaitCursor AndAlso Not Application.OpenForms.OfType(Of frm_LoadScreen)().Any())
+    End Sub
+
+    ''' <summary>Disposes the main form without closing it (closing ends the program), so the next use creates a new one.</summary>
+    Public Sub NewMainForm()
+        Run(Sub() AI_Aircraft_Editor.My.MyProject.Forms.frm_AIAE = Nothing)
+    End Sub
+
+    ''' <summary>Pumps the UI thread until the condition holds (checked on that thread) or the time is up.</summary>
+    Public Function WaitFor(condition As Func(Of Boolean), Optional seconds As Integer = 10) As Boolean
+        Dim until = DateTime.Now.AddSeconds(seconds)
+        Pump(200)
+        Do Until [Get](condition)
+            If DateTime.Now > until Then Return False
+            Pump(100)
+        Loop
+        Return True
     End Function
 
     Public Function [Get](Of T)(f As Func(Of T)) As T
         Dim result As T
-        Run(Sub() result = f())
+        Invoke(Sub() result = f())
         Return result
     End Function
 
@@ -66,7 +99,7 @@ Public Module Ui
     Public Sub Pump(Optional milliseconds As Integer = 200)
         Dim until = DateTime.Now.AddMilliseconds(milliseconds)
         Do
-            Run(Sub() Application.DoEvents())
+            Invoke(Sub() Application.DoEvents())
             Thread.Sleep(20)
         Loop While DateTime.Now < until
     End Sub
