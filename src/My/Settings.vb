@@ -12,5 +12,14 @@ Namespace My
             Next
         End Sub
 
+        ' Mono's Reset reads the saved values back instead of the defaults, and its Upgrade reloads
+        ' the saved file. Each setting is set to its default and saved at once, as Reset does on Windows.
+        Public Shadows Sub Reset()
+            For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me(p.Name) = New Global.System.Configuration.SettingsPropertyValue(p).PropertyValue
+            Next
+            Save()
+        End Sub
+
     End Class
 End Namespace

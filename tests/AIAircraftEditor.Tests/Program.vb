@@ -1,28 +1,38 @@
 ''' <summary>
 ''' Lets a test run the program in a process of its own, for the jobs that start or end the process:
-''' "start [args]" starts it as the program does (My.Application with its splash screen), writes
-''' what the main window shows into start-state.txt in the temp folder, then clicks File > Exit.
+''' "[args] start [select=folder]" starts it as the program does (My.Application with its splash
+''' screen), answers message boxes with OK, selects the folder in the tree if given, writes what the
+''' main window shows into start-state.txt in the temp folder, then clicks File > Exit.
 ''' </summary>
 Public Module Program
     Public Sub Main(args As String())
-        If args.Length = 0 OrElse args(0) <> "start" Then Return
+        If Not args.Contains("start") Then Return
+        Dim folder = args.Where(Function(a) a.StartsWith("select=")).Select(Function(a) a.Substring(7)).FirstOrDefault()
         Dim splashSeen = False
+        Dim messages As New List(Of String)
         Dim shownAt As DateTime = DateTime.MaxValue
         Dim t As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler t.Tick, Sub()
                                If Application.OpenForms.OfType(Of frm_LoadScreen)().Any() Then splashSeen = True
+                               For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
+                                   messages.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(box)))
+                                   box.DialogResult = DialogResult.OK
+                               Next
                                Dim f = Application.OpenForms.OfType(Of frm_AIAE)().FirstOrDefault()
                                If f Is Nothing OrElse Not f.Visible Then Return
-                               If shownAt = DateTime.MaxValue Then shownAt = DateTime.Now
-                               If DateTime.Now < shownAt.AddSeconds(2) Then Return
+                               If shownAt = DateTime.MaxValue Then
+                                   shownAt = DateTime.Now
+                                   If folder IsNot Nothing Then f.ExpTree1.ExpandANode(ExpTreeLib.CShItem.GetCShItem(folder), True)
+                               End If
+                               If DateTime.Now < shownAt.AddSeconds(3) Then Return
                                t.Stop()
                                File.WriteAllLines(Path.Combine(Path.GetTempPath(), "start-state.txt"), {
                                    "caption=" & f.Text, "splash=" & splashSeen, "rows=" & f.DataGridView1.Rows.Count,
                                    "folder=" & If(f.ExpTree1.SelectedItem Is Nothing, "", f.ExpTree1.SelectedItem.Path),
-                                   "state=" & f.WindowState.ToString(), "forms=" & String.Join(",", Application.OpenForms.Cast(Of Form)().Select(Function(x) x.Name))})
+                                   "state=" & f.WindowState.ToString(), "messages=" & String.Join(" | ", messages).Replace(vbCr, " ").Replace(vbLf, " ")})
                                f.ToolStripMenuFile_CloseApp.PerformClick()
                            End Sub
         t.Start()
-        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Skip(1).ToArray())
+        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso Not a.StartsWith("select=")).ToArray())
     End Sub
 End Module

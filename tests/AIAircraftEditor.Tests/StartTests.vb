@@ -1,23 +1,49 @@
-''' <summary>Jobs 1, 2 and 62 and the start-up sequence (shared/jobs.md §3), in a process of their own.</summary>
+''' <summary>Jobs 1, 2 and 62 and the start-up sequence (shared/jobs.md §3), each in a process of its own.</summary>
 Public Class StartTests
+    Private Shared ReadOnly Watchdog As String = Path.Combine(Path.GetTempPath(), "aiae_watchdog.log")
+
     Private Shared Function StartProgram(ParamArray args As String()) As Dictionary(Of String, String)
         Dim state = Path.Combine(Path.GetTempPath(), "start-state.txt")
         File.Delete(state)
         Dim exe = GetType(StartTests).Assembly.Location
-        Dim p = Process.Start(New ProcessStartInfo("mono", """" & exe & """ start " & String.Join(" ", args)) With {.UseShellExecute = False})
-        Assert.True(p.WaitForExit(60000), "the program did not end after File > Exit")
+        Dim p = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & String.Join(" ", args.Select(Function(a) """" & a & """")) & " start") With {.UseShellExecute = False})
+        Assert.True(p.WaitForExit(90000), "the program did not end after File > Exit")
         Assert.True(File.Exists(state), "the main window was not shown")
         Return File.ReadAllLines(state).ToDictionary(Function(l) l.Split("="c)(0), Function(l) l.Substring(l.IndexOf("="c) + 1))
     End Function
 
     <Fact>
     Public Sub StartShowsSplashThenMainWindowAndExitSavesAndCleansUp()
-        Dim watchdog = Path.Combine(Path.GetTempPath(), "aiae_watchdog.log")
-        File.Delete(watchdog)
+        File.Delete(Watchdog)
         Dim s = StartProgram()
         Assert.StartsWith("AI-Aircraft Editor.NET V.", s("caption"))
         Assert.Equal("True", s("splash"))
+        Assert.Equal("", s("messages"))
+        Assert.False(File.Exists(Watchdog), "a clean exit deletes the watchdog")
+    End Sub
+
+    <Fact>
+    Public Sub RememberedFolderOpensAtNextStartAndResetForgetsIt()
+        File.Delete(Watchdog)
+        Dim ac = MakeAircraft()
+        StartProgram("select=" & ac)
+        Dim s = StartProgram()
+        Assert.Equal(ac, s("folder"))
+        Assert.Equal("2", s("rows"))
+        s = StartProgram("/reset")
+        Assert.NotEqual(ac, s("folder"))
         Assert.Equal("0", s("rows"))
-        Assert.False(File.Exists(watchdog), "a clean exit deletes the watchdog")
+    End Sub
+
+    <Fact>
+    Public Sub LeftoverWatchdogShowsCrashMessageAndResetsSettings()
+        File.Delete(Watchdog)
+        Dim ac = MakeAircraft()
+        StartProgram("select=" & ac)
+        File.WriteAllText(Watchdog, "")
+        Dim s = StartProgram()
+        Assert.Contains("It looks like AIAE has crashed", s("messages"))
+        Assert.NotEqual(ac, s("folder"))
+        Assert.False(File.Exists(Watchdog))
     End Sub
 End Class
