@@ -9,4 +9,4 @@ box="$(mktemp -d)"
 mkdir -p "$box/home/Desktop" "$box/config" "$box/data" "$box/tmp" "$box/registry"
 export HOME="$box/home" XDG_CONFIG_HOME="$box/config" XDG_DATA_HOME="$box/data" TMPDIR="$box/tmp" \
        MONO_REGISTRY_PATH="$box/registry" MONO_IOMAP=all
-xvfb-run -a mono "$runner" tests/AIAircraftEditor.Tests/bin/Release/net48/AIAircraftEditor.Tests.exe -noshadow -parallel none "$@"
+xvfb-run -a mono "$runner" tests/AIAircraftEditor.Tests/bin/Release/net48/AIAircraftEditor.Tests.exe -noappdomain -parallel none "$@"
