@@ -8,9 +8,9 @@ Public Class frm_AIAEGridConfig
             CheckedListBox1.SetItemCheckState(myX, CheckState.Checked)
         Next
 
-        ' After the For loop myX equals Items.Count, 17 here, so this hides grid columns 2 through
-        ' 18.
-        For myY = 2 To myX + 1
+        ' After the For loop myX equals Items.Count, 17 here; item i is grid column i + 3, so this
+        ' hides grid columns 3 (model) through 19 (description).
+        For myY = 3 To myX + 2
             frm_AIAE.DataGridView1.Columns(myY).Visible = False
         Next
     End Sub
@@ -20,8 +20,8 @@ Public Class frm_AIAEGridConfig
         For myX = 0 To CheckedListBox1.Items.Count - 1
             CheckedListBox1.SetItemCheckState(myX, CheckState.Unchecked)
         Next
-        ' Same column range as in btnAll_Click: 2 through Items.Count + 1.
-        For myY = 2 To myX + 1
+        ' Same column range as in btnAll_Click: 3 through Items.Count + 2.
+        For myY = 3 To myX + 2
             frm_AIAE.DataGridView1.Columns(myY).Visible = True
         Next
     End Sub

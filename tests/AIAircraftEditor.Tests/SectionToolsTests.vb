@@ -149,4 +149,232 @@ ui_type=737-800
         Dim first = lines.IndexOf("[fltsim.0]")
         Assert.Equal({"title=Test 737 KLM // KLM livery", "model=", "texture=KLM", "sim=B737", "ui_type=737-800", "atc_airline=KLM", "atc_id=PH-BXA ; registration"}, lines.Skip(first + 1).Take(7).ToArray())
     End Sub
+    <Fact>
+    Public Sub KeySortOrderMovesTextureFirstForTheNextSort()
+        Dim ac = Load()
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() f.ToolStripMenuSettings_KeySortOrder.PerformClick(), "Cancel")
+        Assert.Contains("Sort order of the [fltsim.x] keys", Ui.DialogText())
+        Dim before = Ui.Get(Function() Enumerable.Range(1, 24).Select(Function(n) CStr(Settings("AIA_KeySort_" & n))).ToArray())
+        Try
+            Ui.Run(Sub()
+                       Dim k As New frm_SortKeys
+                       k.Show()
+                       k.ListBox1.SelectedItem = "texture"
+                       k.btnUp.PerformClick()
+                       k.btnUp.PerformClick()
+                       k.btnSave.PerformClick()
+                   End Sub)
+            Assert.Equal({"texture", "title", "model", "sim"}, Ui.Get(Function() Enumerable.Range(1, 4).Select(Function(n) CStr(Settings("AIA_KeySort_" & n))).ToArray()))
+            Ui.Run(Sub() f.ToolStripGrid_SortSections.PerformClick())
+            Dim lines = CfgLines(ac).ToList()
+            For Each n In {0, 1, 5}
+                Assert.StartsWith("texture=", lines(lines.IndexOf("[fltsim." & n & "]") + 1))
+                Assert.StartsWith("title=", lines(lines.IndexOf("[fltsim." & n & "]") + 2))
+            Next
+        Finally
+            Ui.Run(Sub()
+                       For n = 1 To 24 : Settings("AIA_KeySort_" & n) = before(n - 1) : Next
+                       Settings.Save()
+                   End Sub)
+        End Try
+    End Sub
+
+    ' ---- job 27 ----
+    <Fact>
+    Public Sub DeleteKeysRemovesTheTickedKeyFromEverySection()
+        Dim ac = Load()
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() f.ToolStripMenuTools_DeleteKeys.PerformClick(), "Cancel")
+        Assert.Contains("Delete [fltsim.x] keys", Ui.DialogText())
+        Ui.Run(Sub()
+                   Dim d As New frm_DeleteKeys
+                   d.Show()
+                   Assert.Equal({"atc_airline", "atc_id", "model", "sim", "texture", "title", "ui_type"}, d.CheckedListBox1.Items.Cast(Of String)().ToArray())
+                   d.CheckedListBox1.SetItemChecked(d.CheckedListBox1.Items.IndexOf("atc_id"), True)
+                   d.btnDelete.PerformClick()
+               End Sub, "Yes", "OK")
+        Assert.Contains("(atc_id)", Ui.DialogText())
+        Assert.DoesNotContain(CfgLines(ac), Function(l) l.StartsWith("atc_id"))
+        Assert.Equal("Lufthansa", Key(ac, "fltsim.1", "atc_airline"))
+        Assert.Equal(1, Backups(ac))
+        Assert.Equal("", Ui.Get(Function() CStr(f.DataGridView1.Rows(0).Cells("atc_id").Value)))
+    End Sub
+
+    ' ---- job 21 ----
+    <Fact>
+    Public Sub CtrlFAndFindSelectTheMatchingRow()
+        Load()
+        Dim f = Ui.MainForm()
+        Try
+            Ui.InputText = "DLH"
+            Ui.Run(Sub() GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, {New KeyEventArgs(Keys.Control Or Keys.F)}), "OK", "No")
+            Assert.Contains("Search next?", Ui.DialogText())
+            Assert.Equal(1, Ui.Get(Function() f.DataGridView1.CurrentRow.Index))
+            Assert.Equal("Test 737 DLH", Ui.Get(Function() f.txt_title.Text))
+            Ui.InputText = "SAS"
+            Ui.Run(Sub() f.ToolStripGrid_Find.PerformClick(), "OK", "No")
+            Assert.Equal(2, Ui.Get(Function() f.DataGridView1.CurrentRow.Index))
+            Assert.Equal("Test 737 SAS", Ui.Get(Function() f.txt_title.Text))
+        Finally
+            Ui.InputText = Nothing
+        End Try
+    End Sub
+
+    ' ---- job 22 ----
+    <Fact>
+    Public Sub CopyPutsHeaderAndRowsOnTheClipboard()
+        Load()
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() f.ToolStripGrid_CopyClipboard.PerformClick())
+        Dim lines = Ui.Get(Function() Clipboard.GetText()).TrimEnd().Split({vbCrLf, vbLf}, StringSplitOptions.None)
+        Assert.Equal(4, lines.Length)
+        Assert.StartsWith("Sel.|[fltsim.x]|title|model|texture|sim|", lines(0))
+        Assert.Contains("|1|Test 737 DLH|model|DLH|B737|", lines(2))
+        SetCurrentRow(2)
+        Ui.Run(Sub() f.ToolStripGrid_CopyRowClipboard.PerformClick())
+        Dim row = Ui.Get(Function() Clipboard.GetText())
+        Assert.Contains("|5|Test 737 SAS|model|SAS|B737|", row)
+        Assert.DoesNotContain(vbLf, row)
+    End Sub
+
+    ' ---- job 53 ----
+    <Fact>
+    Public Sub RemoveAllCommentsKeepsKeysAndDropsComments()
+        Dim ac = Load()
+        Ui.Run(Sub() Ui.MainForm().ToolStripMenuTools_RemoveAllComments.PerformClick(), "Yes", "OK")
+        Assert.Contains("Really remove all comments", Ui.DialogText())
+        Assert.DoesNotContain(CfgLines(ac), Function(l) l.Contains("//") OrElse l.Contains(";"))
+        Assert.Equal("[fltsim.0]", CfgLines(ac)(0))
+        Assert.Equal("Test 737 KLM", Key(ac, "fltsim.0", "title"))
+        Assert.Equal("PH-BXA", Key(ac, "fltsim.0", "atc_id"))
+        Assert.Equal("737-800", Key(ac, "fltsim.1", "ui_type"))
+        Assert.Equal(1, Backups(ac))
+    End Sub
+
+    ' ---- jobs 54, 56 ----
+    <Fact>
+    Public Sub FormatAlignsCommentsAtTheChosenColumnAndSeparator()
+        Dim ac = Load()
+        Dim f = Ui.MainForm()
+        Try
+            Ui.InputText = "60"
+            Ui.Run(Sub() f.ToolStripMenuSettings_AppCommentColumn.PerformClick())
+            Assert.Equal("Comments aligned at column: 60", Ui.Get(Function() f.ToolStripMenuSettings_AppCommentColumn.Text))
+            Ui.Run(Sub() f.ToolStripMenuTools_FormatComments.PerformClick(), "Yes", "OK")
+            Assert.Contains("Format this aircraft.cfg?", Ui.DialogText())
+            Dim commented = CfgLines(ac).Where(Function(l) l.Contains("=") AndAlso (l.Contains("//") OrElse l.Contains(";"))).ToArray()
+            Assert.Equal(3, commented.Length)
+            Assert.All(commented, Sub(l) Assert.Equal(60, l.IndexOf("// ")))
+            Assert.Contains("title=Test 737 KLM".PadRight(60) & "// KLM livery", commented)
+            Assert.Contains("atc_id=PH-BXA".PadRight(60) & "// registration", commented)
+            Assert.Equal("// test aircraft", CfgLines(ac)(0))
+
+            Ui.Run(Sub() f.ToolStripMenuSettings_AppCommentSeparator.PerformClick())
+            Assert.Contains("semicolon", Ui.DialogText())
+            Ui.Run(Sub() f.ToolStripMenuTools_FormatComments.PerformClick(), "Yes", "OK")
+            Assert.Contains("ui_type=737-800".PadRight(60) & "; short body", CfgLines(ac))
+            Assert.DoesNotContain(CfgLines(ac), Function(l) l.Contains("=") AndAlso l.Contains("//"))
+            Assert.Equal(2, Backups(ac))
+            Assert.Equal("Test 737 KLM", Ui.Get(Function() f.txt_title.Text))
+        Finally
+            Ui.InputText = "140"
+            Ui.Run(Sub()
+                       f.ToolStripMenuSettings_AppCommentColumn.PerformClick()
+                       If CStr(Settings("AIAE_AppCommentSeparator")) = ";" Then f.ToolStripMenuSettings_AppCommentSeparator.PerformClick()
+                   End Sub)
+            Ui.InputText = Nothing
+        End Try
+    End Sub
+
+    ' ---- job 57 / O13 ----
+    <Fact>
+    Public Sub HiddenGridColumnStaysHiddenAfterRestart()
+        Load()
+        Ui.Run(Sub() Ui.MainForm().ToolStripMenuSettings_DisplayColumns.PerformClick(), "Close")
+        Assert.Contains("Select which datagrid columns should be hidden", Ui.DialogText())
+        Try
+            Ui.Run(Sub()
+                       Dim g As New frm_AIAEGridConfig
+                       g.Show()
+                       Dim i = g.CheckedListBox1.Items.IndexOf("atc_id")
+                       g.CheckedListBox1.SetItemChecked(i, True)
+                       g.CheckedListBox1.SelectedIndex = i
+                       g.btnSaveClose.PerformClick()
+                   End Sub)
+            Assert.False(Ui.Get(Function() Ui.MainForm().DataGridView1.Columns("atc_id").Visible))
+            Assert.True(Ui.Get(Function() Ui.MainForm().DataGridView1.Columns("atc_airline").Visible))
+            ' A restart: on exit the settings are saved and the watchdog deleted (FormClosing);
+            ' a new main window reads the settings again.
+            Ui.Run(Sub()
+                       Settings.Save()
+                       Settings.Reload()
+                       File.Delete(Path.Combine(Path.GetTempPath(), "aiae_watchdog.log"))
+                   End Sub)
+            Ui.NewMainForm()
+            Load()
+            Assert.False(Ui.Get(Function() Ui.MainForm().DataGridView1.Columns("atc_id").Visible))
+            Assert.True(Ui.Get(Function() Ui.MainForm().DataGridView1.Columns("title").Visible))
+        Finally
+            Ui.Run(Sub()
+                       Settings("AIAE_grid_atc_id") = False
+                       Settings.Save()
+                       Ui.MainForm().DataGridView1.Columns("atc_id").Visible = True
+                   End Sub)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub GridConfigSelectAllHidesModelToDescriptionAndNoneShowsThem()
+        Load()
+        Dim f = Ui.MainForm()
+        Dim visible = Function() Ui.Get(Function() String.Join(",", f.DataGridView1.Columns.Cast(Of DataGridViewColumn)().Where(Function(c) c.Visible).Select(Function(c) c.Name)))
+        Dim all = visible()
+        Ui.Run(Sub()
+                   Dim g As New frm_AIAEGridConfig
+                   g.Show()
+                   g.btnAll.PerformClick()
+                   g.btnClose.PerformClick()
+               End Sub)
+        Assert.Equal("chk,number,title", visible())
+        Ui.Run(Sub()
+                   Dim g As New frm_AIAEGridConfig
+                   g.Show()
+                   g.btnNone.PerformClick()
+                   g.btnClose.PerformClick()
+               End Sub)
+        Assert.Equal(all, visible())
+    End Sub
+
+    ' ---- refusal while edits are pending ----
+    <Fact>
+    Public Sub ToolsRefuseWhileEditsArePending()
+        Dim ac = Load()
+        Dim f = Ui.MainForm()
+        Dim before = File.ReadAllText(Path.Combine(ac, "aircraft.cfg"))
+        Ui.Run(Sub() f.txt_ui_type.Text = "737-900")
+        Ui.Run(Sub() f.ToolStripGrid_RenumberSections.PerformClick())
+        Assert.Contains("You need to save changed data before you can renumber sections", Ui.DialogText())
+        Ui.Run(Sub() f.ToolStripGrid_SortSections.PerformClick())
+        Assert.Contains("You need to save changed data before you can sort section values", Ui.DialogText())
+        Ui.Run(Sub() f.ToolStripMenuTools_FormatComments.PerformClick(), "Yes")
+        Assert.Contains("You need to save changed data before you can format comments", Ui.DialogText())
+        Ui.Run(Sub()
+                   Dim d As New frm_DeleteKeys
+                   d.Show()
+                   d.CheckedListBox1.SetItemChecked(0, True)
+                   d.btnDelete.PerformClick()
+                   d.Close()
+               End Sub)
+        Assert.Contains("You need to save changed data before you can delete keys", Ui.DialogText())
+        Assert.Equal(before, File.ReadAllText(Path.Combine(ac, "aircraft.cfg")))
+        Assert.Equal(0, Backups(ac))
+        Ui.SelectFolder(ac, "No")
+    End Sub
+
+    Private Shared ReadOnly Property Settings As AI_Aircraft_Editor.My.MySettings
+        Get
+            Return AI_Aircraft_Editor.My.MySettings.Default
+        End Get
+    End Property
 End Class
