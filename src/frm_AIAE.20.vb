@@ -602,10 +602,8 @@ nextIteration:
         CreateCFGBackup("Renumbered [fltsim.x] sections as sorted")
 
         Cursor = Cursors.WaitCursor
+        ' RenumberSectionsSorted logs the result itself.
         RenumberSectionsSorted(ThisAircraftPath & "aircraft.cfg")
-
-        Dim ThisLogMessage As String = "«" & ThisAircraftPath & "aircraft.cfg" & "» has been renumbered as sorted" & vbNewLine
-        frm_LogViewer.txt_error_log.AppendText(ThisLogMessage)
 
         Cursor = Cursors.Default
 

@@ -24,7 +24,7 @@ Partial Public Class frm_AIAE
         Dim SortCFG As New cls_SortIni
         SortCFG.SortIni(ThisAircraftPath & "aircraft.cfg")
 
-        ThisSortedIniResult = "«" & ThisAircraftPath & "aircraft.cfg» has been renumbered as sorted" & vbNewLine
+        ThisSortedIniResult = "«" & ThisAircraftPath & "aircraft.cfg» has been sorted" & vbNewLine
         frm_LogViewer.txt_error_log.AppendText(ThisSortedIniResult)
 
         Cursor = Cursors.Default
@@ -375,11 +375,8 @@ Partial Public Class frm_AIAE
 
         Cursor = Cursors.WaitCursor
 
-        'rename fltsim entries
+        'rename fltsim entries (RenumberSectionsSorted logs the result)
         RenumberSectionsSorted(ThisAircraftPath & "aircraft.cfg")
-
-        Dim ThisSortedIniResult As String = "«" & ThisAircraftPath & "aircraft.cfg» has been renumbered as sorted" & vbNewLine
-        frm_LogViewer.txt_error_log.AppendText(ThisSortedIniResult)
 
         Cursor = Cursors.Default
         ThisACError = False 'clear flag 
@@ -411,7 +408,7 @@ Partial Public Class frm_AIAE
         Dim SortCFG As New cls_SortIni
         SortCFG.SortIni(ThisAircraftPath & "aircraft.cfg")
 
-        ThisSortedIniResult = "«" & ThisAircraftPath & "aircraft.cfg» has been renumbered as sorted" & vbNewLine
+        ThisSortedIniResult = "«" & ThisAircraftPath & "aircraft.cfg» has been sorted" & vbNewLine
         frm_LogViewer.txt_error_log.AppendText(ThisSortedIniResult)
 
         Cursor = Cursors.Default

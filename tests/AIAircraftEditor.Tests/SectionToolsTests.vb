@@ -73,6 +73,11 @@ ui_type=737-800
         Return Ui.Get(Function() Ui.MainForm().DataGridView1.Rows.Cast(Of DataGridViewRow)().Select(Function(r) CStr(r.Cells(1).Value) & ":" & CStr(r.Cells(2).Value)).ToArray())
     End Function
 
+    ''' <summary>The Log Viewer lines that name this aircraft's aircraft.cfg.</summary>
+    Private Shared Function LogLines(ac As String) As String()
+        Return Ui.Get(Function() AI_Aircraft_Editor.My.MyProject.Forms.frm_LogViewer.txt_error_log.Lines.Where(Function(l) l.Contains("«" & ac & "\aircraft.cfg»")).ToArray())
+    End Function
+
     Private Shared Sub SetCurrentRow(row As Integer)
         Ui.Run(Sub() Ui.MainForm().DataGridView1.CurrentCell = Ui.MainForm().DataGridView1.Rows(row).Cells(2))
     End Sub
@@ -135,6 +140,7 @@ ui_type=737-800
         Assert.Equal("Test 737 SAS", Key(ac, "fltsim.2", "title"))
         Assert.Equal(1, Backups(ac))
         Assert.Equal({"0:Test 737 KLM", "1:Test 737 DLH", "2:Test 737 SAS"}, Titles())
+        Assert.Single(LogLines(ac), Function(l) l.EndsWith("has been renumbered as sorted"))
     End Sub
 
     ' ---- job 26 ----
@@ -143,6 +149,8 @@ ui_type=737-800
         Dim ac = Load("[General]" & vbLf & "atc_type=BOEING" & vbLf & vbLf & Cfg3.Replace("[General]", "[Unknown]"))
         Ui.Run(Sub() Ui.MainForm().ToolStripGrid_SortSections.PerformClick())
         Assert.Contains("All [fltsim.x] sections have been sorted", Ui.DialogText())
+        Assert.Contains(LogLines(ac), Function(l) l.EndsWith("has been sorted"))
+        Assert.DoesNotContain(LogLines(ac), Function(l) l.Contains("renumbered"))
         Dim headers = CfgLines(ac).Where(Function(l) l.StartsWith("[")).ToArray()
         Assert.Equal({"[fltsim.0]", "[fltsim.1]", "[fltsim.5]", "[General]", "[Effects]", "[airplane_geometry]", "[exits]", "[Radios]", "[Unknown]"}, headers)
         Dim lines = CfgLines(ac).ToList()
