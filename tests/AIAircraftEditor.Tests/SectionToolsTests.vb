@@ -380,6 +380,66 @@ ui_type=737-800
         Ui.SelectFolder(ac, "No")
     End Sub
 
+    ' ---- rules ----
+    <Fact>
+    Public Sub RenumberAsSortedFollowsGridOrderDeleteFollowsFileOrder()
+        Dim cfg = Cfg3.Replace("[fltsim.5]", "[fltsim.9]").Replace("[fltsim.0]", "[fltsim.5]").Replace("[fltsim.9]", "[fltsim.0]")
+        ' File order now: [fltsim.5] KLM, [fltsim.1] DLH, [fltsim.0] SAS; the grid lists them by number.
+        Dim ac = Load(cfg)
+        Assert.Equal({"0:Test 737 SAS", "1:Test 737 DLH", "5:Test 737 KLM"}, Titles())
+        Ui.Run(Sub() Ui.MainForm().ToolStripGrid_RenumberSections.PerformClick())
+        Assert.Equal({"[fltsim.2]", "[fltsim.1]", "[fltsim.0]"}, CfgLines(ac).Where(Function(l) l.StartsWith("[fltsim.")).ToArray())
+        Assert.StartsWith("Test 737 KLM", Key(ac, "fltsim.2", "title"))
+        ' After a delete the rest is numbered in file order: SAS (grid row 0) goes, KLM becomes 0.
+        SetCurrentRow(0)
+        Ui.Run(Sub() Ui.MainForm().ToolStripGrid_DeleteSection.PerformClick(), "Yes")
+        Assert.StartsWith("Test 737 KLM", Key(ac, "fltsim.0", "title"))
+        Assert.Equal("Test 737 DLH", Key(ac, "fltsim.1", "title"))
+    End Sub
+
+    <Fact>
+    Public Sub SortOrdersKeysByTheirSettingsOthersAfterwardsUpperCaseHeadersKeepTheirKeys()
+        Dim ac = NewFolder("sort")
+        Dim cfgFile = Path.Combine(ac, "aircraft.cfg")
+        File.WriteAllText(cfgFile, String.Join(vbCrLf, {"[zeta]", "z=1", "[FLTSIM.1]", "sim=a", "title=b", "[fltsim.0]", "sim=B737", "// note", "foo=bar",
+            "ui_typerole=x", "ui_type=y", "atc_id_color=z", "atc_id=w", "title=t", "", "[alpha]", "[General]", "atc_type=BOEING"}))
+        Ui.Run(Sub() Call New cls_SortIni().SortIni(cfgFile))
+        Assert.Equal({"[fltsim.0]", "title=t", "sim=B737", "ui_typerole=x", "ui_type=y", "atc_id_color=z", "atc_id=w", "// note", "foo=bar", "",
+                      "[FLTSIM.1]", "sim=a", "title=b", "[General]", "atc_type=BOEING", "[alpha]", "[zeta]", "z=1"}, File.ReadAllLines(cfgFile))
+    End Sub
+
+    <Fact>
+    Public Sub RemoveAllCommentsCutsAtSlashesFirstDropsStrayLinesAndBlankRuns()
+        Dim ac = Load(Cfg3.Replace("atc_model=B738", "; a comment line" & vbLf & "atc_model=B738 ; a // b" & vbLf & "stray text" & vbLf & vbLf & vbLf))
+        Ui.Run(Sub() Ui.MainForm().ToolStripMenuTools_RemoveAllComments.PerformClick(), "Yes", "OK")
+        Dim lines = CfgLines(ac).ToList()
+        Dim general = lines.IndexOf("[General]")
+        Assert.Equal({"[General]", "atc_type=BOEING", "atc_model=B738 ; a", "", "[airplane_geometry]"}, lines.Skip(general).Take(5).ToArray())
+        Assert.DoesNotContain(lines, Function(l) l.Contains("stray"))
+    End Sub
+
+    <Fact>
+    Public Sub FormatKeepsHeadersAndCommentLinesAndOneSpaceBehindLongValues()
+        Dim longValue = "description=" & New String("x"c, 60)
+        Dim ac = Load(Cfg3.Replace("atc_airline=KLM", "atc_airline=KLM   //   spaced   " & vbLf & longValue & " // long" & vbLf & "; whole line").Replace("sim=B737" & vbLf & "model=" & vbLf & "texture=DLH", "sim=B737 //" & vbLf & "model=" & vbLf & "texture=DLH"))
+        Dim f = Ui.MainForm()
+        Try
+            Ui.InputText = "50"
+            Ui.Run(Sub() f.ToolStripMenuSettings_AppCommentColumn.PerformClick())
+            Ui.Run(Sub() f.ToolStripMenuTools_FormatComments.PerformClick(), "Yes", "OK")
+            Dim lines = CfgLines(ac)
+            Assert.Contains("atc_airline=KLM".PadRight(50) & "// spaced", lines)
+            Assert.Contains(longValue & " // long", lines)
+            Assert.Contains("; whole line", lines)
+            Assert.Contains("[fltsim.1]", lines)
+            Assert.Equal(3, lines.Count(Function(l) l = "sim=B737"))
+        Finally
+            Ui.InputText = "140"
+            Ui.Run(Sub() f.ToolStripMenuSettings_AppCommentColumn.PerformClick())
+            Ui.InputText = Nothing
+        End Try
+    End Sub
+
     Private Shared ReadOnly Property Settings As AI_Aircraft_Editor.My.MySettings
         Get
             Return AI_Aircraft_Editor.My.MySettings.Default
