@@ -1,0 +1,78 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports System.Reflection.Emit
+Imports Microsoft.Win32
+
+''' <summary>
+''' Jobs 3, 4, 7, 8, 9, 10, 14, 15, 55, 58-62: simulators and their SimObjects folders, the File
+''' menu's system actions, session log, update check, crash report, Help and Settings menus.
+''' </summary>
+Public Class SystemTests
+    Private Const FsxKey As String = "SOFTWARE\WOW6432Node\Microsoft\Microsoft Games\Flight Simulator\10.0"
+    Private Const P3D1Key As String = "SOFTWARE\WOW6432Node\Lockheed Martin\Prepar3D"
+    Private Const P3D2Key As String = "SOFTWARE\WOW6432Node\Lockheed Martin\Prepar3D v2"
+    Private Const P3D4Key As String = "SOFTWARE\Lockheed Martin\Prepar3D v4"
+
+    Private Shared ReadOnly AppData As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+
+    ' A managed exe carrying a PE version resource with the given file version, as a sim's exe.
+    Private Shared Sub MakeExe(file As String, version As String)
+        Dim name As New AssemblyName(Path.GetFileNameWithoutExtension(file))
+        Dim ab = AppDomain.CurrentDomain.DefineDynamicAssembly(name, AssemblyBuilderAccess.Save, Path.GetDirectoryName(file))
+        ab.SetCustomAttribute(New CustomAttributeBuilder(GetType(AssemblyFileVersionAttribute).GetConstructor({GetType(String)}), New Object() {version}))
+        ab.DefineDynamicModule(name.Name, Path.GetFileName(file))
+        ab.DefineVersionInfoResource()
+        ab.Save(Path.GetFileName(file))
+    End Sub
+
+    Private Shared Sub Register(key As String, valueName As String, folder As String)
+        Using k = Registry.LocalMachine.CreateSubKey(key)
+            k.SetValue(valueName, folder.Replace("/", "\"))
+        End Using
+    End Sub
+
+    Private Shared Sub Unregister(ParamArray keys As String())
+        For Each k In keys
+            Registry.LocalMachine.DeleteSubKeyTree(k, False)
+        Next
+    End Sub
+
+    ' A fresh main form, so its Load runs AnalyzeFlightSims again with what the test has set up.
+    Private Shared Function StartNewMainForm() As frm_AIAE
+        Ui.NewMainForm()
+        Ui.Run(Sub() Ui.MainForm().Show())
+        Ui.WaitFor(Function() Not Ui.MainForm().UseWaitCursor AndAlso Not Application.OpenForms.OfType(Of frm_LoadScreen)().Any())
+        Return Ui.MainForm()
+    End Function
+
+    ' ---- Job 8: a registered FSX is found with its version; its SimObjects folder opens in the tree.
+    <Fact>
+    Public Sub RegisteredFsxIsListedAndItsSimObjectsFolderOpensInTheTree()
+        Dim root = NewFolder("FSX")
+        MakeExe(Path.Combine(root, "fsx.exe"), "10.0.61637.0")
+        Directory.CreateDirectory(Path.Combine(root, "SimObjects", "Airplanes"))
+        Directory.CreateDirectory(Path.Combine(root, "SimObjects", "Boats"))
+        Dim cfg = Path.Combine(AppData, "Microsoft", "FSX", "fsx.cfg")
+        Directory.CreateDirectory(Path.GetDirectoryName(cfg))
+        File.WriteAllText(cfg, "[Main]" & vbCrLf & "SimObjectPaths.0=SimObjects\Airplanes" & vbCrLf &
+                          "SimObjectPaths.1=SimObjects\Boats" & vbCrLf & "SimObjectPaths.2=""SimObjects\Missing""" & vbCrLf)
+        Register(FsxKey, "SetupPath", root)
+        Try
+            Dim f = StartNewMainForm()
+            Assert.Equal("FSX (10.0.61637.0-Acc)", Ui.Get(Function() f.ToolStripStatusAIAE_FSX.Text))
+            Assert.Equal(Color.Green, Ui.Get(Function() f.ToolStripStatusAIAE_FSX.BackColor))
+            Assert.Contains("FSX", Ui.Get(Function() f.ComboFlightSim.Items.Cast(Of String)().ToList()))
+
+            Ui.Run(Sub() f.ComboFlightSim.SelectedItem = "FSX")
+            ' Boats is excluded, Missing does not exist.
+            Assert.Equal({"SimObjects\Airplanes"}, Ui.Get(Function() f.ComboSimFolders.Items.Cast(Of String)().ToArray()))
+            Ui.Run(Sub() f.ComboSimFolders.SelectedIndex = -1)
+            Ui.Run(Sub() f.ComboSimFolders.SelectedIndex = 0)
+            Assert.Equal(Path.Combine(root, "SimObjects", "Airplanes"), Ui.Get(Function() f.ExpTree1.SelectedItem.Path))
+            Assert.Equal("", Ui.DialogText())
+        Finally
+            Unregister(FsxKey)
+            File.Delete(cfg)
+        End Try
+    End Sub
+End Class
