@@ -213,20 +213,19 @@ Partial Public Class frm_AIAE
 
                     If V <> "-1" Then
                         ToolStripStatusAIAE_P3Dv1.Text = ToolStripStatusAIAE_P3Dv1.Text & " (" & V & ")"
+                        ToolStripStatusAIAE_P3Dv1.ToolTipText = "P3Dv1 found in the folder specified in the registry:" & _
+                                                vbNewLine & P3Dv1Path
+                        ToolStripStatusAIAE_P3Dv1.Width = 125
+                        ComboFlightSim.Items.Add("P3Dv1")
+
+                        ToolStripStatusAIAE_P3Dv1.BackColor = Color.Green
+                        ToolStripStatusAIAE_P3Dv1.ForeColor = Color.White
                     Else
                         ToolStripStatusAIAE_P3Dv1.BackColor = Color.Red
                         ToolStripStatusAIAE_P3Dv1.ToolTipText =
                             "No version information can be extacted from the P3Dv1 executable (prepar3d.exe):" & vbNewLine &
                             P3Dv1Path
                     End If
-
-                    ToolStripStatusAIAE_P3Dv1.ToolTipText = "P3Dv1 found in the folder specified in the registry:" & _
-                                            vbNewLine & P3Dv1Path
-                    ToolStripStatusAIAE_P3Dv1.Width = 125
-                    ComboFlightSim.Items.Add("P3Dv1")
-
-                    ToolStripStatusAIAE_P3Dv1.BackColor = Color.Green
-                    ToolStripStatusAIAE_P3Dv1.ForeColor = Color.White
                 Else
                     ToolStripStatusAIAE_P3Dv1.BackColor = Color.Red
                     ToolStripStatusAIAE_P3Dv1.ToolTipText =
@@ -246,6 +245,7 @@ Partial Public Class frm_AIAE
             If P3Dv2Path.Length > 1 Then
                 If P3Dv2Path.Substring(P3Dv2Path.Length - 1) <> "\" Then P3Dv2Path = P3Dv2Path & "\"
 
+                V = Nothing
                 If File.Exists(P3Dv2Path & "prepar3d.exe") Then
                     MCX_FSUtilSettings.P3Dv2Path = P3Dv2Path
                     MCX_TextureSettings.TextureSearchPath = MCX_TextureSettings.TextureSearchPath & P3Dv2Path & _
@@ -272,12 +272,12 @@ Partial Public Class frm_AIAE
                         P3Dv2Path
                 End If
 
-                ' The branch is chosen from V, which is shared by every simulator block and not
-                ' reset between them. A version beginning "2.5" (for example "2.5.12942.0") is
+                ' The branch is chosen from V, which is reset above, so only a version read from
+                ' this prepar3d.exe lists the sim. A version beginning "2.5" (for example "2.5.12942.0") is
                 ' listed as "P3Dv25" and read with key "P325"; anything else becomes "P3Dv2" with
                 ' key "P32". The length check keeps Substring from throwing on strings shorter
                 ' than three characters.
-                If V IsNot Nothing Then
+                If V IsNot Nothing AndAlso V <> "-1" Then
                     If V.Length >= 3 AndAlso V.Substring(0, 3) = "2.5" Then
                         ToolStripStatusAIAE_P3Dv2.ToolTipText = "P3Dv2.5 found in the folder specified in the registry:" &
                                                 vbNewLine & P3Dv2Path

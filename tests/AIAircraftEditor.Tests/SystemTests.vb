@@ -75,4 +75,46 @@ Public Class SystemTests
             File.Delete(cfg)
         End Try
     End Sub
+
+    ' ---- Sim detection rules: registry path + exe + its version; P3D v4 add-on.xml components.
+    <Fact>
+    Public Sub SimsAreListedOnlyWithTheirExeAndVersionAndP3DAddOnXmlAddsFolders()
+        Dim f = StartNewMainForm()
+        Assert.False(Ui.Get(Function() f.ComboFlightSim.Enabled), "nothing registered: combos disabled")
+        Assert.False(Ui.Get(Function() f.ComboSimFolders.Enabled))
+        Assert.NotEqual(Color.Green, Ui.Get(Function() f.ToolStripStatusAIAE_FSX.BackColor))
+
+        Dim noExe = NewFolder("FSX")
+        Dim p3d1 = NewFolder("P3D")
+        File.WriteAllText(Path.Combine(p3d1, "prepar3d.exe"), "no version resource")
+        Dim p3d2 = NewFolder("P3Dv2")
+        Dim p3d4 = NewFolder("P3Dv4")
+        MakeExe(Path.Combine(p3d4, "prepar3d.exe"), "4.5.14.34698")
+        Dim fleet = NewFolder("Fleet")
+        Dim xml = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Prepar3D v4 Add-ons", "Test Fleet", "add-on.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(xml))
+        File.WriteAllText(xml, "<?xml version=""1.0""?><SimBase.Document Type=""AddOnXml"" version=""4,0"" id=""add-on""><AddOn.Name>Test Fleet</AddOn.Name>" &
+                          "<AddOn.Component><Category>Scenery</Category><Path>" & fleet & "</Path></AddOn.Component>" &
+                          "<AddOn.Component><Path>" & fleet & "</Path></AddOn.Component>" &
+                          "<AddOn.Component><Category>SimObjects</Category><Path>" & fleet & "</Path></AddOn.Component></SimBase.Document>")
+        Register(FsxKey, "SetupPath", noExe)
+        Register(P3D1Key, "SetupPath", p3d1)
+        Register(P3D2Key, "SetupPath", p3d2)
+        Register(P3D4Key, "SetupPath", p3d4)
+        Try
+            f = StartNewMainForm()
+            Assert.Equal(Color.Red, Ui.Get(Function() f.ToolStripStatusAIAE_FSX.BackColor))
+            Assert.Equal(Color.Red, Ui.Get(Function() f.ToolStripStatusAIAE_P3Dv1.BackColor))
+            Assert.Equal(Color.Red, Ui.Get(Function() f.ToolStripStatusAIAE_P3Dv2.BackColor))
+            Assert.Equal("P3Dv4 (4.5.14.34698)", Ui.Get(Function() f.ToolStripStatusAIAE_P3Dv4.Text))
+            Assert.Equal({"P3Dv4"}, Ui.Get(Function() f.ComboFlightSim.Items.Cast(Of String)().ToArray()))
+
+            Ui.Run(Sub() f.ComboFlightSim.SelectedItem = "P3Dv4")
+            Assert.Equal({"Test Fleet - " & fleet}, Ui.Get(Function() f.ComboSimFolders.Items.Cast(Of String)().ToArray()))
+            Assert.Equal(fleet, Ui.Get(Function() f.ExpTree1.SelectedItem.Path))
+        Finally
+            Unregister(FsxKey, P3D1Key, P3D2Key, P3D4Key)
+            File.Delete(xml)
+        End Try
+    End Sub
 End Class
