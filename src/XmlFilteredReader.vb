@@ -11,7 +11,7 @@ Public Class XmlFilteredReader
                 Dim listOnlyWithPath = (
                         From row In result.AddOnComponent
                         Where
-                            row.Category <> Nothing And (row.Category.ToLower = "simobjects" Or
+                            row.Category <> Nothing AndAlso (row.Category.ToLower = "simobjects" Or
                             row.Category.ToLower = "texture" Or
                             row.Category.ToLower = "effects") And
                             row.Path <> Nothing

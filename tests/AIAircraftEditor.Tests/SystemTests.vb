@@ -117,4 +117,38 @@ Public Class SystemTests
             File.Delete(xml)
         End Try
     End Sub
+
+    ' ---- Job 9: "Refresh" reads add-ons.cfg's discovery paths and rewrites AIAE-SimObjects.json.
+    <Fact>
+    Public Sub RefreshRereadsAddOnPathsAndRewritesTheSimObjectsJson()
+        Dim disc = NewFolder("Addons")
+        Dim pkg = Path.Combine(disc, "Pkg")
+        Directory.CreateDirectory(Path.Combine(pkg, "SimObjects", "Airplanes"))
+        Directory.CreateDirectory(Path.Combine(pkg, "Effects"))
+        ' A component without Category must not make the whole file be ignored.
+        File.WriteAllText(Path.Combine(pkg, "add-on.xml"), "<?xml version=""1.0""?><SimBase.Document Type=""AddOnXml"" version=""4,0"" id=""add-on""><AddOn.Name>Pkg</AddOn.Name>" &
+                          "<AddOn.Component><Name>no category</Name><Path>Effects</Path></AddOn.Component>" &
+                          "<AddOn.Component><Category>SimObjects</Category><Path>SimObjects\Airplanes</Path></AddOn.Component>" &
+                          "<AddOn.Component><Category>effects</Category><Path>Effects</Path></AddOn.Component></SimBase.Document>")
+        Dim cfg = Path.Combine(AppData, "Lockheed Martin", "Prepar3D v4", "add-ons.cfg")
+        Directory.CreateDirectory(Path.GetDirectoryName(cfg))
+        File.WriteAllText(cfg, "[DiscoveryPath.0]" & vbCrLf & "Path=" & disc & vbCrLf & "Title=Addons" & vbCrLf)
+        Dim json = Path.Combine(Ui.Get(Function() Application.StartupPath), "AIAE-SimObjects.json")
+        Dim f = Ui.MainForm()
+        Try
+            Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "Yes", "OK")
+            Assert.Contains("The SimObjects paths have been re-analyzed", Ui.DialogText())
+            Dim written = Newtonsoft.Json.Linq.JObject.Parse(File.ReadAllText(json))
+            Dim v4 = written("SimObjects4").Select(Function(t) t("Category").ToString() & "=" & t("Path").ToString().Replace("\", "/")).ToArray()
+            Assert.Equal({"SimObjects=" & Path.Combine(pkg, "SimObjects", "Airplanes"), "effects=" & Path.Combine(pkg, "Effects", "texture")}, v4)
+            Assert.Empty(written("SimObjects5"))
+
+            Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "No")
+            Assert.DoesNotContain("re-analyzed", Ui.DialogText())
+        Finally
+            File.Delete(cfg)
+            Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "Yes", "OK")
+        End Try
+        Assert.Empty(Newtonsoft.Json.Linq.JObject.Parse(File.ReadAllText(json))("SimObjects4"))
+    End Sub
 End Class
