@@ -333,24 +333,24 @@ Partial Public Class frm_AIAE
 
 				Select Case ThisVersion
 					Case 3
-						MyIndex = SimFolders_P33.Count()
-						' This grows each pair of arrays by one and keeps them index-aligned. The
-						' arrays must already be allocated, since Count() is called on them.
+						MyIndex = If(SimFolders_P33 Is Nothing, 0, SimFolders_P33.Count())
+						' This grows each pair of arrays by one and keeps them index-aligned. An
+						' array that is Nothing (sim not installed) starts at index 0.
 						ReDim Preserve SimFolders_P33(MyIndex), SimFolders_P33_Path(MyIndex)
 						SimFolders_P33(MyIndex) = ThisTitle		 ' SimFolders(X) does not have the version encoded
 						SimFolders_P33_Path(MyIndex) = ThisTitle & "¦" & ThisPath
 					Case 4
-						MyIndex = SimFolders_P34.Count()
+						MyIndex = If(SimFolders_P34 Is Nothing, 0, SimFolders_P34.Count())
 						ReDim Preserve SimFolders_P34(MyIndex), SimFolders_P34_Path(MyIndex)
 						SimFolders_P34(MyIndex) = ThisTitle		 ' SimFolders(X) does not have the version encoded
 						SimFolders_P34_Path(MyIndex) = ThisTitle & "¦" & ThisPath
 					Case 5
-						MyIndex = SimFolders_P35.Count()
+						MyIndex = If(SimFolders_P35 Is Nothing, 0, SimFolders_P35.Count())
 						ReDim Preserve SimFolders_P35(MyIndex), SimFolders_P35_Path(MyIndex)
 						SimFolders_P35(MyIndex) = ThisTitle		 ' SimFolders(X) does not have the version encoded
 						SimFolders_P35_Path(MyIndex) = ThisTitle & "¦" & ThisPath
 					Case 6
-						MyIndex = SimFolders_P36.Count()
+						MyIndex = If(SimFolders_P36 Is Nothing, 0, SimFolders_P36.Count())
 						ReDim Preserve SimFolders_P36(MyIndex), SimFolders_P36_Path(MyIndex)
 						SimFolders_P36(MyIndex) = ThisTitle		 ' SimFolders(X) does not have the version encoded
 						SimFolders_P36_Path(MyIndex) = ThisTitle & "¦" & ThisPath
