@@ -151,4 +151,80 @@ Public Class SystemTests
         End Try
         Assert.Empty(Newtonsoft.Json.Linq.JObject.Parse(File.ReadAllText(json))("SimObjects4"))
     End Sub
+
+    ' ---- Jobs 7, 10, 14: network drive dialogs (cancelled), folder in Explorer, cfg in the default program.
+    <Fact>
+    Public Sub FileMenuOpensFolderInExplorerAndCfgInDefaultProgram()
+        Dim ac = MakeAircraft()
+        Ui.SelectFolder(ac, "No")
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() f.ToolStripMenuFile_ConnectNetworkDrive.PerformClick())
+        Ui.Run(Sub() f.ToolStripMenuFile_DisconnetNetworkDrive.PerformClick())
+        Assert.Equal(My.Computer.FileSystem.Drives.Count, Ui.Get(Function() f.cmb_DriveList.Items.Count))
+        Assert.False(Ui.Get(Function() FormIsLoading))
+
+        ' Open Aircraft.CFG: Mono 6.8 does not hand a non-executable file to xdg-open (see report).
+        Ui.Run(Sub() f.ToolStripMenuFile_OpenCFGFile.PerformClick())
+
+        ' Mono finds explorer.exe in the current folder (or PATH): the stand-in sits beside the program.
+        Dim programDir = Path.GetDirectoryName(GetType(frm_AIAE).Assembly.Location)
+        Dim cwd = Environment.CurrentDirectory
+        Environment.CurrentDirectory = programDir
+        Try
+            Ui.Run(Sub() f.ToolStripMenuFile_OpenFolderExplorer.PerformClick())
+        Finally
+            Environment.CurrentDirectory = cwd
+        End Try
+        Dim explorer As Process = Nothing
+        Ui.WaitFor(Function()
+                       explorer = Process.GetProcesses().FirstOrDefault(Function(p) CommandLine(p).Contains("explorer.exe" & vbNullChar & ac))
+                       Return explorer IsNot Nothing
+                   End Function)
+        Assert.NotNull(explorer)
+        explorer.Kill()
+    End Sub
+
+    Private Shared Function CommandLine(p As Process) As String
+        Try
+            Return File.ReadAllText("/proc/" & p.Id & "/cmdline")
+        Catch
+            Return ""
+        End Try
+    End Function
+
+    ' ---- Job 15: "Log-Files..." lists the logs and deletes the selected one (Open: see the report, xdg-open).
+    <Fact>
+    Public Sub LogFilesListsAndDeletesTheLogs()
+        Dim logDir = Path.Combine(AppData, "AI-Aircraft Editor")
+        Directory.CreateDirectory(logDir)
+        For Each old In Directory.GetFiles(logDir)
+            File.Delete(old)
+        Next
+        File.WriteAllText(Path.Combine(logDir, "AI-Aircraft-Editor.log"), "session 2" & vbLf)
+        File.WriteAllText(Path.Combine(logDir, "AI-Aircraft-Editor_2020-01-01_00-00-00.log"), "session 1" & vbLf)
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() If Not f.Visible Then f.Show())
+        Ui.Run(Sub()
+                   AddHandler Application.Idle, AddressOf NoteLogList
+                   f.ToolStripMenuFile_ViewLogs.PerformClick()
+                   RemoveHandler Application.Idle, AddressOf NoteLogList
+               End Sub, "Delete")
+        Assert.Equal({"AI-Aircraft-Editor.log   (0.0 KB)", "AI-Aircraft-Editor_2020-01-01_00-00-00.log   (0.0 KB)"}, LogList)
+        Assert.Contains("Do you want to delete this log file?", ConfirmText)
+        Assert.Equal({"AI-Aircraft-Editor_2020-01-01_00-00-00.log"}, Directory.GetFiles(logDir).Select(Function(x) Path.GetFileName(x)).ToArray())
+    End Sub
+
+    Private Shared LogList As String(), ConfirmText As String
+    ' Notes the dialog's list, and answers its delete question with Yes (the harness's timer is
+    ' busy in the click that opened it).
+    Private Shared Sub NoteLogList(sender As Object, e As EventArgs)
+        Dim dlg = Application.OpenForms.OfType(Of frm_LogFiles)().FirstOrDefault()
+        If dlg IsNot Nothing AndAlso LogList Is Nothing Then LogList = dlg.ListBox1.Items.Cast(Of String)().ToArray()
+        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not TypeOf x Is frm_LogFiles).ToList()
+            Dim yes = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+            If yes Is Nothing Then Continue For
+            ConfirmText = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(box))
+            yes.PerformClick()
+        Next
+    End Sub
 End Class
