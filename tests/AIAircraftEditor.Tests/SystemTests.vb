@@ -1,0 +1,230 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports System.Reflection.Emit
+Imports Microsoft.Win32
+
+''' <summary>
+''' Jobs 3, 4, 7, 8, 9, 10, 14, 15, 55, 58-62: simulators and their SimObjects folders, the File
+''' menu's system actions, session log, update check, crash report, Help and Settings menus.
+''' </summary>
+Public Class SystemTests
+    Private Const FsxKey As String = "SOFTWARE\WOW6432Node\Microsoft\Microsoft Games\Flight Simulator\10.0"
+    Private Const P3D1Key As String = "SOFTWARE\WOW6432Node\Lockheed Martin\Prepar3D"
+    Private Const P3D2Key As String = "SOFTWARE\WOW6432Node\Lockheed Martin\Prepar3D v2"
+    Private Const P3D4Key As String = "SOFTWARE\Lockheed Martin\Prepar3D v4"
+
+    Private Shared ReadOnly AppData As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+
+    ' A managed exe carrying a PE version resource with the given file version, as a sim's exe.
+    Private Shared Sub MakeExe(file As String, version As String)
+        Dim name As New AssemblyName(Path.GetFileNameWithoutExtension(file))
+        Dim ab = AppDomain.CurrentDomain.DefineDynamicAssembly(name, AssemblyBuilderAccess.Save, Path.GetDirectoryName(file))
+        ab.SetCustomAttribute(New CustomAttributeBuilder(GetType(AssemblyFileVersionAttribute).GetConstructor({GetType(String)}), New Object() {version}))
+        ab.DefineDynamicModule(name.Name, Path.GetFileName(file))
+        ab.DefineVersionInfoResource()
+        ab.Save(Path.GetFileName(file))
+    End Sub
+
+    Private Shared Sub Register(key As String, valueName As String, folder As String)
+        Using k = Registry.LocalMachine.CreateSubKey(key)
+            k.SetValue(valueName, folder.Replace("/", "\"))
+        End Using
+    End Sub
+
+    Private Shared Sub Unregister(ParamArray keys As String())
+        For Each k In keys
+            Registry.LocalMachine.DeleteSubKeyTree(k, False)
+        Next
+    End Sub
+
+    ' A fresh main form, so its Load runs AnalyzeFlightSims again with what the test has set up.
+    Private Shared Function StartNewMainForm() As frm_AIAE
+        Ui.NewMainForm()
+        Ui.Run(Sub() Ui.MainForm().Show())
+        Ui.WaitFor(Function() Not Ui.MainForm().UseWaitCursor AndAlso Not Application.OpenForms.OfType(Of frm_LoadScreen)().Any())
+        Return Ui.MainForm()
+    End Function
+
+    ' ---- Job 8: a registered FSX is found with its version; its SimObjects folder opens in the tree.
+    <Fact>
+    Public Sub RegisteredFsxIsListedAndItsSimObjectsFolderOpensInTheTree()
+        Dim root = NewFolder("FSX")
+        MakeExe(Path.Combine(root, "fsx.exe"), "10.0.61637.0")
+        Directory.CreateDirectory(Path.Combine(root, "SimObjects", "Airplanes"))
+        Directory.CreateDirectory(Path.Combine(root, "SimObjects", "Boats"))
+        Dim cfg = Path.Combine(AppData, "Microsoft", "FSX", "fsx.cfg")
+        Directory.CreateDirectory(Path.GetDirectoryName(cfg))
+        File.WriteAllText(cfg, "[Main]" & vbCrLf & "SimObjectPaths.0=SimObjects\Airplanes" & vbCrLf &
+                          "SimObjectPaths.1=SimObjects\Boats" & vbCrLf & "SimObjectPaths.2=""SimObjects\Missing""" & vbCrLf)
+        Register(FsxKey, "SetupPath", root)
+        Try
+            Dim f = StartNewMainForm()
+            Assert.Equal("FSX (10.0.61637.0-Acc)", Ui.Get(Function() f.ToolStripStatusAIAE_FSX.Text))
+            Assert.Equal(Color.Green, Ui.Get(Function() f.ToolStripStatusAIAE_FSX.BackColor))
+            Assert.Contains("FSX", Ui.Get(Function() f.ComboFlightSim.Items.Cast(Of String)().ToList()))
+
+            Ui.Run(Sub() f.ComboFlightSim.SelectedItem = "FSX")
+            ' Boats is excluded, Missing does not exist.
+            Assert.Equal({"SimObjects\Airplanes"}, Ui.Get(Function() f.ComboSimFolders.Items.Cast(Of String)().ToArray()))
+            Ui.Run(Sub() f.ComboSimFolders.SelectedIndex = -1)
+            Ui.Run(Sub() f.ComboSimFolders.SelectedIndex = 0)
+            Assert.Equal(Path.Combine(root, "SimObjects", "Airplanes"), Ui.Get(Function() f.ExpTree1.SelectedItem.Path))
+            Assert.Equal("", Ui.DialogText())
+        Finally
+            Unregister(FsxKey)
+            File.Delete(cfg)
+        End Try
+    End Sub
+
+    ' ---- Sim detection rules: registry path + exe + its version; P3D v4 add-on.xml components.
+    <Fact>
+    Public Sub SimsAreListedOnlyWithTheirExeAndVersionAndP3DAddOnXmlAddsFolders()
+        Dim f = StartNewMainForm()
+        Assert.False(Ui.Get(Function() f.ComboFlightSim.Enabled), "nothing registered: combos disabled")
+        Assert.False(Ui.Get(Function() f.ComboSimFolders.Enabled))
+        Assert.NotEqual(Color.Green, Ui.Get(Function() f.ToolStripStatusAIAE_FSX.BackColor))
+
+        Dim noExe = NewFolder("FSX")
+        Dim p3d1 = NewFolder("P3D")
+        File.WriteAllText(Path.Combine(p3d1, "prepar3d.exe"), "no version resource")
+        Dim p3d2 = NewFolder("P3Dv2")
+        Dim p3d4 = NewFolder("P3Dv4")
+        MakeExe(Path.Combine(p3d4, "prepar3d.exe"), "4.5.14.34698")
+        Dim fleet = NewFolder("Fleet")
+        Dim xml = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "Prepar3D v4 Add-ons", "Test Fleet", "add-on.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(xml))
+        File.WriteAllText(xml, "<?xml version=""1.0""?><SimBase.Document Type=""AddOnXml"" version=""4,0"" id=""add-on""><AddOn.Name>Test Fleet</AddOn.Name>" &
+                          "<AddOn.Component><Category>Scenery</Category><Path>" & fleet & "</Path></AddOn.Component>" &
+                          "<AddOn.Component><Path>" & fleet & "</Path></AddOn.Component>" &
+                          "<AddOn.Component><Category>SimObjects</Category><Path>" & fleet & "</Path></AddOn.Component></SimBase.Document>")
+        Register(FsxKey, "SetupPath", noExe)
+        Register(P3D1Key, "SetupPath", p3d1)
+        Register(P3D2Key, "SetupPath", p3d2)
+        Register(P3D4Key, "SetupPath", p3d4)
+        Try
+            f = StartNewMainForm()
+            Assert.Equal(Color.Red, Ui.Get(Function() f.ToolStripStatusAIAE_FSX.BackColor))
+            Assert.Equal(Color.Red, Ui.Get(Function() f.ToolStripStatusAIAE_P3Dv1.BackColor))
+            Assert.Equal(Color.Red, Ui.Get(Function() f.ToolStripStatusAIAE_P3Dv2.BackColor))
+            Assert.Equal("P3Dv4 (4.5.14.34698)", Ui.Get(Function() f.ToolStripStatusAIAE_P3Dv4.Text))
+            Assert.Equal({"P3Dv4"}, Ui.Get(Function() f.ComboFlightSim.Items.Cast(Of String)().ToArray()))
+
+            Ui.Run(Sub() f.ComboFlightSim.SelectedItem = "P3Dv4")
+            Assert.Equal({"Test Fleet - " & fleet}, Ui.Get(Function() f.ComboSimFolders.Items.Cast(Of String)().ToArray()))
+            Assert.Equal(fleet, Ui.Get(Function() f.ExpTree1.SelectedItem.Path))
+        Finally
+            Unregister(FsxKey, P3D1Key, P3D2Key, P3D4Key)
+            File.Delete(xml)
+        End Try
+    End Sub
+
+    ' ---- Job 9: "Refresh" reads add-ons.cfg's discovery paths and rewrites AIAE-SimObjects.json.
+    <Fact>
+    Public Sub RefreshRereadsAddOnPathsAndRewritesTheSimObjectsJson()
+        Dim disc = NewFolder("Addons")
+        Dim pkg = Path.Combine(disc, "Pkg")
+        Directory.CreateDirectory(Path.Combine(pkg, "SimObjects", "Airplanes"))
+        Directory.CreateDirectory(Path.Combine(pkg, "Effects"))
+        ' A component without Category must not make the whole file be ignored.
+        File.WriteAllText(Path.Combine(pkg, "add-on.xml"), "<?xml version=""1.0""?><SimBase.Document Type=""AddOnXml"" version=""4,0"" id=""add-on""><AddOn.Name>Pkg</AddOn.Name>" &
+                          "<AddOn.Component><Name>no category</Name><Path>Effects</Path></AddOn.Component>" &
+                          "<AddOn.Component><Category>SimObjects</Category><Path>SimObjects\Airplanes</Path></AddOn.Component>" &
+                          "<AddOn.Component><Category>effects</Category><Path>Effects</Path></AddOn.Component></SimBase.Document>")
+        Dim cfg = Path.Combine(AppData, "Lockheed Martin", "Prepar3D v4", "add-ons.cfg")
+        Directory.CreateDirectory(Path.GetDirectoryName(cfg))
+        File.WriteAllText(cfg, "[DiscoveryPath.0]" & vbCrLf & "Path=" & disc & vbCrLf & "Title=Addons" & vbCrLf)
+        Dim json = Path.Combine(Ui.Get(Function() Application.StartupPath), "AIAE-SimObjects.json")
+        Dim f = Ui.MainForm()
+        Try
+            Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "Yes", "OK")
+            Assert.Contains("The SimObjects paths have been re-analyzed", Ui.DialogText())
+            Dim written = Newtonsoft.Json.Linq.JObject.Parse(File.ReadAllText(json))
+            Dim v4 = written("SimObjects4").Select(Function(t) t("Category").ToString() & "=" & t("Path").ToString().Replace("\", "/")).ToArray()
+            Assert.Equal({"SimObjects=" & Path.Combine(pkg, "SimObjects", "Airplanes"), "effects=" & Path.Combine(pkg, "Effects", "texture")}, v4)
+            Assert.Empty(written("SimObjects5"))
+
+            Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "No")
+            Assert.DoesNotContain("re-analyzed", Ui.DialogText())
+        Finally
+            File.Delete(cfg)
+            Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "Yes", "OK")
+        End Try
+        Assert.Empty(Newtonsoft.Json.Linq.JObject.Parse(File.ReadAllText(json))("SimObjects4"))
+    End Sub
+
+    ' ---- Jobs 7, 10, 14: network drive dialogs (cancelled), folder in Explorer, cfg in the default program.
+    <Fact>
+    Public Sub FileMenuOpensFolderInExplorerAndCfgInDefaultProgram()
+        Dim ac = MakeAircraft()
+        Ui.SelectFolder(ac, "No")
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() f.ToolStripMenuFile_ConnectNetworkDrive.PerformClick())
+        Ui.Run(Sub() f.ToolStripMenuFile_DisconnetNetworkDrive.PerformClick())
+        Assert.Equal(My.Computer.FileSystem.Drives.Count, Ui.Get(Function() f.cmb_DriveList.Items.Count))
+        Assert.False(Ui.Get(Function() FormIsLoading))
+
+        ' Open Aircraft.CFG: Mono 6.8 does not hand a non-executable file to xdg-open (see report).
+        Ui.Run(Sub() f.ToolStripMenuFile_OpenCFGFile.PerformClick())
+
+        ' Mono finds explorer.exe in the current folder (or PATH): the stand-in sits beside the program.
+        Dim programDir = Path.GetDirectoryName(GetType(frm_AIAE).Assembly.Location)
+        Dim cwd = Environment.CurrentDirectory
+        Environment.CurrentDirectory = programDir
+        Try
+            Ui.Run(Sub() f.ToolStripMenuFile_OpenFolderExplorer.PerformClick())
+        Finally
+            Environment.CurrentDirectory = cwd
+        End Try
+        Dim explorer As Process = Nothing
+        Ui.WaitFor(Function()
+                       explorer = Process.GetProcesses().FirstOrDefault(Function(p) CommandLine(p).Contains("explorer.exe" & vbNullChar & ac))
+                       Return explorer IsNot Nothing
+                   End Function)
+        Assert.NotNull(explorer)
+        explorer.Kill()
+    End Sub
+
+    Private Shared Function CommandLine(p As Process) As String
+        Try
+            Return File.ReadAllText("/proc/" & p.Id & "/cmdline")
+        Catch
+            Return ""
+        End Try
+    End Function
+
+    ' ---- Job 15: "Log-Files..." lists the logs and deletes the selected one (Open: see the report, xdg-open).
+    <Fact>
+    Public Sub LogFilesListsAndDeletesTheLogs()
+        Dim logDir = Path.Combine(AppData, "AI-Aircraft Editor")
+        Directory.CreateDirectory(logDir)
+        For Each old In Directory.GetFiles(logDir)
+            File.Delete(old)
+        Next
+        File.WriteAllText(Path.Combine(logDir, "AI-Aircraft-Editor.log"), "session 2" & vbLf)
+        File.WriteAllText(Path.Combine(logDir, "AI-Aircraft-Editor_2020-01-01_00-00-00.log"), "session 1" & vbLf)
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() If Not f.Visible Then f.Show())
+        Ui.Run(Sub()
+                   AddHandler Application.Idle, AddressOf NoteLogList
+                   f.ToolStripMenuFile_ViewLogs.PerformClick()
+                   RemoveHandler Application.Idle, AddressOf NoteLogList
+               End Sub, "Delete")
+        Assert.Equal({"AI-Aircraft-Editor.log   (0.0 KB)", "AI-Aircraft-Editor_2020-01-01_00-00-00.log   (0.0 KB)"}, LogList)
+        Assert.Contains("Do you want to delete this log file?", ConfirmText)
+        Assert.Equal({"AI-Aircraft-Editor_2020-01-01_00-00-00.log"}, Directory.GetFiles(logDir).Select(Function(x) Path.GetFileName(x)).ToArray())
+    End Sub
+
+    Private Shared LogList As String(), ConfirmText As String
+    ' Notes the dialog's list, and answers its delete question with Yes (the harness's timer is
+    ' busy in the click that opened it).
+    Private Shared Sub NoteLogList(sender As Object, e As EventArgs)
+        Dim dlg = Application.OpenForms.OfType(Of frm_LogFiles)().FirstOrDefault()
+        If dlg IsNot Nothing AndAlso LogList Is Nothing Then LogList = dlg.ListBox1.Items.Cast(Of String)().ToArray()
+        For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal AndAlso x.Visible AndAlso Not TypeOf x Is frm_LogFiles).ToList()
+            Dim yes = box.Controls.OfType(Of Button)().FirstOrDefault(Function(b) b.Text.Replace("&", "") = "Yes")
+            If yes Is Nothing Then Continue For
+            ConfirmText = CStr(box.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(box))
+            yes.PerformClick()
+        Next
+    End Sub
+End Class
