@@ -108,9 +108,15 @@ Public Module Ui
         Return String.Join(vbLf, Dialogs)
     End Function
 
+    Private ReadOnly Pending As New HashSet(Of Form)
+
+    ''' <summary>
+    ''' The click is posted, so this tick returns first and a dialog that the click opens is
+    ''' answered by a later tick.
+    ''' </summary>
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not f.Modal OrElse Not f.Visible Then Continue For
+            If Not f.Modal OrElse Not f.Visible OrElse Not Pending.Add(f) Then Continue For
             Dim message = TryCast(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), String)
             Dim buttons = AllControls(f).OfType(Of Button)().Where(Function(b) b.Visible).ToList()
             Dim boxes = AllControls(f).OfType(Of TextBox)().ToList()
@@ -122,11 +128,14 @@ Public Module Ui
             If boxes.Count = 1 AndAlso InputText IsNot Nothing AndAlso message Is Nothing Then boxes(0).Text = InputText
             Dim button = buttons.FirstOrDefault(Function(b) wanted IsNot Nothing AndAlso b.Text.Replace("&", "").Equals(wanted, StringComparison.OrdinalIgnoreCase))
             If button Is Nothing Then button = buttons.FirstOrDefault(Function(b) {"OK", "Yes", "Close"}.Contains(b.Text.Replace("&", "")))
-            If button IsNot Nothing Then
-                button.PerformClick()
-            Else
-                f.DialogResult = DialogResult.Cancel
-            End If
+            f.BeginInvoke(Sub()
+                              Pending.Remove(f)
+                              If button IsNot Nothing Then
+                                  button.PerformClick()
+                              Else
+                                  f.DialogResult = DialogResult.Cancel
+                              End If
+                          End Sub)
         Next
     End Sub
 
