@@ -78,7 +78,7 @@ Partial Public Class frm_AIAE
 		TableLayoutPanel4.Enabled = (ThisConfigFile <> "sim.cfg")
 
 		' Selected node is the drive key and has no folders - ignore it (return). 
-		If ExpTree1.SelectedItem.Path.Substring(0, 2) = "::" Then
+		If Strings.Left(ExpTree1.SelectedItem.Path, 2) = "::" Then
 			Exit Sub
 		End If
 

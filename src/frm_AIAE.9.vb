@@ -1256,6 +1256,7 @@ Restart:
                                     ThisFltsim(I).description_comment = Comment
                             End Select
                         Next
+                        If Not fltsimLoaded Then ThisFltsim(I).atc_heavy = "0"
                         I += 1
                         ReDim Preserve ThisFltsim(I)
                     End If
@@ -1267,10 +1268,6 @@ Restart:
                 ' [fltsim.x] section.
                 Continue For
             End Try
-            If Not fltsimLoaded Then
-                ThisFltsim(I).atc_heavy = "0"
-                fltsimLoaded = False
-            End If
         Next
 
         ClearEffectList()
