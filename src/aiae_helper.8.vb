@@ -42,7 +42,7 @@ Partial Module aiae_helper
     Public IsMSFSAircraft As Boolean
     Public ThisCurrentMDLPath As String
     Public ThisCurrentTexturePath As String
-    Public FirstLoadedModel As Boolean
+    Public FirstLoadedModel As Boolean = True
     Public LastAircraftPath As String
     Public ThisACError As Boolean
     Public AlreadyLoaded As Boolean

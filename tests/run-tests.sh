@@ -9,4 +9,7 @@ box="$(mktemp -d)"
 mkdir -p "$box/home/Desktop" "$box/config" "$box/data" "$box/tmp" "$box/registry"
 export HOME="$box/home" XDG_CONFIG_HOME="$box/config" XDG_DATA_HOME="$box/data" TMPDIR="$box/tmp" \
        MONO_REGISTRY_PATH="$box/registry" MONO_IOMAP=all
-xvfb-run -a mono "$runner" tests/AIAircraftEditor.Tests/bin/Release/net48/AIAircraftEditor.Tests.exe -noshadow -parallel none "$@"
+# The runner is run from a copy beside the program, so Application.StartupPath is the program's folder (as in a real start).
+bin=tests/AIAircraftEditor.Tests/bin/Release/net48
+cp "$(dirname "$runner")"/xunit.console.exe* "$(dirname "$runner")"/xunit.runner.*.dll "$bin/"
+xvfb-run -a mono "$bin/xunit.console.exe" "$bin/AIAircraftEditor.Tests.exe" -noshadow -parallel none "$@"

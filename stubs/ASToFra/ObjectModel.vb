@@ -33,24 +33,23 @@ Namespace ASToFra.Object.DataModel
             End Get
         End Property
 
-        ' livery "" or "texture" = the folder "texture", else "texture.<livery>".
+        ' livery "" or "texture" = the folder "texture", else "texture.<livery>", which sits in the aircraft folder (the
+        ' parent of the model's folder); its .bmp/.dds files become the TextureList.
         Public Sub SetLivery(livery As String)
             _livery = livery
+            TextureList.Clear()
+            Dim aircraftFolder = Path.GetDirectoryName(Path.GetDirectoryName(LocalPath()))
+            Dim folderName = If(String.IsNullOrEmpty(livery) OrElse livery.ToLower() = "texture", "texture", "texture." & livery)
+            ' Matched without regard to case, as on Windows ("klm" finds "texture.KLM").
+            Dim folder = Directory.GetDirectories(aircraftFolder).FirstOrDefault(Function(d) String.Equals(Path.GetFileName(d), folderName, StringComparison.OrdinalIgnoreCase))
+            If folder Is Nothing Then Exit Sub
+            TextureList.AddRange(Directory.GetFiles(folder).
+                Where(Function(f) {".bmp", ".dds"}.Contains(Path.GetExtension(f).ToLower())).
+                Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f))
         End Sub
 
-        ' File names of the .bmp/.dds files in the livery's folder, which sits in the aircraft folder (the parent of the model's folder).
-        Public ReadOnly Property TextureList As List(Of String)
-            Get
-                Dim aircraftFolder = Path.GetDirectoryName(Path.GetDirectoryName(LocalPath()))
-                Dim folderName = If(String.IsNullOrEmpty(_livery) OrElse _livery.ToLower() = "texture", "texture", "texture." & _livery)
-                ' Matched without regard to case, as on Windows ("klm" finds "texture.KLM").
-                Dim folder = Directory.GetDirectories(aircraftFolder).FirstOrDefault(Function(d) String.Equals(Path.GetFileName(d), folderName, StringComparison.OrdinalIgnoreCase))
-                If folder Is Nothing Then Return New List(Of String)
-                Return Directory.GetFiles(folder).
-                    Where(Function(f) {".bmp", ".dds"}.Contains(Path.GetExtension(f).ToLower())).
-                    Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToList()
-            End Get
-        End Property
+        ' File names of the .bmp/.dds files of the active livery, found by SetLivery.
+        Public ReadOnly Property TextureList As New List(Of String)
 
         Public Function GetNumberOfLODs() As Integer
             Return 1
@@ -90,7 +89,6 @@ Namespace ASToFra.Object.DataModel
             ActiveObjectModel = model
         End Sub
 
-        ' Nothing when the model file does not exist.
         Public ReadOnly Property ActiveObjectModel As ObjectModel
 
     End Class
@@ -140,11 +138,11 @@ Namespace ASToFra.Object.Reader
 
     Public MustInherit Class ObjectReader
 
-        ' A missing file gives a Scenery without a model.
+        ' A path that names no file (also Nothing) gives an empty model: FilePath "", no livery, no textures.
         Public Function Read(path As String, x As Object) As Scenery
             If Not File.Exists(path) Then
                 EventDistributor.Instance.LogMessage("Model file not found: " & path, "ObjectReader", EventLogLevel.Error, "Read")
-                Return New Scenery(Nothing)
+                Return New Scenery(New ObjectModel(""))
             End If
             EventDistributor.Instance.LogMessage("Read model " & path & " (no geometry read)", "ObjectReader", EventLogLevel.Information, "Read")
             Return New Scenery(New ObjectModel(path))

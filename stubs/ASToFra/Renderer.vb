@@ -67,7 +67,6 @@ Namespace ASToFra.Object.Renderer
         Private _showToolbar As Boolean = True
         Private _showStatusBar As Boolean = True
         Private _model As ObjectModel
-        Private _viewMode As ViewMode
 
         Public Sub New()
             DoubleBuffered = True
@@ -83,8 +82,10 @@ Namespace ASToFra.Object.Renderer
             EventDistributor.Instance.RegisterComponent(Me)
         End Sub
 
+        ' The view mode is one of the renderer's settings: it is kept in the shared settings store.
         Public Sub SetViewMode(mode As ViewMode)
-            _viewMode = mode
+            Dim settings As New Renderer3DSettingsWrapper()
+            settings.ViewMode = mode
             UpdateBars()
             Invalidate()
         End Sub
@@ -115,14 +116,13 @@ Namespace ASToFra.Object.Renderer
                 If _model Is Nothing Then Return ""
                 Return "Model: " & _model.Name & Environment.NewLine &
                        "Livery: " & If(String.IsNullOrEmpty(_model.ActiveLivery), "texture", _model.ActiveLivery) & Environment.NewLine &
-                       "View: " & _viewMode.ToString()
+                       "View: " & New Renderer3DSettingsWrapper().ViewMode.ToString()
             End Get
         End Property
 
-        ' A new model (Model) shows it in the view mode of the settings; the other levels keep the current view.
+        ' Every level but ModelClear shows the object it brings, in the view mode of the settings.
         Public Sub OnObjectChanged(level As ObjectChangeLevel, obj As Object, sender As Object, changeDescription As String) Implements IReceiveObjectChanged.OnObjectChanged
             _model = If(level = ObjectChangeLevel.ModelClear, Nothing, TryCast(obj, ObjectModel))
-            If level = ObjectChangeLevel.Model Then _viewMode = New Renderer3DSettingsWrapper().ViewMode
             UpdateBars()
             Invalidate()
         End Sub
@@ -141,7 +141,7 @@ Namespace ASToFra.Object.Renderer
         End Sub
 
         Private Sub UpdateBars()
-            _toolbarLabel.Text = "View: " & _viewMode.ToString()
+            _toolbarLabel.Text = "View: " & New Renderer3DSettingsWrapper().ViewMode.ToString()
             _statusLabel.Text = If(_model Is Nothing, "No model", _model.FilePath)
         End Sub
 
