@@ -228,10 +228,8 @@ Partial Public Class frm_AIAE
     Private Sub ToolStripMenuSettings_ConfirmTextureDeletion_Click(sender As Object, e As EventArgs) Handles ToolStripMenuSettings_ConfirmTextureDeletion.Click
 
         ToolStripMenuSettings_ConfirmTextureDeletion.Checked = Not ToolStripMenuSettings_ConfirmTextureDeletion.Checked
-        My.Settings.AIAE_ShowTooltips = ToolStripMenuSettings_ConfirmTextureDeletion.Checked
-        'toggle status strip tooltips
-        ToolTip1.Active = ToolStripMenuSettings_ConfirmTextureDeletion.Checked
-        StatusStripAIAE.ShowItemToolTips = ToolStripMenuSettings_ConfirmTextureDeletion.Checked
+        ' Stores the setting read at start-up for this item (it used to store AIAE_ShowTooltips).
+        My.Settings.AIAE_TextureDeleteConfirmation = ToolStripMenuSettings_ConfirmTextureDeletion.Checked
     End Sub
     Private Sub ToolStripMenuSettings_DeleteSettings_Click(sender As Object, e As EventArgs) Handles ToolStripMenuSettings_DeleteSettings.Click
         Dim CurrentSettingsFile As String = Nothing

@@ -1,13 +1,17 @@
 ''' <summary>
 ''' Lets a test run the program in a process of its own, for the jobs that start or end the process:
 ''' "[args] start [select=folder]" starts it as the program does (My.Application with its splash
-''' screen), answers message boxes with OK, selects the folder in the tree if given, writes what the
-''' main window shows into start-state.txt in the temp folder, then clicks File > Exit.
+''' screen), answers message boxes with OK, selects the folder in the tree if given, clicks the menu
+''' items named by "click=Name1,Name2" (issue 9: settings toggles), writes what the main window shows
+''' (with the ticked Settings menu items) into start-state.txt in the temp folder, then clicks File > Exit.
 ''' </summary>
 Public Module Program
     Public Sub Main(args As String())
         If Not args.Contains("start") Then Return
         Dim folder = args.Where(Function(a) a.StartsWith("select=")).Select(Function(a) a.Substring(7)).FirstOrDefault()
+        Dim clicks = args.Where(Function(a) a.StartsWith("click=")).SelectMany(Function(a) a.Substring(6).Split(","c)).ToArray()
+        Dim checkedAtStart = ""
+        Dim ticked = Function(f As frm_AIAE) String.Join(",", f.ToolStripMenu_Settings.DropDownItems.OfType(Of ToolStripMenuItem)().Where(Function(m) m.Checked).Select(Function(m) m.Name))
         Dim splashSeen = False
         Dim messages As New List(Of String)
         Dim shownAt As DateTime = DateTime.MaxValue
@@ -23,16 +27,21 @@ Public Module Program
                                If shownAt = DateTime.MaxValue Then
                                    shownAt = DateTime.Now
                                    If folder IsNot Nothing Then f.ExpTree1.ExpandANode(ExpTreeLib.CShItem.GetCShItem(folder), True)
+                                   checkedAtStart = ticked(f)
+                                   For Each item In clicks
+                                       f.ToolStripMenu_Settings.DropDownItems(item).PerformClick()
+                                   Next
                                End If
                                If DateTime.Now < shownAt.AddSeconds(3) Then Return
                                t.Stop()
                                File.WriteAllLines(Path.Combine(Path.GetTempPath(), "start-state.txt"), {
                                    "caption=" & f.Text, "splash=" & splashSeen, "rows=" & f.DataGridView1.Rows.Count,
                                    "folder=" & If(f.ExpTree1.SelectedItem Is Nothing, "", f.ExpTree1.SelectedItem.Path),
-                                   "state=" & f.WindowState.ToString(), "messages=" & String.Join(" | ", messages).Replace(vbCr, " ").Replace(vbLf, " ")})
+                                   "state=" & f.WindowState.ToString(),
+                                   "checkedAtStart=" & checkedAtStart, "checked=" & ticked(f), "messages=" & String.Join(" | ", messages).Replace(vbCr, " ").Replace(vbLf, " ")})
                                f.ToolStripMenuFile_CloseApp.PerformClick()
                            End Sub
         t.Start()
-        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso Not a.StartsWith("select=")).ToArray())
+        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso Not a.StartsWith("select=") AndAlso Not a.StartsWith("click=")).ToArray())
     End Sub
 End Module

@@ -227,4 +227,46 @@ Public Class SystemTests
             yes.PerformClick()
         Next
     End Sub
+    ' Runs the program in a process of its own (Program.vb), which clicks File > Exit.
+    Private Shared Function StartProgram(ParamArray args As String()) As Dictionary(Of String, String)
+        Dim state = Path.Combine(Path.GetTempPath(), "start-state.txt")
+        File.Delete(state)
+        Dim p = Process.Start(New ProcessStartInfo("mono", """" & GetType(SystemTests).Assembly.Location & """ " & String.Join(" ", args.Select(Function(a) """" & a & """")) & " start") With {.UseShellExecute = False})
+        Assert.True(p.WaitForExit(90000), "the program did not end after File > Exit")
+        Return File.ReadAllLines(state).ToDictionary(Function(l) l.Split("="c)(0), Function(l) l.Substring(l.IndexOf("="c) + 1))
+    End Function
+
+    ' ---- Jobs 62 and 55: Exit appends the session log and moves it aside past 2,500,000 bytes;
+    ' each Settings toggle stores its own setting, which the next start shows.
+    <Fact>
+    Public Sub ExitArchivesTheLogPastItsSizeAndSettingsTogglesSurviveARestart()
+        Dim logDir = Path.Combine(AppData, "AI-Aircraft Editor")
+        Dim log = Path.Combine(logDir, "AI-Aircraft-Editor.log")
+        Directory.CreateDirectory(logDir)
+        For Each old In Directory.GetFiles(logDir)
+            File.Delete(old)
+        Next
+        File.WriteAllText(log, New String("x"c, 2500000))
+        Dim toggles = {"ToolStripMenuSettings_ConfirmTextureDeletion", "ToolStripMenuSettings_CFGAutoBackup", "ToolStripMenuSettings_StrictModelMode"}
+        ' Loading the aircraft logs its model's lines.
+        Dim s1 = StartProgram("select=" & MakeAircraft(), "click=" & String.Join(",", toggles))
+        ' The session's lines push the log past the limit: it is moved aside, with them.
+        Dim archived = Directory.GetFiles(logDir, "AI-Aircraft-Editor_*.log")
+        Assert.Single(archived)
+        Assert.Matches("_\d{4}-\d\d-\d\d_\d\d-\d\d-\d\d\.log$", archived(0))
+        Assert.True(New FileInfo(archived(0)).Length > 2500000)
+        Assert.False(File.Exists(log))
+
+        Dim s2 = StartProgram("click=" & String.Join(",", toggles))
+        ' A new log holds only the last session and stays (under the limit); the archive is kept.
+        Assert.True(File.Exists(log))
+        Assert.True(New FileInfo(log).Length < 2500000)
+        Assert.Single(Directory.GetFiles(logDir, "AI-Aircraft-Editor_*.log"))
+
+        ' Each toggle flipped its own item and the restart shows it; clicking again flips it back.
+        Dim flipped = Function(a As String) a.Split(","c).Where(Function(x) x <> "").Concat(toggles).GroupBy(Function(x) x).Where(Function(g) g.Count() = 1).Select(Function(g) g.Key).OrderBy(Function(x) x)
+        Assert.Equal(flipped(s1("checkedAtStart")), s1("checked").Split(","c).Where(Function(x) x <> "").OrderBy(Function(x) x))
+        Assert.Equal(s1("checked"), s2("checkedAtStart"))
+        Assert.Equal(s1("checkedAtStart"), s2("checked"))
+    End Sub
 End Class
