@@ -163,7 +163,7 @@ Public Class SystemTests
         Assert.Equal(My.Computer.FileSystem.Drives.Count, Ui.Get(Function() f.cmb_DriveList.Items.Count))
         Assert.False(Ui.Get(Function() FormIsLoading))
 
-        ' Open Aircraft.CFG: Mono 6.8 does not hand a non-executable file to xdg-open (see report).
+        ' Open Aircraft.CFG: Mono 6.8 does not hand a data file to xdg-open, even with xdg-utils installed (see report).
         Ui.Run(Sub() f.ToolStripMenuFile_OpenCFGFile.PerformClick())
 
         ' Mono finds explorer.exe in the current folder (or PATH): the stand-in sits beside the program.
@@ -231,6 +231,7 @@ Public Class SystemTests
     Private Shared Function StartProgram(ParamArray args As String()) As Dictionary(Of String, String)
         Dim state = Path.Combine(Path.GetTempPath(), "start-state.txt")
         File.Delete(state)
+        File.Delete(Path.Combine(Path.GetTempPath(), "aiae_watchdog.log")) ' left by the main form of this process
         Dim p = Process.Start(New ProcessStartInfo("mono", """" & GetType(SystemTests).Assembly.Location & """ " & String.Join(" ", args.Select(Function(a) """" & a & """")) & " start") With {.UseShellExecute = False})
         Assert.True(p.WaitForExit(90000), "the program did not end after File > Exit")
         Return File.ReadAllLines(state).ToDictionary(Function(l) l.Split("="c)(0), Function(l) l.Substring(l.IndexOf("="c) + 1))
@@ -268,5 +269,28 @@ Public Class SystemTests
         Assert.Equal(flipped(s1("checkedAtStart")), s1("checked").Split(","c).Where(Function(x) x <> "").OrderBy(Function(x) x))
         Assert.Equal(s1("checked"), s2("checkedAtStart"))
         Assert.Equal(s1("checkedAtStart"), s2("checked"))
+    End Sub
+    ' ---- Jobs 61, 59, 60: About box (version; Esc closes); Open Manual (Mono cannot hand the pdf
+    ' on, see report: the program goes on); the web items enabled only when the network is there.
+    <Fact>
+    Public Sub HelpMenuShowsAboutOpensManualAndWebItemsFollowTheNetwork()
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() If Not f.Visible Then f.Show())
+        Ui.Run(Sub() f.ToolStripMenuHelp_About.PerformClick())
+        Assert.StartsWith("About AI-Aircraft Editor: ", Ui.DialogText())
+        Assert.Contains("Version " & Ui.Get(Function() Application.ProductVersion), Ui.DialogText())
+        ' Esc (the form previews keys) closes it.
+        Assert.True(Ui.Get(Function()
+                               Dim about As New frm_About()
+                               about.Show()
+                               GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(about, {New KeyEventArgs(Keys.Escape)})
+                               Return about.IsDisposed
+                           End Function))
+
+        Ui.Run(Sub() f.ToolStripMenuHelp_OpenManual.PerformClick())
+        Assert.Equal("", Ui.DialogText())
+
+        Dim online = Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable()
+        Assert.Equal({online, online, online}, Ui.Get(Function() {f.ToolStripMenuHelp_VisitGalraFen.Enabled, f.ToolStripMenuHelp_ReleaseNotes.Enabled, f.ToolStripMenuHelp_WebFeedback.Enabled}))
     End Sub
 End Class
