@@ -443,6 +443,7 @@ Partial Public Class frm_AIAE
 
             If args.IsUpdateAvailable Then
                 MyResponse = String.Format("App version {0} is available", args.CurrentVersion)
+                MsgBox(MyResponse, MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
             Else
                 If My.Application.Info.Version.ToString > args.CurrentVersion Then
                     MyResponse = String.Format("AI-Aircraft Editor V." & My.Application.Info.Version.ToString & " is more recent than the web update which is V." & args.CurrentVersion)

@@ -2,7 +2,7 @@
 ''' Lets a test run the program in a process of its own, for the jobs that start or end the process:
 ''' "[args] start [select=folder]" starts it as the program does (My.Application with its splash
 ''' screen), answers message boxes with OK, selects the folder in the tree if given, clicks the menu
-''' items named by "click=Name1,Name2" (issue 9: settings toggles), writes what the main window shows
+''' items named by "click=Name1,Name2" (issue 9: settings toggles, update check), writes what the main window shows
 ''' (with the ticked Settings menu items) into start-state.txt in the temp folder, then clicks File > Exit.
 ''' </summary>
 Public Module Program
@@ -29,7 +29,7 @@ Public Module Program
                                    If folder IsNot Nothing Then f.ExpTree1.ExpandANode(ExpTreeLib.CShItem.GetCShItem(folder), True)
                                    checkedAtStart = ticked(f)
                                    For Each item In clicks
-                                       f.ToolStripMenu_Settings.DropDownItems(item).PerformClick()
+                                       f.MenuStripAIAE.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)()).First(Function(i) i.Name = item).PerformClick()
                                    Next
                                End If
                                If DateTime.Now < shownAt.AddSeconds(3) Then Return

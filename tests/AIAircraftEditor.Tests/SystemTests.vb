@@ -293,4 +293,70 @@ Public Class SystemTests
         Dim online = Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable()
         Assert.Equal({online, online, online}, Ui.Get(Function() {f.ToolStripMenuHelp_VisitGalraFen.Enabled, f.ToolStripMenuHelp_ReleaseNotes.Enabled, f.ToolStripMenuHelp_WebFeedback.Enabled}))
     End Sub
+    ' ---- Job 4: "Check for update..." against a feed served on this machine (the web proxy points
+    ' at it, so the real host is never asked): newer -> available (numeric rule: 1.0.0.10 > 1.0.0.9);
+    ' same -> up-to-date; older -> the program is more recent. The last two compare with
+    ' My.Application's version, which only the program's own process has.
+    <Fact>
+    Public Sub CheckForUpdateComparesTheFeedVersionWithTheProgram()
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() If Not f.Visible Then f.Show())
+        Dim running = GetType(frm_AIAE).Assembly.GetName().Version
+        Dim proxy = Net.WebRequest.DefaultWebProxy
+        Try
+            Assert.Equal("App version 99.0.0.0 is available", CheckUpdate(f, "99.0.0.0"))
+            Dim next10 = New Version(running.Major, running.Minor, running.Build, running.Revision + 10).ToString()
+            Assert.Equal("App version " & next10 & " is available", CheckUpdate(f, next10))
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+        End Try
+        For Each feed In {running.ToString(), "0.9.0.0"}
+            Dim listener As Net.Sockets.TcpListener = Nothing
+            Dim served = ServeFeed(feed, listener)
+            Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+            Try
+                Dim s = StartProgram("click=ToolStripMenuHelp_CheckForUpdate")
+                Assert.True(served.Wait(5000), "the feed was not asked for")
+                Assert.Equal(If(feed = "0.9.0.0", "AI-Aircraft Editor V." & running.ToString() & " is more recent than the web update which is V.0.9.0.0",
+                                "AI-Aircraft Editor V." & running.ToString() & " is up-to-date"), s("messages"))
+            Finally
+                Environment.SetEnvironmentVariable("http_proxy", Nothing)
+                listener.Stop()
+            End Try
+        Next
+    End Sub
+
+    ' Serves one request with an update feed offering the version.
+    Private Shared Function ServeFeed(version As String, ByRef listener As Net.Sockets.TcpListener) As Threading.Tasks.Task
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        listener = l
+        Return Threading.Tasks.Task.Run(
+            Sub()
+                Using client = l.AcceptTcpClient(), stream = client.GetStream()
+                    Dim reader As New StreamReader(stream)
+                    Do While reader.ReadLine() <> ""
+                    Loop
+                    Dim body = System.Text.Encoding.UTF8.GetBytes("<?xml version=""1.0""?><item><version>" & version & "</version><url>http://127.0.0.1/aiae.zip</url></item>")
+                    Dim head = System.Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Type: text/xml" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                    stream.Write(head, 0, head.Length)
+                    stream.Write(body, 0, body.Length)
+                End Using
+            End Sub)
+    End Function
+
+    ' Clicks "Check for update..." with the web proxy at a feed offering the version; returns what the program says.
+    Private Shared Function CheckUpdate(f As frm_AIAE, version As String) As String
+        Dim listener As Net.Sockets.TcpListener = Nothing
+        Dim served = ServeFeed(version, listener)
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+        Try
+            Ui.Run(Sub() f.ToolStripMenuHelp_CheckForUpdate.PerformClick())
+            Ui.WaitFor(Function() Ui.Dialogs.Count > 0)
+            Assert.True(served.Wait(5000), "the feed was not asked for")
+            Return Ui.DialogText().Substring(Ui.DialogText().IndexOf(": ") + 2)
+        Finally
+            listener.Stop()
+        End Try
+    End Function
 End Class
