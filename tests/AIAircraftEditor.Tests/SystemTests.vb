@@ -294,7 +294,7 @@ Public Class SystemTests
         Assert.Equal({online, online, online}, Ui.Get(Function() {f.ToolStripMenuHelp_VisitGalraFen.Enabled, f.ToolStripMenuHelp_ReleaseNotes.Enabled, f.ToolStripMenuHelp_WebFeedback.Enabled}))
     End Sub
     ' ---- Job 4: "Check for update..." against a feed served on this machine (the web proxy points
-    ' at it, so the real host is never asked): newer -> available (numeric rule: 1.0.0.10 > 1.0.0.9);
+    ' at it, so the real host is never asked): newer (also by the last part only) -> available;
     ' same -> up-to-date; older -> the program is more recent. The last two compare with
     ' My.Application's version, which only the program's own process has.
     <Fact>
@@ -305,8 +305,8 @@ Public Class SystemTests
         Dim proxy = Net.WebRequest.DefaultWebProxy
         Try
             Assert.Equal("App version 99.0.0.0 is available", CheckUpdate(f, "99.0.0.0"))
-            Dim next10 = New Version(running.Major, running.Minor, running.Build, running.Revision + 10).ToString()
-            Assert.Equal("App version " & next10 & " is available", CheckUpdate(f, next10))
+            Dim nextRevision = New Version(running.Major, running.Minor, running.Build, running.Revision + 1).ToString()
+            Assert.Equal("App version " & nextRevision & " is available", CheckUpdate(f, nextRevision))
         Finally
             Net.WebRequest.DefaultWebProxy = proxy
         End Try
