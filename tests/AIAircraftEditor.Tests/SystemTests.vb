@@ -163,7 +163,7 @@ Public Class SystemTests
         Assert.Equal(My.Computer.FileSystem.Drives.Count, Ui.Get(Function() f.cmb_DriveList.Items.Count))
         Assert.False(Ui.Get(Function() FormIsLoading))
 
-        ' Open Aircraft.CFG: Mono 6.8 does not hand a non-executable file to xdg-open (see report).
+        ' Open Aircraft.CFG: Mono 6.8 does not hand a data file to xdg-open, even with xdg-utils installed (see report).
         Ui.Run(Sub() f.ToolStripMenuFile_OpenCFGFile.PerformClick())
 
         ' Mono finds explorer.exe in the current folder (or PATH): the stand-in sits beside the program.
@@ -227,4 +227,174 @@ Public Class SystemTests
             yes.PerformClick()
         Next
     End Sub
+    ' Runs the program in a process of its own (Program.vb), which clicks File > Exit.
+    Private Shared Function StartProgram(ParamArray args As String()) As Dictionary(Of String, String)
+        Dim state = Path.Combine(Path.GetTempPath(), "start-state.txt")
+        File.Delete(state)
+        File.Delete(Path.Combine(Path.GetTempPath(), "aiae_watchdog.log")) ' left by the main form of this process
+        Dim p = Process.Start(New ProcessStartInfo("mono", """" & GetType(SystemTests).Assembly.Location & """ " & String.Join(" ", args.Select(Function(a) """" & a & """")) & " start") With {.UseShellExecute = False})
+        Assert.True(p.WaitForExit(90000), "the program did not end after File > Exit")
+        Return File.ReadAllLines(state).ToDictionary(Function(l) l.Split("="c)(0), Function(l) l.Substring(l.IndexOf("="c) + 1))
+    End Function
+
+    ' ---- Jobs 62 and 55: Exit appends the session log and moves it aside past 2,500,000 bytes;
+    ' each Settings toggle stores its own setting, which the next start shows.
+    <Fact>
+    Public Sub ExitArchivesTheLogPastItsSizeAndSettingsTogglesSurviveARestart()
+        Dim logDir = Path.Combine(AppData, "AI-Aircraft Editor")
+        Dim log = Path.Combine(logDir, "AI-Aircraft-Editor.log")
+        Directory.CreateDirectory(logDir)
+        For Each old In Directory.GetFiles(logDir)
+            File.Delete(old)
+        Next
+        File.WriteAllText(log, New String("x"c, 2500000))
+        Dim toggles = {"ToolStripMenuSettings_ConfirmTextureDeletion", "ToolStripMenuSettings_CFGAutoBackup", "ToolStripMenuSettings_StrictModelMode"}
+        ' Loading the aircraft logs its model's lines.
+        Dim s1 = StartProgram("select=" & MakeAircraft(), "click=" & String.Join(",", toggles))
+        ' The session's lines push the log past the limit: it is moved aside, with them.
+        Dim archived = Directory.GetFiles(logDir, "AI-Aircraft-Editor_*.log")
+        Assert.Single(archived)
+        Assert.Matches("_\d{4}-\d\d-\d\d_\d\d-\d\d-\d\d\.log$", archived(0))
+        Assert.True(New FileInfo(archived(0)).Length > 2500000)
+        Assert.False(File.Exists(log))
+
+        Dim s2 = StartProgram("click=" & String.Join(",", toggles))
+        ' A new log holds only the last session and stays (under the limit); the archive is kept.
+        Assert.True(File.Exists(log))
+        Assert.True(New FileInfo(log).Length < 2500000)
+        Assert.Single(Directory.GetFiles(logDir, "AI-Aircraft-Editor_*.log"))
+
+        ' Each toggle flipped its own item and the restart shows it; clicking again flips it back.
+        Dim flipped = Function(a As String) a.Split(","c).Where(Function(x) x <> "").Concat(toggles).GroupBy(Function(x) x).Where(Function(g) g.Count() = 1).Select(Function(g) g.Key).OrderBy(Function(x) x)
+        Assert.Equal(flipped(s1("checkedAtStart")), s1("checked").Split(","c).Where(Function(x) x <> "").OrderBy(Function(x) x))
+        Assert.Equal(s1("checked"), s2("checkedAtStart"))
+        Assert.Equal(s1("checkedAtStart"), s2("checked"))
+    End Sub
+    ' ---- Jobs 61, 59, 60: About box (version; Esc closes); Open Manual (Mono cannot hand the pdf
+    ' on, see report: the program goes on); the web items enabled only when the network is there.
+    <Fact>
+    Public Sub HelpMenuShowsAboutOpensManualAndWebItemsFollowTheNetwork()
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() If Not f.Visible Then f.Show())
+        Ui.Run(Sub() f.ToolStripMenuHelp_About.PerformClick())
+        Assert.StartsWith("About AI-Aircraft Editor: ", Ui.DialogText())
+        Assert.Contains("Version " & Ui.Get(Function() Application.ProductVersion), Ui.DialogText())
+        ' Esc (the form previews keys) closes it.
+        Assert.True(Ui.Get(Function()
+                               Dim about As New frm_About()
+                               about.Show()
+                               GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(about, {New KeyEventArgs(Keys.Escape)})
+                               Return about.IsDisposed
+                           End Function))
+
+        Ui.Run(Sub() f.ToolStripMenuHelp_OpenManual.PerformClick())
+        Assert.Equal("", Ui.DialogText())
+
+        Dim online = Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable()
+        Assert.Equal({online, online, online}, Ui.Get(Function() {f.ToolStripMenuHelp_VisitGalraFen.Enabled, f.ToolStripMenuHelp_ReleaseNotes.Enabled, f.ToolStripMenuHelp_WebFeedback.Enabled}))
+    End Sub
+    ' ---- Job 4: "Check for update..." against a feed served on this machine (the web proxy points
+    ' at it, so the real host is never asked): newer (also by the last part only) -> available;
+    ' same -> up-to-date; older -> the program is more recent. The last two compare with
+    ' My.Application's version, which only the program's own process has.
+    <Fact>
+    Public Sub CheckForUpdateComparesTheFeedVersionWithTheProgram()
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub() If Not f.Visible Then f.Show())
+        Dim running = GetType(frm_AIAE).Assembly.GetName().Version
+        Dim proxy = Net.WebRequest.DefaultWebProxy
+        Try
+            Assert.Equal("App version 99.0.0.0 is available", CheckUpdate(f, "99.0.0.0"))
+            Dim nextRevision = New Version(running.Major, running.Minor, running.Build, running.Revision + 1).ToString()
+            Assert.Equal("App version " & nextRevision & " is available", CheckUpdate(f, nextRevision))
+        Finally
+            Net.WebRequest.DefaultWebProxy = proxy
+        End Try
+        For Each feed In {running.ToString(), "0.9.0.0"}
+            Dim listener As Net.Sockets.TcpListener = Nothing
+            Dim served = ServeFeed(feed, listener)
+            Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+            Try
+                Dim s = StartProgram("click=ToolStripMenuHelp_CheckForUpdate")
+                Assert.True(served.Wait(5000), "the feed was not asked for")
+                Assert.Equal(If(feed = "0.9.0.0", "AI-Aircraft Editor V." & running.ToString() & " is more recent than the web update which is V.0.9.0.0",
+                                "AI-Aircraft Editor V." & running.ToString() & " is up-to-date"), s("messages"))
+            Finally
+                Environment.SetEnvironmentVariable("http_proxy", Nothing)
+                listener.Stop()
+            End Try
+        Next
+    End Sub
+
+    ' Serves one request with an update feed offering the version.
+    Private Shared Function ServeFeed(version As String, ByRef listener As Net.Sockets.TcpListener) As Threading.Tasks.Task
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        listener = l
+        Return Threading.Tasks.Task.Run(
+            Sub()
+                Using client = l.AcceptTcpClient(), stream = client.GetStream()
+                    Dim reader As New StreamReader(stream)
+                    Do While reader.ReadLine() <> ""
+                    Loop
+                    Dim body = System.Text.Encoding.UTF8.GetBytes("<?xml version=""1.0""?><item><version>" & version & "</version><url>http://127.0.0.1/aiae.zip</url></item>")
+                    Dim head = System.Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Type: text/xml" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
+                    stream.Write(head, 0, head.Length)
+                    stream.Write(body, 0, body.Length)
+                End Using
+            End Sub)
+    End Function
+
+    ' ---- Job 3: an exception thrown in a handler (a letter in the new-wingspan box, O18) reaches the
+    ' message loop, shows the crash report and stores it; the program goes on.
+    <Fact>
+    Public Sub ExceptionInAHandlerShowsTheCrashReportAndTheProgramGoesOn()
+        Dim reports = Path.Combine(Path.GetTempPath(), "CrashReports")
+        Dim before = If(Directory.Exists(reports), Directory.GetFiles(reports).Length, 0)
+        Dim f = Ui.MainForm()
+        Ui.Run(Sub()
+                   If Not f.Visible Then f.Show()
+                   ' Typed as a key, so the exception comes from the message loop, not the harness.
+                   Dim c As Control = f.fsx_new_wingspan
+                   Do While c.Parent IsNot Nothing
+                       If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
+                       c = c.Parent
+                   Loop
+                   f.fsx_new_wingspan.Focus()
+                   ' WM_CHAR "a" posted to the box (Mono's XplatUI; SendKeys does not reach it under Xvfb).
+                   Dim xplat = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
+                   Dim msgType = GetType(Control).Assembly.GetType("System.Windows.Forms.Msg")
+                   xplat.GetMethod("PostMessage", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {GetType(IntPtr), msgType, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing,
+                       {f.fsx_new_wingspan.Handle, [Enum].ToObject(msgType, &H102), New IntPtr(AscW("a"c)), IntPtr.Zero})
+               End Sub)
+        ' No pumping here (Application.DoEvents does not route exceptions): the UI thread's own loop handles the key.
+        Dim until = DateTime.Now.AddSeconds(10)
+        Do Until Ui.Dialogs.ToArray().Any(Function(d) d.Contains("crash report")) OrElse DateTime.Now > until
+            Threading.Thread.Sleep(100)
+        Loop
+        Assert.Contains("crash report", Ui.DialogText())
+        Dim report = Directory.GetFiles(reports).OrderBy(Function(x) x).Last()
+        Assert.True(Directory.GetFiles(reports).Length > before)
+        Assert.Contains("System.FormatException", File.ReadAllText(report))
+        Assert.Contains("Fsx_new_wingspan_TextChanged", File.ReadAllText(report))
+        Ui.Run(Sub() f.fsx_new_wingspan.Text = "10")
+        Assert.Equal(CDec(10 * 0.3048).ToString(), Ui.Get(Function() f.fsx_new_meter.Text))
+        Assert.True(Ui.Get(Function() f.Visible))
+        Ui.Run(Sub() f.fsx_new_wingspan.Text = "")
+    End Sub
+
+    ' Clicks "Check for update..." with the web proxy at a feed offering the version; returns what the program says.
+    Private Shared Function CheckUpdate(f As frm_AIAE, version As String) As String
+        Dim listener As Net.Sockets.TcpListener = Nothing
+        Dim served = ServeFeed(version, listener)
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
+        Try
+            Ui.Run(Sub() f.ToolStripMenuHelp_CheckForUpdate.PerformClick())
+            Ui.WaitFor(Function() Ui.Dialogs.Count > 0)
+            Assert.True(served.Wait(5000), "the feed was not asked for")
+            Return Ui.DialogText().Substring(Ui.DialogText().IndexOf(": ") + 2)
+        Finally
+            listener.Stop()
+        End Try
+    End Function
 End Class
