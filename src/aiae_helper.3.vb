@@ -148,6 +148,9 @@ Partial Module aiae_helper
         ' Each ? matches at most one character, so this finds "aircraft.cfg." plus up to 19
         ' characters plus ".owl".
         filtered = Directory.GetFiles(frm_AIAE.ExpTree1.SelectedItem.Path, "aircraft.cfg.???????????????????.owl")
+        ' Restore treats the rows below the chosen one as newer, so the rows are kept in name
+        ' (time stamp) order; GetFiles gives no order on Mono.
+        Array.Sort(filtered, StringComparer.Ordinal)
         If filtered.Length > 0 Then
             For Each myinifile In filtered
                 valuestr = ""

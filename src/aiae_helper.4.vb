@@ -171,9 +171,11 @@ Partial Module aiae_helper
             Else
                 MsgBox("Cannot find aircraft.cfg: " + vbCrLf + ThisAircraftPath + "aircraft.cfg", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical)
             End If
-        Else
+        ElseIf IsDirty_General_Section_Name.Contains("Exits") Then
             If File.Exists(ThisAircraftPath + "aircraft.cfg") Then
-                ' This branch is reached only when every exit field on the form is empty.
+                ' This branch is reached only when an exit was edited and every exit field on the
+                ' form is now empty. Exits that were never loaded (a duplicate or other-case
+                ' [exits] section, or a ship) stay in the file.
                 Ini_Write(ThisAircraftPath + "aircraft.cfg", "exits", Nothing, Nothing)
             Else
                 MsgBox("Cannot find aircraft.cfg: " + vbCrLf + ThisAircraftPath + "aircraft.cfg", MsgBoxStyle.SystemModal + MsgBoxStyle.Critical)

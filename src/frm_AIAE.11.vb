@@ -182,7 +182,10 @@ Partial Public Class frm_AIAE
         End If
 
         SaveGeneralSection()   ' need to save the [GENERAL] ATC Model first in case we updated WingSpan since [Main.x] depends from [GENERAL]
-        SaveINIChanges(ThisAircraftPath & "aircraft.cfg", False)
+        ' ThisConfigFile may already name the next folder's file (save prompt on folder change).
+        SaveINIChanges(ThisAircraftPath & If(File.Exists(ThisAircraftPath & "aircraft.cfg"), "aircraft.cfg", "sim.cfg"), False)
+        ' The Backups tab lists the backups just made.
+        ReadOwlBackup()
 
         ' Only the controls listed here are reset to white after a save.
         txt_Dirty.Text = "<data unchanged>"

@@ -245,7 +245,7 @@ Partial Public Class frm_AIAE
                 ' The pattern is one character class, so each character outside it is removed on
                 ' its own. Setting Text here raises TextChanged again; the second pass finds
                 ' nothing to strip, so it stops there.
-                Dim rgxDetail As New Regex("[^-\d+(\.\d+)*$]") ' Only allow a string of digits with dots and a minus sign possibly at the beginning
+                Dim rgxDetail As New Regex("[^-\d.]") ' Only allow a string of digits with dots and a minus sign possibly at the beginning
                 thissender.Text = rgxDetail.Replace(sender.Text, "")
                 UpdateGrid(6, thissender.Text)
             Case "txt_atc_parking_codes"

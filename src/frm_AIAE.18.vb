@@ -120,8 +120,9 @@ Partial Public Class frm_AIAE
 			If FormDirtyCounter > 0 Then
 				If ToolStripMenuSettings_CFGAutoBackup.Checked And Not general_save Then CreateCFGBackup("Auto-Save [general] section changes because different aircraft was selected")
 				' This writes to the previous aircraft's path, not SelPath. ThisAircraftPath is
-				' concatenated without a separator, so it must already end with one.
-				SaveINIChanges(ThisAircraftPath & "aircraft.cfg", False)
+				' concatenated without a separator, so it must already end with one. ThisConfigFile
+				' already names the new folder's file, so the previous one is found by its name.
+				SaveINIChanges(ThisAircraftPath & If(File.Exists(ThisAircraftPath & "aircraft.cfg"), "aircraft.cfg", "sim.cfg"), False)
 				txt_Dirty.Text = "<data unchanged>"
 				txt_Dirty.BackColor = Color.LightGreen
 				FormDirtyCounter = 0

@@ -200,7 +200,7 @@ Partial Public Class frm_AIAE
     Private Sub Fsx_new_wingspan_TextChanged(sender As Object, e As EventArgs) Handles fsx_new_wingspan.TextChanged
 
         'Initializes a new instance of the Regex class.
-        Dim CharsAllowed As New Regex("[^0-9][.][^0-9]")
+        Dim CharsAllowed As New Regex("[^0-9.]")
         'Removes any characters from text that are Not listed in Chars Allowed.
         fsx_new_wingspan.Text = CharsAllowed.Replace(fsx_new_wingspan.Text, "")
 
