@@ -73,6 +73,17 @@ Public Class EditSaveTests
         Ui.Run(Sub() f.txt_title.Text = "Test 737 DLH")
         Assert.Equal(Drawing.Color.White, Ui.Get(Function() f.DataGridView1.Rows(1).Cells(2).Style.BackColor))
         Assert.Equal("<data unchanged>", Ui.Get(Function() f.txt_Dirty.Text))
+        ' A click on "atc_heavy" (Mono's Checked setter raises no CheckStateChanged) sets the cell
+        ' to 1; a second click puts it back.
+        Dim click = GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Ui.Run(Sub()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(0).Cells(2)
+                   click.Invoke(f.chk_atc_heavy, {EventArgs.Empty})
+               End Sub)
+        Assert.Equal("1", Ui.Get(Function() CStr(f.DataGridView1.Rows(0).Cells(13).Value)))
+        Assert.Equal(Drawing.Color.LightSalmon, Ui.Get(Function() f.DataGridView1.Rows(0).Cells(13).Style.BackColor))
+        Ui.Run(Sub() click.Invoke(f.chk_atc_heavy, {EventArgs.Empty}))
+        Assert.Equal("<data unchanged>", Ui.Get(Function() f.txt_Dirty.Text))
     End Sub
 
     <Fact>
