@@ -343,17 +343,15 @@ Partial Module aiae_helper
                         Dim c As Integer = k.Value.Split(CType("/", Char)).Length - 1
 
                         If c > 0 Then
-                            ' Cut off a trailing "//" remark. Substring starts at index 1, so the
-                            ' first character of the value is dropped too.
-                            k.Value = k.Value.Substring(1, k.Value.IndexOf("//") - 1).Trim
+                            ' Cut off a trailing "//" remark (a single "/" is kept).
+                            k.Value = Split(k.Value, "//")(0).Trim
                         End If
 
                         c = k.Value.Split(CType(";", Char)).Length - 1
 
                         If c > 0 Then
-                            ' Cut off a trailing ";" remark in the same way, again dropping the
-                            ' first character.
-                            k.Value = k.Value.Substring(1, k.Value.IndexOf(";") - 1).Trim
+                            ' Cut off a trailing ";" remark in the same way.
+                            k.Value = Split(k.Value, ";")(0).Trim
                         End If
 
                         ' The list shows the key name and the effect value, both in lower case.

@@ -327,7 +327,7 @@ Partial Public Class frm_AIAE
                     txt_AC_NewRadius.Text = Nothing
                     txt_AC_NewRadius.BackColor = Color.White
 
-                    For iii = 0 To UBound(FS9ModelInfo) - 1
+                    For iii = 0 To UBound(FS9ModelInfo)
                         ' Only cached entries that begin with the selected model name take the new
                         ' radius.
                         If FS9ModelInfo(iii).Substring(0, cmb_fs9_models.Text.Length) = cmb_fs9_models.Text Then
@@ -368,13 +368,13 @@ Partial Public Class frm_AIAE
             Dim count = path.Length
             For i = 0 To path.Length
                 If i = path.Length Then Exit For
-                ' This cuts the folder name after the last backslash, so "C:\ac\panel.1" gives
+                ' GetFileName keeps the folder name, so "C:\ac\panel.1" gives
                 ' "panel.1". ThisAircraftPath is joined directly here, so it must end with a
                 ' backslash for the existence check.
-                If Not Directory.Exists(ThisAircraftPath & "owl." & path(i).Substring(InStrRev(path(i), "\"))) Then
-                    My.Computer.FileSystem.RenameDirectory(path(i), "owl." & path(i).Substring(InStrRev(path(i), "\")))
+                If Not Directory.Exists(ThisAircraftPath & "owl." & IO.Path.GetFileName(path(i))) Then
+                    My.Computer.FileSystem.RenameDirectory(path(i), "owl." & IO.Path.GetFileName(path(i)))
                 Else
-                    MsgBox("Can't rename «" & path(i) & "»:" & vbNewLine & "Folder «" & "owl." & path(i).Substring(InStrRev(path(i), "\")) & "» already exists" & vbNewLine & vbNewLine &
+                    MsgBox("Can't rename «" & path(i) & "»:" & vbNewLine & "Folder «" & "owl." & IO.Path.GetFileName(path(i)) & "» already exists" & vbNewLine & vbNewLine &
                            "You need to manually correct this in the File Explorer", vbOKOnly + vbInformation + vbSystemModal, Nothing)
                     ' cntx counts skipped folders. With 3 found and 1 clash, the message reports 2
                     ' renamed.

@@ -225,12 +225,11 @@ Partial Public Class frm_AIAE
                 MessageOne = Temp(Counter).Replace("owl.", "")
 
                 If Directory.Exists(MessageOne) = False Then
-                    ' RenameDirectory takes only the new name. The 1-based position of the last
-                    ' "\" equals the 0-based index just after it, and adding 4 skips "owl.". For
+                    ' RenameDirectory takes only the new name: the folder name without "owl.". For
                     ' example, "C:\A\owl.panel.1" becomes "panel.1".
-                    My.Computer.FileSystem.RenameDirectory(Temp(Counter), Temp(Counter).Substring(InStrRev(Temp(Counter), "\") + 4))
+                    My.Computer.FileSystem.RenameDirectory(Temp(Counter), IO.Path.GetFileName(Temp(Counter)).Substring(4))
                 Else
-                    MessageTwo = Temp(Counter).Substring(InStrRev(Temp(Counter), "\") + 4)
+                    MessageTwo = IO.Path.GetFileName(Temp(Counter)).Substring(4)
                     MsgBox("Can't rename «" & Temp(Counter) & "»:" & vbCrLf &
                     "Folder «" & MessageTwo & "» already exists" & vbCrLf & vbCrLf &
                     "You need to manually correct this in the File Explorer", MsgBoxStyle.Information + MsgBoxStyle.SystemModal)

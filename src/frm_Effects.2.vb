@@ -36,7 +36,8 @@ Partial Public Class frm_Effects
         objIniFile.Load(ThisIniFile, False)
         '--- search for the effect object -----------------------------------------
         For Each ThisObj As Control In GroupBox2.Controls
-            If TypeOf (ThisObj) Is CheckBox Then
+            If TypeOf (ThisObj) Is CheckBox AndAlso ThisObj.Text <> "" Then
+                ' The caption-less look-alike boxes (chk_FS9_R_n) are read with their partner, not as keys.
                 ' The look-alike box shares the number, e.g. chk_FS9_3 pairs with chk_FS9_R_3;
                 ' Find with True also searches nested containers such as tabs and group boxes.
                 EntryFound = Controls.Find(ThisObj.Name.Replace("chk_FS9_", "chk_FS9_R_"), True)
@@ -106,7 +107,7 @@ Partial Public Class frm_Effects
         objIniFile.Load(ThisIniFile, False)
         '--- search for the effect object -----------------------------------------
         For Each ThisObj As Control In GroupBox1.Controls
-            If TypeOf (ThisObj) Is CheckBox Then
+            If TypeOf (ThisObj) Is CheckBox AndAlso ThisObj.Text <> "" Then
                 ' Same pairing as on the FS9 tab, e.g. chk_FSX_3 with chk_FSX_R_3.
                 EntryFound = Controls.Find(ThisObj.Name.Replace("chk_FSX_", "chk_FSX_R_"), True)
                 If EntryFound.Length > 0 Then
@@ -169,7 +170,7 @@ Partial Public Class frm_Effects
         objIniFile.Load(ThisIniFile, False)
         '--- search for the effect object -----------------------------------------
         For Each ThisObj As Control In GroupBox4.Controls
-            If TypeOf (ThisObj) Is CheckBox Then
+            If TypeOf (ThisObj) Is CheckBox AndAlso ThisObj.Text <> "" Then
                 ' Same pairing, e.g. chk_P3D_3 with chk_P3D_R_3. Not every number has a declared R
                 ' box on this tab.
                 EntryFound = Controls.Find(ThisObj.Name.Replace("chk_P3D_", "chk_P3D_R_"), True)

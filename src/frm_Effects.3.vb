@@ -29,14 +29,13 @@ Partial Public Class frm_Effects
                             ' three parts, giving 2.
                             ini_lines = Temp_Value.Split("/").Length - 1
                             If ini_lines > 0 AndAlso Temp_Value.Length > 1 Then
-                                ' Keeps the text from the second character up to the "//" marker,
-                                ' trimmed.
-                                Temp_Value = Temp_Value.Substring(1, Temp_Value.IndexOf("//") - 1).Trim
+                                ' Keeps the text before the "//" marker, trimmed.
+                                Temp_Value = Split(Temp_Value, "//")(0).Trim
                             End If
                             ' Same trimming for a ';' comment, applied after the "//" pass.
                             ini_lines = Temp_Value.Split(";").Length - 1
                             If ini_lines > 0 AndAlso Temp_Value.Length > 1 Then
-                                Temp_Value = Temp_Value.Substring(1, Temp_Value.IndexOf(";") - 1).Trim
+                                Temp_Value = Split(Temp_Value, ";")(0).Trim
                             End If
                             ' In VB, a Nothing string compares equal to "", so a missing or empty
                             ' key leaves every control as it was. Nothing is ever unchecked here.
@@ -80,11 +79,11 @@ Partial Public Class frm_Effects
                             Temp_Value = ini1.GetKeyValue("effects", C.Text)
                             ini_lines = Temp_Value.Split("/").Length - 1
                             If ini_lines > 0 AndAlso Temp_Value.Length > 1 Then
-                                Temp_Value = Temp_Value.Substring(1, Temp_Value.IndexOf("//") - 1).Trim
+                                Temp_Value = Split(Temp_Value, "//")(0).Trim
                             End If
                             ini_lines = Temp_Value.Split(";").Length - 1
                             If ini_lines > 0 AndAlso Temp_Value.Length > 1 Then
-                                Temp_Value = Temp_Value.Substring(1, Temp_Value.IndexOf(";") - 1).Trim
+                                Temp_Value = Split(Temp_Value, ";")(0).Trim
                             End If
                             If Temp_Value <> Nothing Then
                                 If C.Name <> "chk_FSX_11" Then
@@ -117,11 +116,11 @@ Partial Public Class frm_Effects
                             Temp_Value = ini1.GetKeyValue("effects", C.Text)
                             ini_lines = Temp_Value.Split("/").Length - 1
                             If ini_lines > 0 AndAlso Temp_Value.Length > 1 Then
-                                Temp_Value = Temp_Value.Substring(1, Temp_Value.IndexOf("//") - 1).Trim
+                                Temp_Value = Split(Temp_Value, "//")(0).Trim
                             End If
                             ini_lines = Temp_Value.Split(";").Length - 1
                             If ini_lines > 0 AndAlso Temp_Value.Length > 1 Then
-                                Temp_Value = Temp_Value.Substring(1, Temp_Value.IndexOf(";") - 1).Trim
+                                Temp_Value = Split(Temp_Value, ";")(0).Trim
                             End If
                             If Temp_Value <> Nothing Then
                                 If C.Name <> "chk_P3D_28" Then

@@ -109,7 +109,13 @@ Public Module Ui
     End Function
 
     Private Sub AnswerDialogs(sender As Object, e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+        Dim openForms As List(Of Form)
+        Try
+            openForms = Application.OpenForms.Cast(Of Form)().ToList()
+        Catch ex As InvalidOperationException
+            Return ' the loading animation's own thread opened or closed its form meanwhile: next tick
+        End Try
+        For Each f As Form In openForms
             If Not f.Modal OrElse Not f.Visible Then Continue For
             Dim message = TryCast(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)?.GetValue(f), String)
             Dim buttons = AllControls(f).OfType(Of Button)().Where(Function(b) b.Visible).ToList()
