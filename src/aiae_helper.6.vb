@@ -270,7 +270,7 @@ Partial Module aiae_helper
                     TextureCfg = "texture"
                 End If
 
-                new_configlist.Add(New Configlist(new_sectionlist.Item(x).Section.ToString, rt, rtm, ModelCfg, rtmt, TextureCfg, rtmd, try_model_dir, try_air_file, try_texture_dir, Section_condid_title, Section_condid_model, Section_condid_sim, Section_condid_texture))
+                new_configlist.Add(New Configlist(new_sectionlist.Item(x).Section.ToString, rt, rtm, ModelCfg, rtmt, TextureCfg, rtmd, try_model_dir, try_air_file, try_texture_dir, Section_condid_title, Section_condid_model, Section_condid_texture, Section_condid_sim))
 
             Next
 

@@ -127,7 +127,7 @@ Partial Module aiae_helper
                 Next
             End If
         Else
-            If My.Settings.AIAE_ReportSettings > 2 Then PrintLine(ReportFilenum, Rep_TitDup & "no")
+            If My.Settings.AIAE_ReportSettings <> 2 Then PrintLine(ReportFilenum, Rep_TitDup & "no")
         End If
         'Titel eindeutig
         If new_configlist.Count <> titdubq.Count Then
@@ -259,7 +259,7 @@ Partial Module aiae_helper
                 Next
             End If
         Else
-            If My.Settings.AIAE_ReportSettings > 2 Then PrintLine(ReportFilenum, Rep_ModDup & "no")
+            If My.Settings.AIAE_ReportSettings <> 2 Then PrintLine(ReportFilenum, Rep_ModDup & "no")
         End If
 
         'Detailierte Ausgabe
@@ -305,7 +305,7 @@ Partial Module aiae_helper
         Dim airnotfound As Integer = 0
         For d = 0 To aircnonrefair.Count - 1
             Dim airnotmis = From airmis In new_airlist
-                            Where airmis.AirFile = aircnonrefair(d)
+                            Where airmis.AirFile = aircnonrefair(d) & ".air"
                             Select airmis.AirFile
             If airnotmis.Count = 0 Then airnotfound += 1
         Next
@@ -348,7 +348,7 @@ Partial Module aiae_helper
                 Next
             End If
         Else
-            If My.Settings.AIAE_ReportSettings > 2 Then PrintLine(ReportFilenum, Rep_AirDup & "no")
+            If My.Settings.AIAE_ReportSettings <> 2 Then PrintLine(ReportFilenum, Rep_AirDup & "no")
         End If
 
         'Detailierte Ausgabe
@@ -454,7 +454,7 @@ Partial Module aiae_helper
                 Next
             End If
         Else
-            If My.Settings.AIAE_ReportSettings > 2 Then PrintLine(ReportFilenum, Rep_TexDup & "no")
+            If My.Settings.AIAE_ReportSettings <> 2 Then PrintLine(ReportFilenum, Rep_TexDup & "no")
         End If
 
         'texture.cfg

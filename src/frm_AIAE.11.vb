@@ -312,14 +312,15 @@ Partial Public Class frm_AIAE
                     Dim logFile As New FileInfo(TempFilePath & "aiae-aircraftcheck.log")
                     Dim FileLen = logFile.Length
                     If FileLen > 0 Then
-                        Process.Start(TempFilePath & "aiae-aircraftcheck.log")
+                        ' Mono cannot open a document by its name (its shell fallback never starts xdg-open), so xdg-open is called directly.
+                        Process.Start("xdg-open", """" & TempFilePath & "aiae-aircraftcheck.log""")
                     Else
                         MsgBox("All aircraft configuration are free of errors", MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
                     End If
                 End If
             Case Else
                 If File.Exists(TempFilePath & "aiae-aircraftcheck.log") Then
-                    Process.Start(TempFilePath & "aiae-aircraftcheck.log")
+                    Process.Start("xdg-open", """" & TempFilePath & "aiae-aircraftcheck.log""")
                 End If
         End Select
 
