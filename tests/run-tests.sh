@@ -16,10 +16,15 @@ export HOME="$box/home" XDG_CONFIG_HOME="$box/config" XDG_DATA_HOME="$box/data" 
        MONO_REGISTRY_PATH="$box/registry" MONO_IOMAP=all
 set +e
 classes=$(grep -ho "^Public Class [A-Za-z]*Tests" tests/AIAircraftEditor.Tests/*.vb | awk '{print "AI_Aircraft_Editor.Tests." $3}')
+# Arguments (e.g. -class X or -method Y) run just those tests, in one process.
+if [ $# -gt 0 ]; then
+    xvfb-run -a mono "$bin/xunit.console.exe" "$bin/AIAircraftEditor.Tests.exe" -noappdomain -parallel none "$@"
+    exit $?
+fi
 total=0; errors=0; failed=0; skipped=0
 for class in $classes; do
     out="$box/$class.log"
-    timeout 600 xvfb-run -a mono "$bin/xunit.console.exe" "$bin/AIAircraftEditor.Tests.exe" -noappdomain -parallel none -class "$class" "$@" 2>&1 | tee "$out"
+    timeout 600 xvfb-run -a mono "$bin/xunit.console.exe" "$bin/AIAircraftEditor.Tests.exe" -noappdomain -parallel none -class "$class" 2>&1 | tee "$out"
     line=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$out" | tail -1)
     if [ -z "$line" ]; then echo "$class: no summary (hung or crashed)"; errors=$((errors + 1)); total=$((total + 1)); continue; fi
     total=$((total + $(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line")))

@@ -361,11 +361,11 @@ Public Class SystemTests
                        c = c.Parent
                    Loop
                    f.fsx_new_wingspan.Focus()
-                   ' WM_CHAR "a" posted to the box (Mono's XplatUI; SendKeys does not reach it under Xvfb).
+                   ' WM_CHAR "." posted to the box (a lone "." passes the filter and Convert.ToDecimal throws) (Mono's XplatUI; SendKeys does not reach it under Xvfb).
                    Dim xplat = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
                    Dim msgType = GetType(Control).Assembly.GetType("System.Windows.Forms.Msg")
                    xplat.GetMethod("PostMessage", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {GetType(IntPtr), msgType, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing,
-                       {f.fsx_new_wingspan.Handle, [Enum].ToObject(msgType, &H102), New IntPtr(AscW("a"c)), IntPtr.Zero})
+                       {f.fsx_new_wingspan.Handle, [Enum].ToObject(msgType, &H102), New IntPtr(AscW("."c)), IntPtr.Zero})
                End Sub)
         ' No pumping here (Application.DoEvents does not route exceptions): the UI thread's own loop handles the key.
         Dim until = DateTime.Now.AddSeconds(10)

@@ -130,7 +130,7 @@ Public Module Ui
             SyncLock Answers
                 If Answers.Count > 0 Then wanted = Answers.Dequeue()
             End SyncLock
-            Dialogs.Add(f.Text & ": " & If(message, String.Join(" ", AllControls(f).OfType(Of Label)().Select(Function(l) l.Text))))
+            Dialogs.Add(f.Text & ": " & If(message, String.Join(" ", AllControls(f).OfType(Of Label)().Select(Function(l) l.Text).Concat(boxes.Select(Function(b) b.Text)))))
             If boxes.Count = 1 AndAlso InputText IsNot Nothing AndAlso message Is Nothing Then boxes(0).Text = InputText
             Dim button = buttons.FirstOrDefault(Function(b) wanted IsNot Nothing AndAlso b.Text.Replace("&", "").Equals(wanted, StringComparison.OrdinalIgnoreCase))
             If button Is Nothing Then button = buttons.FirstOrDefault(Function(b) {"OK", "Yes", "Close"}.Contains(b.Text.Replace("&", "")))
