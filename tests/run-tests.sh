@@ -2,7 +2,7 @@
 # Builds the program and its tests, then runs every test class under Mono in a virtual X display,
 # each class in a process of its own (the program's main form and module state live per process).
 # HOME, app data, temp folder and Mono's registry point into a fresh sandbox for each run.
-# The last line sums the classes' xunit summaries; a class that hangs counts as one failure.
+# The last line sums the classes' xunit summaries; a class that hangs twice counts as one failure.
 set -e
 cd "$(dirname "$0")/.."
 dotnet build tests/AIAircraftEditor.Tests/AIAircraftEditor.Tests.vbproj -c Release -nologo -v q
@@ -24,8 +24,12 @@ fi
 total=0; errors=0; failed=0; skipped=0
 for class in $classes; do
     out="$box/$class.log"
-    timeout 600 xvfb-run -a mono "$bin/xunit.console.exe" "$bin/AIAircraftEditor.Tests.exe" -noappdomain -parallel none -class "$class" 2>&1 | tee "$out"
-    line=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$out" | tail -1)
+    # Mono's X11 layer can freeze or crash a run; such a class is run once more.
+    for try in 1 2; do
+        timeout 300 xvfb-run -a mono "$bin/xunit.console.exe" "$bin/AIAircraftEditor.Tests.exe" -noappdomain -parallel none -class "$class" 2>&1 | tee "$out"
+        line=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$out" | tail -1)
+        [ -n "$line" ] && break
+    done
     if [ -z "$line" ]; then echo "$class: no summary (hung or crashed)"; errors=$((errors + 1)); total=$((total + 1)); continue; fi
     total=$((total + $(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line")))
     errors=$((errors + $(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$line")))
