@@ -26,7 +26,7 @@ for class in $classes; do
     out="$box/$class.log"
     # Mono's X11 layer can freeze or crash a run; such a class is run once more.
     for try in 1 2; do
-        timeout 150 xvfb-run -a mono "$bin/xunit.console.exe" "$bin/AIAircraftEditor.Tests.exe" -noappdomain -parallel none -class "$class" 2>&1 | tee "$out"
+        xvfb-run -a timeout -k 5 150 mono "$bin/xunit.console.exe" "$bin/AIAircraftEditor.Tests.exe" -noappdomain -parallel none -class "$class" 2>&1 | tee "$out"
         line=$(grep -E 'Total: [0-9]+, Errors: [0-9]+, Failed: [0-9]+' "$out" | tail -1)
         [ -n "$line" ] && break
     done
