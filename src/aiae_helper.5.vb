@@ -153,7 +153,13 @@ Partial Module aiae_helper
             proc.Dispose()
             ShellExecute = True
         Catch
-            ShellExecute = False
+            ' Mono's own shell fallback starts no default program on Linux, so xdg-open is asked directly.
+            Try
+                Process.Start("xdg-open", """" & [File].Replace("\"c, IO.Path.DirectorySeparatorChar) & """").Dispose()
+                ShellExecute = True
+            Catch
+                ShellExecute = False
+            End Try
         End Try
     End Function
 

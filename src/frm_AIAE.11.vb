@@ -315,15 +315,14 @@ Partial Public Class frm_AIAE
                     Dim logFile As New FileInfo(TempFilePath & "aiae-aircraftcheck.log")
                     Dim FileLen = logFile.Length
                     If FileLen > 0 Then
-                        ' Mono cannot open a document by its name (its shell fallback never starts xdg-open), so xdg-open is called directly.
-                        Process.Start("xdg-open", """" & TempFilePath & "aiae-aircraftcheck.log""")
+                        ShellExecute(TempFilePath & "aiae-aircraftcheck.log")
                     Else
                         MsgBox("All aircraft configuration are free of errors", MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
                     End If
                 End If
             Case Else
                 If File.Exists(TempFilePath & "aiae-aircraftcheck.log") Then
-                    Process.Start("xdg-open", """" & TempFilePath & "aiae-aircraftcheck.log""")
+                    ShellExecute(TempFilePath & "aiae-aircraftcheck.log")
                 End If
         End Select
 

@@ -455,15 +455,14 @@ Partial Public Class frm_AIAE
                 Dim fi As New System.IO.FileInfo(TempFilePath & "aiae-aircraftcheck.log")
                 Dim FileSizeInBytes As Long = fi.Length
                 If FileSizeInBytes > 0 Then
-                    ' Mono cannot open a document by its name (its shell fallback never starts xdg-open), so xdg-open is called directly.
-                    System.Diagnostics.Process.Start("xdg-open", """" & TempFilePath & "aiae-aircraftcheck.log""")
+                    ShellExecute(TempFilePath & "aiae-aircraftcheck.log")
                 Else
                     MsgBox("This aircraft configuration is free of errors", 262208)
                 End If
             End If
         Else
             If File.Exists(TempFilePath & "aiae-aircraftcheck.log") Then
-                System.Diagnostics.Process.Start("xdg-open", """" & TempFilePath & "aiae-aircraftcheck.log""")
+                ShellExecute(TempFilePath & "aiae-aircraftcheck.log")
             End If
         End If
 

@@ -64,9 +64,9 @@ Partial Public Class frm_AIAE
             Fsize = fInfo.Length
 
             If Fsize > 0 Then
-                ' Process.Start opens the log with whatever program is associated with its file
+                ' ShellExecute opens the log with whatever program is associated with its file
                 ' type.
-                System.Diagnostics.Process.Start(MCXLogPath)
+                ShellExecute(MCXLogPath)
             Else
                 MsgBox("The log file is empty", vbInformation + vbSystemModal)
             End If

@@ -163,8 +163,9 @@ Public Class SystemTests
         Assert.Equal(My.Computer.FileSystem.Drives.Count, Ui.Get(Function() f.cmb_DriveList.Items.Count))
         Assert.False(Ui.Get(Function() FormIsLoading))
 
-        ' Open Aircraft.CFG: Mono 6.8 does not hand a data file to xdg-open, even with xdg-utils installed (see report).
+        Ui.RecordOpener()
         Ui.Run(Sub() f.ToolStripMenuFile_OpenCFGFile.PerformClick())
+        Assert.True(Ui.Opened(ac & "/aircraft.cfg"), "aircraft.cfg not handed to xdg-open")
 
         ' Mono finds explorer.exe in the current folder (or PATH): the stand-in sits beside the program.
         Dim programDir = Path.GetDirectoryName(GetType(frm_AIAE).Assembly.Location)
@@ -192,7 +193,7 @@ Public Class SystemTests
         End Try
     End Function
 
-    ' ---- Job 15: "Log-Files..." lists the logs and deletes the selected one (Open: see the report, xdg-open).
+    ' ---- Job 15: "Log-Files..." lists the logs, opens and deletes the selected one.
     <Fact>
     Public Sub LogFilesListsAndDeletesTheLogs()
         Dim logDir = Path.Combine(AppData, "AI-Aircraft Editor")
@@ -204,12 +205,14 @@ Public Class SystemTests
         File.WriteAllText(Path.Combine(logDir, "AI-Aircraft-Editor_2020-01-01_00-00-00.log"), "session 1" & vbLf)
         Dim f = Ui.MainForm()
         Ui.Run(Sub() If Not f.Visible Then f.Show())
+        Ui.RecordOpener()
         Ui.Run(Sub()
                    AddHandler Application.Idle, AddressOf NoteLogList
                    f.ToolStripMenuFile_ViewLogs.PerformClick()
                    RemoveHandler Application.Idle, AddressOf NoteLogList
-               End Sub, "Delete")
+               End Sub, "Open", "Delete")
         Assert.Equal({"AI-Aircraft-Editor.log   (0.0 KB)", "AI-Aircraft-Editor_2020-01-01_00-00-00.log   (0.0 KB)"}, LogList)
+        Assert.True(Ui.Opened(Path.Combine(logDir, "AI-Aircraft-Editor.log")), "log not handed to xdg-open")
         Assert.Contains("Do you want to delete this log file?", ConfirmText)
         Assert.Equal({"AI-Aircraft-Editor_2020-01-01_00-00-00.log"}, Directory.GetFiles(logDir).Select(Function(x) Path.GetFileName(x)).ToArray())
     End Sub
@@ -270,12 +273,13 @@ Public Class SystemTests
         Assert.Equal(s1("checked"), s2("checkedAtStart"))
         Assert.Equal(s1("checkedAtStart"), s2("checked"))
     End Sub
-    ' ---- Jobs 61, 59, 60: About box (version; Esc closes); Open Manual (Mono cannot hand the pdf
-    ' on, see report: the program goes on); the web items enabled only when the network is there.
+    ' ---- Jobs 61, 59, 60: About box (version; Esc closes); Open Manual hands the pdf to xdg-open;
+    ' the web items enabled, and opening their page, only when the network is there.
     <Fact>
     Public Sub HelpMenuShowsAboutOpensManualAndWebItemsFollowTheNetwork()
         Dim f = Ui.MainForm()
         Ui.Run(Sub() If Not f.Visible Then f.Show())
+        Ui.RecordOpener()
         Ui.Run(Sub() f.ToolStripMenuHelp_About.PerformClick())
         Assert.StartsWith("About AI-Aircraft Editor: ", Ui.DialogText())
         Assert.Contains("Version " & Ui.Get(Function() Application.ProductVersion), Ui.DialogText())
@@ -289,9 +293,13 @@ Public Class SystemTests
 
         Ui.Run(Sub() f.ToolStripMenuHelp_OpenManual.PerformClick())
         Assert.Equal("", Ui.DialogText())
+        Assert.True(Ui.Opened(Path.Combine(Path.GetDirectoryName(GetType(frm_AIAE).Assembly.Location), "Manual", "AI-Editor-Readme.pdf")), "manual not handed to xdg-open")
 
         Dim online = Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable()
         Assert.Equal({online, online, online}, Ui.Get(Function() {f.ToolStripMenuHelp_VisitGalraFen.Enabled, f.ToolStripMenuHelp_ReleaseNotes.Enabled, f.ToolStripMenuHelp_WebFeedback.Enabled}))
+        Ui.RecordOpener()
+        Ui.Run(Sub() f.ToolStripMenuHelp_ReleaseNotes.PerformClick())
+        Assert.Equal(online, Ui.Opened(If(online, "http://www.appvendor.example/app_patches/aiae-releasenotes.html", Nothing)))
     End Sub
     ' ---- Job 4: "Check for update..." against a feed served on this machine (the web proxy points
     ' at it, so the real host is never asked): newer (also by the last part only) -> available;

@@ -89,6 +89,25 @@ Public Module Ui
         Return True
     End Function
 
+    Private ReadOnly OpenedList As String = Path.Combine(Path.GetTempPath(), "opener", "opened.txt")
+
+    ''' <summary>Puts an xdg-open on this process's PATH that records what it is given, and clears the record.</summary>
+    Public Sub RecordOpener()
+        Dim bin = Path.GetDirectoryName(OpenedList)
+        If Not File.Exists(Path.Combine(bin, "xdg-open")) Then
+            Directory.CreateDirectory(bin)
+            File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & OpenedList & """" & vbLf)
+            Process.Start("chmod", "+x """ & Path.Combine(bin, "xdg-open") & """").WaitForExit()
+        End If
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(bin & ":") Then Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
+        File.Delete(OpenedList)
+    End Sub
+
+    ''' <summary>Whether the recording xdg-open was given this file, or anything when file is Nothing.</summary>
+    Public Function Opened(file As String) As Boolean
+        Return WaitFor(Function() IO.File.Exists(OpenedList) AndAlso (file Is Nothing OrElse IO.File.ReadAllText(OpenedList).Trim = file), If(file Is Nothing, 1, 5))
+    End Function
+
     Public Function [Get](Of T)(f As Func(Of T)) As T
         Dim result As T
         Invoke(Sub() result = f())

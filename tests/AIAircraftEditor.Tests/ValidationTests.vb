@@ -1,22 +1,12 @@
 ''' <summary>Jobs 49-52: validation reports (Tools ▸ Validate…, Settings ▸ report style) and the [Radios] repair.</summary>
 Public Class ValidationTests
     Private Shared ReadOnly Report As String = Path.Combine(Path.GetTempPath(), "aiae-aircraftcheck.log")
-    Private Shared ReadOnly Opened As String = Path.Combine(Path.GetTempPath(), "opener", "opened.txt")
-
-    ''' <summary>The report is opened with xdg-open: a stand-in on this process's PATH records what it was given.</summary>
-    Shared Sub New()
-        Dim bin = Path.GetDirectoryName(Opened)
-        Directory.CreateDirectory(bin)
-        File.WriteAllText(Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Opened & """" & vbLf)
-        Process.Start("chmod", "+x """ & Path.Combine(bin, "xdg-open") & """").WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
-    End Sub
 
     ''' <summary>Picks Settings ▸ report style n (0 Overview, 1 Detailed, 2 Error), then clicks the Tools item; returns the report text.</summary>
     Private Shared Function RunReport(style As Integer, clickTool As Func(Of frm_AIAE, ToolStripMenuItem), ParamArray answers As String()) As String
         Dim f = Ui.MainForm()
         File.Delete(Report)
-        File.Delete(Opened)
+        Ui.RecordOpener()
         Ui.Run(Sub()
                    Select Case style
                        Case 0 : f.ToolStripMenuSettings_Report1.PerformClick()
@@ -32,10 +22,6 @@ Public Class ValidationTests
         Ui.Run(Sub() Ui.MainForm().ToolStripMenuSettings_Report1.PerformClick())
     End Sub
 
-    Private Shared Function WasOpened() As Boolean
-        Return Ui.WaitFor(Function() File.Exists(Opened) AndAlso File.ReadAllText(Opened).Trim = Report, 5)
-    End Function
-
     Private Shared Function Count(text As String, part As String) As Integer
         Return (text.Length - text.Replace(part, "").Length) \ part.Length
     End Function
@@ -50,7 +36,7 @@ Public Class ValidationTests
         Assert.False(Ui.Get(Function() f.ToolStripMenuTools_ValidateAllAircraftBelow.Enabled))
         Try
             Dim text = RunReport(0, Function(m) m.ToolStripMenuTools_ValidateAircraft)
-            Assert.True(WasOpened(), "report not opened")
+            Assert.True(Ui.Opened(Report), "report not opened")
             Assert.Equal("Validate aircraft (Overview)", Ui.Get(Function() f.ToolStripMenuTools_ValidateAircraft.Text))
             Assert.Contains("Overview Report for """ & ac & """ *", text)
             For Each line In {Rep_SecNum & "2", Rep_SecSeq & "yes", Rep_SecVal & "yes", Rep_TitDup & "no", Rep_TitVal & "yes",
@@ -62,7 +48,7 @@ Public Class ValidationTests
             Assert.DoesNotContain("Detailed Model Report", text)
 
             text = RunReport(1, Function(m) m.ToolStripMenuTools_ValidateAircraft)
-            Assert.True(WasOpened(), "report not opened")
+            Assert.True(Ui.Opened(Report), "report not opened")
             Assert.Equal("Validate aircraft (Detailed)", Ui.Get(Function() f.ToolStripMenuTools_ValidateAircraft.Text))
             Assert.Contains("Detailed Report for", text)
             Assert.Contains("Detailed Model Report", text)
@@ -82,7 +68,7 @@ Public Class ValidationTests
             Dim text = RunReport(2, Function(m) m.ToolStripMenuTools_ValidateAircraft)
             Assert.Equal("", text)
             Assert.Contains("This aircraft configuration is free of errors", Ui.DialogText())
-            Assert.False(File.Exists(Opened))
+            Assert.False(Ui.Opened(Nothing))
         Finally
             BackToOverview()
         End Try
@@ -114,7 +100,7 @@ Audio.1=1
         Ui.SelectFolder(ac, "No", "No", "No", "No")
         Try
             Dim text = RunReport(2, Function(m) m.ToolStripMenuTools_ValidateAircraft)
-            Assert.True(WasOpened(), "report not opened")
+            Assert.True(Ui.Opened(Report), "report not opened")
             Assert.Equal(1, Count(text, "Error Report for """ & ac & """ *"))
             Assert.True(text.StartsWith("*"), text)
             ' only errors: no "yes" lines of passed checks
@@ -155,7 +141,7 @@ Audio.1=1
         Ui.Run(Sub() AddHandler f.ToolStripStatusAIAE_ProgressLabel.TextChanged, record)
         Try
             Dim text = RunReport(1, Function(m) m.ToolStripMenuTools_ValidateAllAircraftBelow)
-            Assert.True(WasOpened(), "report not opened")
+            Assert.True(Ui.Opened(Report), "report not opened")
             Assert.Contains("Completed analyzing all aircraft below folder:" & vbCrLf & vbCrLf & parent, Ui.DialogText())
             Assert.Equal(2, Count(text, "Detailed Report for"))
             Assert.Contains("Report for """ & a, text)
