@@ -185,6 +185,9 @@ Partial Module aiae_helper
     Public Function GetConfigurationFile() As String
         ' This is the per-user local settings path, and the file may not exist yet.
         Dim config As System.Configuration.Configuration = ConfigurationManager.OpenExeConfiguration(ConfigurationUserLevel.PerUserRoamingAndLocal)
+        ' Mono reports a path here that its settings provider does not use; the provider knows its own file.
+        Dim monoProvider As Type = GetType(LocalFileSettingsProvider).Assembly.GetType("System.Configuration.CustomizableFileSettingsProvider")
+        If monoProvider IsNot Nothing Then Return CStr(monoProvider.GetProperty("UserLocalFullPath", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing))
         Return config.FilePath
     End Function
 

@@ -237,7 +237,8 @@ Partial Public Class frm_AIAE
 
         CurrentSettingsFile = GetConfigurationFile()
         SettingsDir = System.IO.Path.GetDirectoryName(CurrentSettingsFile)
-        SettingsDir = Mid(SettingsDir, 1, InStrRev(SettingsDir.ToString, "\", InStrRev(SettingsDir.ToString, "\") + 1))
+        ' Windows keeps a folder per version in the program's settings folder; Mono keeps the file in that folder itself.
+        If System.IO.Path.DirectorySeparatorChar = "\"c Then SettingsDir = Mid(SettingsDir, 1, InStrRev(SettingsDir.ToString, "\", InStrRev(SettingsDir.ToString, "\") + 1))
 
         If MsgBox("You only need to delete the application settings if they are corrupted, e.g. the colors of the viewer are not sticking." & vbNewLine & vbNewLine & "Do you want to delete the current setting file:" & vbNewLine & vbNewLine & CurrentSettingsFile, 16 + 4) = MsgBoxResult.Yes Then
             IsDeleteSettings = True

@@ -6,7 +6,10 @@ Namespace My
         ' Mono's settings provider writes a setting that was never assigned as an empty value, so a
         ' default such as AIAE_AppCommentSeparator "//" or AIA_KeySort_1 "title" would read back as ""
         ' after a Save. Assigning every setting its own value before each save writes them all in full.
+        ' After "Delete AIAE settings..." nothing is written back (window place, save on exit), so the
+        ' restart reads the defaults.
         Private Sub MySettings_SettingsSaving(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles Me.SettingsSaving
+            If IsDeleteSettings Then e.Cancel = True : Return
             For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
                 Me(p.Name) = Me(p.Name)
             Next

@@ -2,7 +2,8 @@
 ''' Lets a test run the program in a process of its own, for the jobs that start or end the process:
 ''' "[args] start [select=folder]" starts it as the program does (My.Application with its splash
 ''' screen), answers message boxes with OK, selects the folder in the tree if given, clicks the menu
-''' items named by "click=Name1,Name2" (issue 9: settings toggles, update check), writes what the main window shows
+''' items named by "click=Name1,Name2" (issue 9: settings toggles, update check; "yes" answers Yes instead of OK,
+''' and a restart with the same arguments clicks nothing), writes what the main window shows
 ''' (with the ticked Settings menu items) into start-state.txt in the temp folder, then clicks File > Exit.
 ''' </summary>
 Public Module Program
@@ -10,6 +11,9 @@ Public Module Program
         If Not args.Contains("start") Then Return
         Dim folder = args.Where(Function(a) a.StartsWith("select=")).Select(Function(a) a.Substring(7)).FirstOrDefault()
         Dim clicks = args.Where(Function(a) a.StartsWith("click=")).SelectMany(Function(a) a.Substring(6).Split(","c)).ToArray()
+        Dim clicked = Path.Combine(Path.GetTempPath(), "start-clicked.txt")
+        If File.Exists(clicked) Then clicks = {}
+        File.WriteAllText(clicked, "")
         Dim checkedAtStart = ""
         Dim ticked = Function(f As frm_AIAE) String.Join(",", f.ToolStripMenu_Settings.DropDownItems.OfType(Of ToolStripMenuItem)().Where(Function(m) m.Checked).Select(Function(m) m.Name))
         Dim splashSeen = False
@@ -20,7 +24,7 @@ Public Module Program
                                If Application.OpenForms.OfType(Of frm_LoadScreen)().Any() Then splashSeen = True
                                For Each box In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Modal).ToList()
                                    messages.Add(CStr(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)?.GetValue(box)))
-                                   box.DialogResult = DialogResult.OK
+                                   box.DialogResult = If(args.Contains("yes"), DialogResult.Yes, DialogResult.OK)
                                Next
                                Dim f = Application.OpenForms.OfType(Of frm_AIAE)().FirstOrDefault()
                                If f Is Nothing OrElse Not f.Visible Then Return
@@ -28,8 +32,9 @@ Public Module Program
                                    shownAt = DateTime.Now
                                    If folder IsNot Nothing Then f.ExpTree1.ExpandANode(ExpTreeLib.CShItem.GetCShItem(folder), True)
                                    checkedAtStart = ticked(f)
+                                   ' Clicked after this tick, so the timer answers the boxes they open.
                                    For Each item In clicks
-                                       f.MenuStripAIAE.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)()).First(Function(i) i.Name = item).PerformClick()
+                                       f.BeginInvoke(New Action(AddressOf f.MenuStripAIAE.Items.OfType(Of ToolStripMenuItem)().SelectMany(Function(m) m.DropDownItems.Cast(Of ToolStripItem)()).First(Function(i) i.Name = item).PerformClick))
                                    Next
                                End If
                                If DateTime.Now < shownAt.AddSeconds(3) Then Return
@@ -42,6 +47,6 @@ Public Module Program
                                f.ToolStripMenuFile_CloseApp.PerformClick()
                            End Sub
         t.Start()
-        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso Not a.StartsWith("select=") AndAlso Not a.StartsWith("click=")).ToArray())
+        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso a <> "yes" AndAlso Not a.StartsWith("select=") AndAlso Not a.StartsWith("click=")).ToArray())
     End Sub
 End Module

@@ -14,6 +14,7 @@ Public Class SystemTests
     Private Const P3D4Key As String = "SOFTWARE\Lockheed Martin\Prepar3D v4"
 
     Private Shared ReadOnly AppData As String = Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData)
+    Private Shared ReadOnly LocalAppData As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData)
 
     ' A managed exe carrying a PE version resource with the given file version, as a sim's exe.
     Private Shared Sub MakeExe(file As String, version As String)
@@ -230,13 +231,20 @@ Public Class SystemTests
             yes.PerformClick()
         Next
     End Sub
-    ' Runs the program in a process of its own (Program.vb), which clicks File > Exit.
+    ' Runs the program in a process of its own (Program.vb), which clicks File > Exit; a restart
+    ' writes the state from a process of its own.
     Private Shared Function StartProgram(ParamArray args As String()) As Dictionary(Of String, String)
         Dim state = Path.Combine(Path.GetTempPath(), "start-state.txt")
         File.Delete(state)
+        File.Delete(Path.Combine(Path.GetTempPath(), "start-clicked.txt"))
         File.Delete(Path.Combine(Path.GetTempPath(), "aiae_watchdog.log")) ' left by the main form of this process
         Dim p = Process.Start(New ProcessStartInfo("mono", """" & GetType(SystemTests).Assembly.Location & """ " & String.Join(" ", args.Select(Function(a) """" & a & """")) & " start") With {.UseShellExecute = False})
         Assert.True(p.WaitForExit(90000), "the program did not end after File > Exit")
+        Dim until = DateTime.Now.AddSeconds(60)
+        Do Until File.Exists(state) OrElse DateTime.Now > until
+            Threading.Thread.Sleep(200)
+        Loop
+        Threading.Thread.Sleep(500)
         Return File.ReadAllLines(state).ToDictionary(Function(l) l.Split("="c)(0), Function(l) l.Substring(l.IndexOf("="c) + 1))
     End Function
 
@@ -273,6 +281,18 @@ Public Class SystemTests
         Assert.Equal(s1("checked"), s2("checkedAtStart"))
         Assert.Equal(s1("checkedAtStart"), s2("checked"))
     End Sub
+    ' ---- Job 58: "Delete AIAE settings..." deletes the settings file; the restart shows the defaults.
+    <Fact>
+    Public Sub DeleteSettingsRestartsWithTheDefaults()
+        For Each old In Directory.GetDirectories(LocalAppData, "AIAircraftEditor.Tests.exe_Url_*", SearchOption.AllDirectories)
+            Directory.Delete(old, True)
+        Next
+        Dim defaults = StartProgram()("checkedAtStart")
+        Assert.NotEqual(defaults, StartProgram("click=ToolStripMenuSettings_StrictModelMode")("checked"))
+        ' The first process deletes and restarts; the state comes from the restarted one.
+        Assert.Equal(defaults, StartProgram("yes", "click=ToolStripMenuSettings_DeleteSettings")("checkedAtStart"))
+    End Sub
+
     ' ---- Jobs 61, 59, 60: About box (version; Esc closes); Open Manual hands the pdf to xdg-open;
     ' the web items enabled, and opening their page, only when the network is there.
     <Fact>
