@@ -263,6 +263,7 @@ Public Class LoadTests
         File.WriteAllBytes(Path.Combine(fsx, "b737x.mdl"), Mdl("MDLX", 20))
         Directory.CreateDirectory(Path.Combine(ac, "model.none"))
         Directory.CreateDirectory(Path.Combine(ac, "models_old"))
+        Ui.MainForm() ' its constructor gives the table its columns, as at start-up
         Dim rows = Ui.Get(Function()
                               ModelDataTable.Clear()
                               BuildModelList(ac & "\")

@@ -136,6 +136,7 @@ Public Class SystemTests
         File.WriteAllText(cfg, "[DiscoveryPath.0]" & vbCrLf & "Path=" & disc & vbCrLf & "Title=Addons" & vbCrLf)
         Dim json = Path.Combine(Ui.Get(Function() Application.StartupPath), "AIAE-SimObjects.json")
         Dim f = Ui.MainForm()
+        Ui.Run(Sub() If Not f.Visible Then f.Show())
         Try
             Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "Yes", "OK")
             Assert.Contains("The SimObjects paths have been re-analyzed", Ui.DialogText())
