@@ -38,6 +38,7 @@ for class in $classes; do
     out="$box/$class.log"
     run 120 -class "$class"
     if [ -n "$line" ]; then add; continue; fi
+    echo "$class: no summary (hung or crashed); its tests run one per process"
     # Mono's X11 layer can freeze or crash a run (the program's loading animation is a second UI
     # thread), so the tests of such a class are run one per process, each up to three times.
     file=$(grep -l "^Public Class ${class##*.}\b" tests/AIAircraftEditor.Tests/*.vb)
