@@ -38,6 +38,14 @@ Public Class EditSaveTests
         grid.GetType().GetMethod(eventMethod, BindingFlags.Instance Or BindingFlags.NonPublic, Nothing, {GetType(DataGridViewCellEventArgs)}, Nothing).Invoke(grid, {New DataGridViewCellEventArgs(col, row)})
     End Sub
 
+    ' A mouse click as Mono's grid gets it: button down, click and up in the middle of the cell.
+    Private Shared Sub MouseClick(grid As DataGridView, col As Integer, row As Integer)
+        Dim r = grid.GetCellDisplayRectangle(col, row, False)
+        For Each m In {"OnMouseDown", "OnMouseClick", "OnMouseUp"}
+            grid.GetType().GetMethod(m, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(grid, {New MouseEventArgs(MouseButtons.Left, 1, r.X + r.Width \ 2, r.Y + r.Height \ 2, 0)})
+        Next
+    End Sub
+
     ' A button clicks only where the user sees it: its tab is brought to the front first.
     Private Shared Sub Press(button As Button)
         Dim page As Control = button.Parent
@@ -112,14 +120,21 @@ Public Class EditSaveTests
     Public Sub Job19_SelColumnSpaceKeyAndContextMenuTickRows()
         Load()
         Dim f = Ui.MainForm()
-        Ui.Run(Sub() ClickCell(f.DataGridView1, "OnCellClick", 0, 0))
+        Ui.Run(Sub() MouseClick(f.DataGridView1, 0, 0))
         Assert.Equal("True,False", Ticks(f))
+        ' Space on a data cell (with the key's messages behind it) ticks row 1; after a click
+        ' elsewhere both ticks and the cell's text stay.
         Ui.Run(Sub()
                    f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(2)
                    f.DataGridView1.GetType().GetMethod("OnPreviewKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1, {New PreviewKeyDownEventArgs(Keys.Space)})
+                   For Each msg In {&H100, &H102, &H101}
+                       f.DataGridView1.GetType().GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.DataGridView1, {Message.Create(f.DataGridView1.Handle, msg, New IntPtr(&H20), IntPtr.Zero)})
+                   Next
                    f.DataGridView1.Refresh()
                End Sub)
+        Ui.Run(Sub() MouseClick(f.DataGridView1, 2, 0))
         Assert.Equal("True,True", Ticks(f))
+        Assert.Equal("Test 737 DLH", Ui.Get(Function() CStr(f.DataGridView1.Rows(1).Cells(2).Value)))
         Assert.Equal(Drawing.Color.LightSkyBlue, Ui.Get(Function() f.DataGridView1.Rows(1).DefaultCellStyle.BackColor))
         Ui.Run(Sub() f.ToolStripGrid_SelectNone.PerformClick())
         Assert.Equal("False,False", Ticks(f))
