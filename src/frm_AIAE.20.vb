@@ -436,6 +436,7 @@ nextIteration:
         ' from it.
         CreateCFGBackup("[fltsim.x] section and texture deleted (texture deletion can't be undone)")
 
+        DataGridViewClear = True ' Rows.Remove below fires SelectionChanged while the removed row, whose texture folder is gone, is current
         If ContextMenuGrid.Items(0).Text = "Delete [fltsim." & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(1).Value & "] section" Then
 
             If DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value.ToLower = "texture" Then
@@ -555,6 +556,7 @@ nextIteration:
             ToolStripStatusAIAE_CountVariations.Text = DataGridView1.RowCount & " aircraft variations defined"
 
         End If
+        DataGridViewClear = False
 
         'renumber all remaining sections
         Wait(1)

@@ -124,6 +124,7 @@ ui_type=737-800
         Dim f = Ui.MainForm()
         SetCurrentRow(0)
         Ui.Run(Sub() f.ToolStripGrid_DeleteSectionTexture.PerformClick(), "Yes")
+        Assert.DoesNotContain("not found", Ui.DialogText())
         Assert.False(Directory.Exists(Path.Combine(ac, "texture.KLM")))
         Assert.True(Directory.Exists(Path.Combine(ac, "texture.DLH")))
         Assert.Equal({"0:Test 737 DLH", "1:Test 737 SAS"}, Titles())
