@@ -201,14 +201,16 @@ Partial Public Class frm_AIAE
 
         'Initializes a new instance of the Regex class.
         Dim CharsAllowed As New Regex("[^0-9.]")
-        'Removes any characters from text that are Not listed in Chars Allowed.
+        'Removes any characters from text that are Not listed in Chars Allowed; the caret stays behind the characters kept before it.
+        Dim Caret As Integer = CharsAllowed.Replace(fsx_new_wingspan.Text.Substring(0, fsx_new_wingspan.SelectionStart), "").Length
         fsx_new_wingspan.Text = CharsAllowed.Replace(fsx_new_wingspan.Text, "")
+        fsx_new_wingspan.SelectionStart = Caret
 
         Dim temp As Decimal
 
-        'If L=0 then reset
-        If (fsx_new_wingspan.Text.Length > 0 And fsx_new_wingspan.Text <> "+" And fsx_new_wingspan.Text <> "-") Then
-            temp = Convert.ToDecimal(fsx_new_wingspan.Text) * 0.3048
+        'If L=0 or no number (".", "1.2.3") then reset
+        If Decimal.TryParse(fsx_new_wingspan.Text, temp) Then
+            temp = temp * 0.3048
             fsx_new_meter.Text = temp.ToString
             temp = temp / 2
             fsx_new_half.Text = temp.ToString

@@ -223,6 +223,19 @@ Public Class EditSaveTests
         ' O18: a letter in the new span box was kept and made Convert.ToDecimal throw.
         Ui.Run(Sub() f.fsx_new_wingspan.Text = "12a")
         Assert.Equal("12", Ui.Get(Function() f.fsx_new_wingspan.Text))
+        ' Typed key by key, a letter between two digits leaves the digits in order.
+        Ui.Run(Sub()
+                   f.fsx_new_wingspan.Text = ""
+                   For Each c In "1b2"
+                       f.fsx_new_wingspan.GetType().GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(f.fsx_new_wingspan, {Message.Create(f.fsx_new_wingspan.Handle, &H102, New IntPtr(AscW(c)), IntPtr.Zero)})
+                   Next
+               End Sub)
+        Assert.Equal("12|3.6576", Ui.Get(Function() f.fsx_new_wingspan.Text & "|" & f.fsx_new_meter.Text))
+        ' Text that is no number is taken as an empty box.
+        For Each t In {".", "1.2.3"}
+            Ui.Run(Sub() f.fsx_new_wingspan.Text = t)
+            Assert.Equal("", Ui.Get(Function() f.fsx_new_meter.Text))
+        Next
         ' O17: + ( ) * $ passed the prop_anim_ratio filter.
         Ui.Run(Sub() f.txt_prop_anim_ratio.Text = "-1.5)*+$x")
         Assert.Equal("-1.5", Ui.Get(Function() f.txt_prop_anim_ratio.Text))
