@@ -131,6 +131,9 @@ Partial Public Class frm_AIAE
             If File.Exists(ExpTree1.SelectedItem.Path & "\" & ThisConfigFile) Then
                 ReadINIFile(ExpTree1.SelectedItem.Path & "\" & ThisConfigFile)
                 AlreadyLoaded = True
+                ' The node-selected path that counts the panel folders is skipped now that AlreadyLoaded is set.
+                txt_CountPanel.Text = Trim(Directory.GetDirectories(ExpTree1.SelectedItem.Path, "panel*.*").Count)
+                txt_CountOwlPanel.Text = Trim(Directory.GetDirectories(ExpTree1.SelectedItem.Path, "owl.panel*.*").Count)
             Else
                 MsgBox("Some strange error occured here - can't read this aircraft.cfg" & vbCrLf & ExpTree1.SelectedItem.Path & "\" & ThisConfigFile, MsgBoxStyle.Critical + MsgBoxStyle.SystemModal)
             End If

@@ -40,7 +40,7 @@ Public Module Program
                                If DateTime.Now < shownAt.AddSeconds(3) Then Return
                                t.Stop()
                                File.WriteAllLines(Path.Combine(Path.GetTempPath(), "start-state.txt"), {
-                                   "caption=" & f.Text, "splash=" & splashSeen, "rows=" & f.DataGridView1.Rows.Count,
+                                   "caption=" & f.Text, "splash=" & splashSeen, "rows=" & f.DataGridView1.Rows.Count, "panels=" & f.txt_CountPanel.Text & "/" & f.txt_CountOwlPanel.Text,
                                    "folder=" & If(f.ExpTree1.SelectedItem Is Nothing, "", f.ExpTree1.SelectedItem.Path),
                                    "state=" & f.WindowState.ToString(),
                                    "checkedAtStart=" & checkedAtStart, "checked=" & ticked(f), "messages=" & String.Join(" | ", messages).Replace(vbCr, " ").Replace(vbLf, " ")})
