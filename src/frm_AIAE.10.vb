@@ -129,7 +129,9 @@ Partial Public Class frm_AIAE
                 End If
             Case Is = "P33"
                 SimObjectsFile = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Lockheed Martin\Prepar3D v3\simobjects.cfg"
-                ReDim SimFolders_P33(0)
+                ' Emptied to Nothing, not to one empty element, so the folders that
+                ' FillSimObjectStruct appends later start at index 0.
+                SimFolders_P33 = Nothing
                 If Not (P3Dv3Path) Is Nothing Then
                     FSXSESimObjectPath = (P3Dv3Path).Substring(0, 3)
                     SimRootPath = P3Dv3Path
@@ -138,7 +140,7 @@ Partial Public Class frm_AIAE
                 SimObjectsFile = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Lockheed Martin\Prepar3D v4\simobjects.cfg"
                 AddOnsFile = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Lockheed Martin\Prepar3D v4\add-ons.cfg"
                 P4PackagesFile = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\Prepar3D v4 Add-ons"
-                ReDim SimFolders_P34(0)
+                SimFolders_P34 = Nothing
                 If Not (P3Dv4Path) Is Nothing Then
                     FSXSESimObjectPath = (P3Dv4Path).Substring(0, 3)
                     SimRootPath = P3Dv4Path
@@ -147,7 +149,7 @@ Partial Public Class frm_AIAE
                 SimObjectsFile = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Lockheed Martin\Prepar3D v5\simobjects.cfg"
                 AddOnsFile = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Lockheed Martin\Prepar3D v5\add-ons.cfg"
                 P5AddOnFolder = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\Prepar3D v5 Add-ons"
-                ReDim SimFolders_P35(0)
+                SimFolders_P35 = Nothing
                 If Not (P3Dv5Path) Is Nothing Then
                     FSXSESimObjectPath = (P3Dv5Path).Substring(0, 3)
                     SimRootPath = P3Dv5Path
@@ -156,7 +158,7 @@ Partial Public Class frm_AIAE
                 SimObjectsFile = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Lockheed Martin\Prepar3D v6\simobjects.cfg"
                 AddOnsFile = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\Lockheed Martin\Prepar3D v6\add-ons.cfg"
                 P6AddOnFolder = Environment.GetFolderPath(Environment.SpecialFolder.Personal) & "\Prepar3D v6 Add-ons"
-                ReDim SimFolders_P36(0)
+                SimFolders_P36 = Nothing
                 If Not (P3Dv6Path) Is Nothing Then
                     FSXSESimObjectPath = (P3Dv6Path).Substring(0, 3)
                     SimRootPath = P3Dv6Path
@@ -218,7 +220,7 @@ Partial Public Class frm_AIAE
                                     SimObjectPath = SimRootPath & "\" & ObjectValue
                                     SimObjectPath = SimObjectPath.Replace("\\", "\")
 
-                                ElseIf ObjectValue.Substring(1, 1) = "" Then
+                                ElseIf ObjectValue.Substring(1, 1) = ":" Then
                                     SimObjectPath = ObjectValue
                                 Else
                                     SimObjectPath = SimRootPath & "\" & ObjectValue
@@ -294,7 +296,7 @@ Partial Public Class frm_AIAE
 
                                         tmpObjPath = SimRootPath & "\" & tmpObjPath.ToString
                                         tmpObjPath = tmpObjPath.Replace("\\", "\")
-                                    ElseIf tmpObjPath.Substring(1, 1) = "" Then
+                                    ElseIf tmpObjPath.Substring(1, 1) = ":" Then
                                         tmpObjPath = tmpObjPath.ToString
                                     Else
                                         tmpObjPath = SimRootPath & "\" & tmpObjPath.ToString
@@ -381,7 +383,7 @@ Partial Public Class frm_AIAE
 
                                         tmpObjPath = SimRootPath & "\" & tmpObjPath.ToString
                                         tmpObjPath = tmpObjPath.Replace("\\", "\")
-                                    ElseIf tmpObjPath.Substring(1, 1) = "" Then
+                                    ElseIf tmpObjPath.Substring(1, 1) = ":" Then
                                         tmpObjPath = tmpObjPath.ToString
                                     Else
                                         tmpObjPath = SimRootPath & "\" & tmpObjPath.ToString

@@ -145,6 +145,16 @@ Partial Public Class frm_AIAE
 
         MySimObjectClass.Init(True)
 
+        ' As at the start, the P3D v3-v6 folder lists are read again and the JSON's folders added;
+        ' the start (ThisCase False) adds them itself afterwards.
+        If ThisCase Then
+            For Each ThisSim As String In {"P33", "P34", "P35", "P36"}
+                ReadSimObjects(ThisSim)
+            Next
+            FillSimObjectStructInit()
+            ComboFlightSim_SelectedIndexChanged(ComboFlightSim, EventArgs.Empty)
+        End If
+
         If ThisCase Then MsgBox("The SimObjects paths have been re-analyzed", MsgBoxStyle.Information)
         Me.Cursor = Cursors.Default
 
@@ -307,6 +317,12 @@ Partial Public Class frm_AIAE
         ToolStripStatusAIAE_ProgressBar1.Value = 0
         ToolStripStatusAIAE_ProgressLabel.Text = Nothing
 
+        ' With no aircraft below, the message above is all: no report is opened.
+        If folderList.Count = 0 Then
+            CloseLoaderAnimation()
+            Exit Sub
+        End If
+
         ' Setting 2 opens the log only when it has content and otherwise reports success; any
         ' other setting opens the log whenever it exists.
         Select Case My.Settings.AIAE_ReportSettings
@@ -456,10 +472,9 @@ Partial Public Class frm_AIAE
                     MsgBox(MyResponse, MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
                 End If
             End If
-            ' The handler is detached only after a check without error; after a failed check it
-            ' stays attached.
-            RemoveHandler AutoUpdater.CheckForUpdateEvent, AddressOf AutoUpdater_AutoUpdaterEvent
         End If
+        ' The handler is detached after every check, also a failed one.
+        RemoveHandler AutoUpdater.CheckForUpdateEvent, AddressOf AutoUpdater_AutoUpdaterEvent
     End Sub
 
     Private Sub Btn_AI_Removables_DeleteSections_Click(sender As Object, e As EventArgs) Handles btn_AI_Removables_DeleteSections.Click

@@ -501,7 +501,7 @@ Partial Public Class frm_AIAE
 
         If GoodCount > 0 Then
             MsgBox(CStr(GoodCount) & " [Radios] section have been added / updated", vbInformation + vbSystemModal)
-        Else
+        ElseIf allSubdirectories.Count > 0 Then
             MsgBox("Congratulations - no missing or incomplete [Radios] section found", vbInformation + vbSystemModal)
         End If
 

@@ -34,28 +34,28 @@ Public Class frm_About
     End Sub
 
     Private Sub lbl_MCX_Click(sender As Object, e As EventArgs) Handles lbl_MCX.Click
-        Call ShellExecute("https://www.scenerydesign.org/development-releases/")
+        Call aiae_helper.ShellExecute("https://www.scenerydesign.org/development-releases/")
     End Sub
 
     Private Sub lbl_ExpTree_Click(sender As Object, e As EventArgs) Handles lbl_ExpTree.Click
-        Call ShellExecute("https://www.codeproject.com/Articles/422497/ExpTreeLib-Version-Explorer-like-Navigation-and")
+        Call aiae_helper.ShellExecute("https://www.codeproject.com/Articles/422497/ExpTreeLib-Version-Explorer-like-Navigation-and")
     End Sub
 
     Private Sub lbl_CheckedCombo_Click(sender As Object, e As EventArgs) Handles lbl_CheckedCombo.Click
-        Call ShellExecute("https://code.msdn.microsoft.com/windowsdesktop/CheckedCombobox-Control-52dbdb37/view/Discussions")
+        Call aiae_helper.ShellExecute("https://code.msdn.microsoft.com/windowsdesktop/CheckedCombobox-Control-52dbdb37/view/Discussions")
     End Sub
 
     Private Sub lbl_AutoUpdate_Click(sender As Object, e As EventArgs) Handles lbl_AutoUpdate.Click
-        Call ShellExecute("https://github.com/ravibpatel/AutoUpdater.NET/")
+        Call aiae_helper.ShellExecute("https://github.com/ravibpatel/AutoUpdater.NET/")
 
     End Sub
 
     Private Sub lbl_CrashReport_Click(sender As Object, e As EventArgs) Handles lbl_CrashReport.Click
-        Call ShellExecute("https://github.com/ravibpatel/CrashReporter.NET/")
+        Call aiae_helper.ShellExecute("https://github.com/ravibpatel/CrashReporter.NET/")
     End Sub
 
     Private Sub lbl_Sami_Click(sender As Object, e As EventArgs) Handles lbl_CrashReport.Click
-        Call ShellExecute("https://github.com/ravibpatel/CrashReporter.NET/")
+        Call aiae_helper.ShellExecute("https://github.com/ravibpatel/CrashReporter.NET/")
     End Sub
 
     ''' <summary>

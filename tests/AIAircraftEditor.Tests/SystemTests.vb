@@ -56,22 +56,29 @@ Public Class SystemTests
         Dim cfg = Path.Combine(AppData, "Microsoft", "FSX", "fsx.cfg")
         Directory.CreateDirectory(Path.GetDirectoryName(cfg))
         File.WriteAllText(cfg, "[Main]" & vbCrLf & "SimObjectPaths.0=SimObjects\Airplanes" & vbCrLf &
-                          "SimObjectPaths.1=SimObjects\Boats" & vbCrLf & "SimObjectPaths.2=""SimObjects\Missing""" & vbCrLf)
+                          "SimObjectPaths.1=SimObjects\Boats" & vbCrLf & "SimObjectPaths.2=""SimObjects\Missing""" & vbCrLf & "SimObjectPaths.3=D:/Fleet" & vbCrLf)
+        ' An absolute entry is taken as it is: under Mono a drive path is found in the current folder (written with "/").
+        Dim drives = NewFolder("cwd")
+        Directory.CreateDirectory(Path.Combine(drives, "D:", "Fleet"))
+        Dim cwd = Environment.CurrentDirectory
         Register(FsxKey, "SetupPath", root)
         Try
+            Environment.CurrentDirectory = drives
             Dim f = StartNewMainForm()
+            Environment.CurrentDirectory = cwd
             Assert.Equal("FSX (10.0.61637.0-Acc)", Ui.Get(Function() f.ToolStripStatusAIAE_FSX.Text))
             Assert.Equal(Color.Green, Ui.Get(Function() f.ToolStripStatusAIAE_FSX.BackColor))
             Assert.Contains("FSX", Ui.Get(Function() f.ComboFlightSim.Items.Cast(Of String)().ToList()))
 
             Ui.Run(Sub() f.ComboFlightSim.SelectedItem = "FSX")
             ' Boats is excluded, Missing does not exist.
-            Assert.Equal({"SimObjects\Airplanes"}, Ui.Get(Function() f.ComboSimFolders.Items.Cast(Of String)().ToArray()))
+            Assert.Equal({"SimObjects\Airplanes", "D:/Fleet"}, Ui.Get(Function() f.ComboSimFolders.Items.Cast(Of String)().ToArray()))
             Ui.Run(Sub() f.ComboSimFolders.SelectedIndex = -1)
             Ui.Run(Sub() f.ComboSimFolders.SelectedIndex = 0)
             Assert.Equal(Path.Combine(root, "SimObjects", "Airplanes"), Ui.Get(Function() f.ExpTree1.SelectedItem.Path))
             Assert.Equal("", Ui.DialogText())
         Finally
+            Environment.CurrentDirectory = cwd
             Unregister(FsxKey)
             File.Delete(cfg)
         End Try
@@ -133,13 +140,20 @@ Public Class SystemTests
                           "<AddOn.Component><Category>effects</Category><Path>Effects</Path></AddOn.Component></SimBase.Document>")
         Dim cfg = Path.Combine(AppData, "Lockheed Martin", "Prepar3D v4", "add-ons.cfg")
         Directory.CreateDirectory(Path.GetDirectoryName(cfg))
-        File.WriteAllText(cfg, "[DiscoveryPath.0]" & vbCrLf & "Path=" & disc & vbCrLf & "Title=Addons" & vbCrLf)
         Dim json = Path.Combine(Ui.Get(Function() Application.StartupPath), "AIAE-SimObjects.json")
-        Dim f = Ui.MainForm()
-        Ui.Run(Sub() If Not f.Visible Then f.Show())
+        ' P3D v4 with no simobjects.cfg entries, chosen in the dropdown before the add-on is there.
+        Dim p3d4 = NewFolder("P3Dv4")
+        MakeExe(Path.Combine(p3d4, "prepar3d.exe"), "4.5.14.34698")
+        Register(P3D4Key, "SetupPath", p3d4)
+        Dim f = StartNewMainForm()
+        Ui.Run(Sub() f.ComboFlightSim.SelectedItem = "P3Dv4")
+        File.WriteAllText(cfg, "[DiscoveryPath.0]" & vbCrLf & "Path=" & disc & vbCrLf & "Title=Addons" & vbCrLf)
         Try
             Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "Yes", "OK")
             Assert.Contains("The SimObjects paths have been re-analyzed", Ui.DialogText())
+            ' The dropdown holds the add-on's SimObjects folder at once, and it opens in the tree.
+            Assert.Equal(1, Ui.Get(Function() f.ComboSimFolders.Items.Count))
+            Assert.Equal(Path.Combine(pkg, "SimObjects", "Airplanes"), Ui.Get(Function() f.ExpTree1.SelectedItem.Path))
             Dim written = Newtonsoft.Json.Linq.JObject.Parse(File.ReadAllText(json))
             Dim v4 = written("SimObjects4").Select(Function(t) t("Category").ToString() & "=" & t("Path").ToString().Replace("\", "/")).ToArray()
             Assert.Equal({"SimObjects=" & Path.Combine(pkg, "SimObjects", "Airplanes"), "effects=" & Path.Combine(pkg, "Effects", "texture")}, v4)
@@ -150,6 +164,7 @@ Public Class SystemTests
         Finally
             File.Delete(cfg)
             Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "Yes", "OK")
+            Unregister(P3D4Key)
         End Try
         Assert.Empty(Newtonsoft.Json.Linq.JObject.Parse(File.ReadAllText(json))("SimObjects4"))
     End Sub
@@ -304,17 +319,23 @@ Public Class SystemTests
         Ui.Run(Sub() f.ToolStripMenuHelp_About.PerformClick())
         Assert.StartsWith("About AI-Aircraft Editor: ", Ui.DialogText())
         Assert.Contains("Version " & Ui.Get(Function() Application.ProductVersion), Ui.DialogText())
-        ' Esc (the form previews keys) closes it.
+        ' A credit link hands its page to xdg-open; Esc (the form previews keys) closes the box.
+        Ui.RecordOpener()
         Assert.True(Ui.Get(Function()
                                Dim about As New frm_About()
                                about.Show()
+                               GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(about.lbl_AutoUpdate, {EventArgs.Empty})
                                GetType(Control).GetMethod("OnKeyDown", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(about, {New KeyEventArgs(Keys.Escape)})
                                Return about.IsDisposed
                            End Function))
+        Assert.True(Ui.Opened("https://github.com/ravibpatel/AutoUpdater.NET/"), "link not handed to xdg-open")
 
+        Ui.RecordOpener()
         Ui.Run(Sub() f.ToolStripMenuHelp_OpenManual.PerformClick())
         Assert.Equal("", Ui.DialogText())
-        Assert.True(Ui.Opened(Path.Combine(Path.GetDirectoryName(GetType(frm_AIAE).Assembly.Location), "Manual", "AI-Editor-Readme.pdf")), "manual not handed to xdg-open")
+        Dim manual = Path.Combine(Path.GetDirectoryName(GetType(frm_AIAE).Assembly.Location), "Manual", "AI-Editor-Readme.pdf")
+        Assert.True(Ui.Opened(manual), "manual not handed to xdg-open")
+        Assert.StartsWith("%PDF-", File.ReadAllText(manual))
 
         Dim online = Net.NetworkInformation.NetworkInterface.GetIsNetworkAvailable()
         Assert.Equal({online, online, online}, Ui.Get(Function() {f.ToolStripMenuHelp_VisitGalraFen.Enabled, f.ToolStripMenuHelp_ReleaseNotes.Enabled, f.ToolStripMenuHelp_WebFeedback.Enabled}))
@@ -333,7 +354,17 @@ Public Class SystemTests
         Dim running = GetType(frm_AIAE).Assembly.GetName().Version
         Dim proxy = Net.WebRequest.DefaultWebProxy
         Try
+            ' A failed check (nothing listens at the proxy) says nothing, and the next one shows its result once.
+            Dim closed As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+            closed.Start()
+            closed.Stop()
+            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(closed.LocalEndpoint, Net.IPEndPoint).Port)
+            Ui.Run(Sub() f.ToolStripMenuHelp_CheckForUpdate.PerformClick())
+            Ui.Pump(2000)
+            Assert.Equal("", Ui.DialogText())
             Assert.Equal("App version 99.0.0.0 is available", CheckUpdate(f, "99.0.0.0"))
+            Ui.WaitFor(Function() Ui.Dialogs.Count > 1, 2)
+            Assert.Single(Ui.Dialogs)
             Dim nextRevision = New Version(running.Major, running.Minor, running.Build, running.Revision + 1).ToString()
             Assert.Equal("App version " & nextRevision & " is available", CheckUpdate(f, nextRevision))
         Finally

@@ -153,6 +153,15 @@ Audio.1=1
             Assert.True(progress.Any(Function(p) p.EndsWith("   -->   A737|1")) AndAlso progress.Any(Function(p) p.EndsWith("   -->   B737|1")) AndAlso
                         progress.Any(Function(p) p.StartsWith("   0 / 1   ")) AndAlso progress.Any(Function(p) p.StartsWith("   1 / 1   ")), String.Join(vbLf, progress))
             Assert.Equal(0, Ui.Get(Function() f.ToolStripStatusAIAE_ProgressBar1.Value))
+
+            ' A folder without aircraft: only the message; the last report is not opened again.
+            Dim empty = NewFolder("Empty")
+            Ui.SelectFolder(empty, "No")
+            Ui.RecordOpener()
+            Ui.Run(Sub() f.ToolStripMenuTools_ValidateAllAircraftBelow.PerformClick())
+            Assert.EndsWith(": No accessible subfolders found below " & empty, Assert.Single(Ui.Dialogs))
+            Assert.False(Ui.Opened(Nothing))
+            Assert.True(Ui.WaitFor(Function() f.Cursor Is Cursors.Default AndAlso Not Application.OpenForms.OfType(Of frm_LoadScreen)().Any()))
         Finally
             Ui.Run(Sub() RemoveHandler f.ToolStripStatusAIAE_ProgressLabel.TextChanged, record)
             BackToOverview()
@@ -182,6 +191,12 @@ Audio.1=1
         ' a second run finds nothing left to do
         Ui.Run(Sub() Ui.MainForm().ToolStripMenuTools_RepairRadio.PerformClick())
         Assert.Contains("Congratulations - no missing or incomplete [Radios] section found", Ui.DialogText())
+
+        ' a folder without aircraft.cfg: only the message
+        Dim empty = NewFolder("Empty")
+        Ui.SelectFolder(empty, "No")
+        Ui.Run(Sub() Ui.MainForm().ToolStripMenuTools_RepairRadio.PerformClick())
+        Assert.EndsWith(": No accessible subfolders found below " & empty, Assert.Single(Ui.Dialogs))
     End Sub
 
     ' ---- Radios completeness rule: all 8 keys with a value, section name in any case ----
