@@ -333,19 +333,28 @@ Partial Public Class frm_AIAE
         Try
             If Application.OpenForms().OfType(Of frm_LoadScreen)().Any Then
                 ' Dispose of the form
-                frmLoader.BeginInvoke(New Action(Sub() frmLoader.Close()))
+                frmLoader.BeginInvoke(New Action(AddressOf frmLoader.Close))
             End If
         Catch ex As Exception
         End Try
 
         ' The title is set before the thread starts so that Task_ShowLoader can pick it up.
         ThisLoaderTitle = ThisTitle
+        frmLoader = Nothing
 
         ' Start loading animation
         Dim loadThread As New Thread(AddressOf Task_ShowLoader)
         ' The loader form gets its own thread, and Windows Forms needs that thread to be STA.
         loadThread.SetApartmentState(ApartmentState.STA)
         loadThread.Start()
+        ' CloseLoaderAnimation closes only a loader listed in OpenForms, so this waits until the new one is.
+        Do While loadThread.IsAlive
+            Try
+                If Application.OpenForms().OfType(Of frm_LoadScreen)().Contains(frmLoader) Then Exit Do
+            Catch ex As Exception
+            End Try
+            Thread.Sleep(10)
+        Loop
 
     End Sub
 
@@ -358,7 +367,7 @@ Partial Public Class frm_AIAE
         Try
             If Application.OpenForms().OfType(Of frm_LoadScreen)().Any Then
                 ' Dispose of the form
-                frmLoader.BeginInvoke(New Action(Sub() frmLoader.Close()))
+                frmLoader.BeginInvoke(New Action(AddressOf frmLoader.Close))
             End If
         Catch ex As Exception
         End Try
