@@ -90,6 +90,25 @@ Partial Public Class frm_AIAE
         ' placeholders; the rest are relative folders.
         MCX_TextureSettings.TextureSearchPath = "[MCXTEMP];[FS2004PATH]\texture;[FS2004PATH]\effects\texture;[FSXPATH]\texture;[FSXPATH]\effects\texture;[FSXSEPATH]\texture;[FSXSEPATH]\effects\texture;[P3DPATH]\texture;[P3DPATH]\effects\texture;[P3Dv2PATH]\texture;[P3Dv2PATH]\effects\texture;[P3Dv3PATH]\texture;[P3Dv3PATH]\effects\texture;[P3Dv4PATH]\texture;[P3Dv4PATH]\effects\texture;[P3Dv5PATH]\texture;[P3Dv5PATH]\effects\texture;[P3Dv6PATH]\texture;[P3Dv6PATH]\effects\texture;texture;..\texture;..\..\texture;..\..\..\texture;..\..\..\..\texture;..\texture.default;..\..\texture.default;..\..\..\texture.default;..\texture.common;..\..\texture.common;..\..\..\texture.common;..\..\..\..\MAIW_GLOBAL\MAIW_GLOBAL_TEXTURES;..\effects\texture;..\..\effects\texture;"
 
+        'Apply settings from previous version after .NET change
+        If Not My.Settings.AIAE_SettingsImported Then
+            ' Upgrade pulls values from a previous settings version. Any failure is ignored, so
+            ' startup goes on with current values.
+            Try
+                My.Settings.Upgrade()
+            Catch
+            End Try
+
+            ' The flag is saved at once, so the import runs only on the first start. That start
+            ' centres the window instead of restoring a saved location.
+            My.Settings.AIAE_SettingsImported = True
+            My.Settings.Save()
+
+            Me.StartPosition = FormStartPosition.CenterScreen
+        Else
+            RestoreWindowLocation()
+        End If
+
         ' The loop exits only through Exit Do, after the viewer settings were read without an
         ' exception. If the read throws, other forms are closed and the read is tried again.
         Do ' reset model viewer settings after settings reset
@@ -136,25 +155,6 @@ Partial Public Class frm_AIAE
             BaseString = "\WOW6432Node\"
         Else
             BaseString = "\"
-        End If
-
-        'Apply settings from previous version after .NET change
-        If Not My.Settings.AIAE_SettingsImported Then
-            ' Upgrade pulls values from a previous settings version. Any failure is ignored, so
-            ' startup goes on with current values.
-            Try
-                My.Settings.Upgrade()
-            Catch
-            End Try
-
-            ' The flag is saved at once, so the import runs only on the first start. That start
-            ' centres the window instead of restoring a saved location.
-            My.Settings.AIAE_SettingsImported = True
-            My.Settings.Save()
-
-            Me.StartPosition = FormStartPosition.CenterScreen
-        Else
-            RestoreWindowLocation()
         End If
 
         'Always show the vertical scroll bar
