@@ -568,6 +568,8 @@ Partial Public Class frm_AIAE
         If Not IsNothing(_currentObject) Then
             _currentObject.FilePath = ""
         End If
+        ToolStripStatusMCX_CurrentModel.Text = "no model"
+        ToolStripStatusMCX_CurrentTexture.Text = "no texture"
 
         RaiseEvent ITransmitObjectChanged_ObjectChanged(ObjectChangeLevel.ModelClear, Nothing, Me, "New model")
 

@@ -30,7 +30,7 @@ Partial Public Class frm_AIAE
     Private Sub ToolStripStatusMCX_LodInfo_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_LodInfo.Click
         Dim _ThisInfoBox As New frm_ModelViewerDialog
         Dim ThisCounter As Integer
-        If _currentObject Is Nothing = False Then
+        If _currentObject Is Nothing = False AndAlso _currentObject.FilePath <> "" Then
             Dim stat As ObjectStatistics
             stat = _currentObject.GetStatistics(False)
             _ThisInfoBox.TextBox1.AppendText("*****************************************************")
@@ -80,7 +80,7 @@ Partial Public Class frm_AIAE
 
         Dim _ThisInfoBox As New frm_ModelViewerDialog
         Dim ThisCounter As Integer
-        If _currentObject Is Nothing = False Then
+        If _currentObject Is Nothing = False AndAlso _currentObject.FilePath <> "" Then
             _ThisInfoBox.TextBox1.AppendText("*****************************************************")
             _ThisInfoBox.TextBox1.AppendText(Environment.NewLine & "Texture list for model: " & _currentObject.Name & ".mdl")
             _ThisInfoBox.TextBox1.AppendText(Environment.NewLine & "*****************************************************")
@@ -247,7 +247,7 @@ Partial Public Class frm_AIAE
             End If
 
             ' Check if the model file path is correct and we can access the model
-            If ThisCurrentMDLPath Is Nothing Then
+            If ThisCurrentMDLPath = "" Then
 
                 RaiseObjectChangedModelClear()
                 MsgBox("The aircraft cannot be displayed due to an error in the model configuration. Please check the fltsim section", vbCritical + vbSystemModal)
