@@ -30,7 +30,7 @@ Partial Public Class frm_AIAE
     Private Sub ToolStripStatusMCX_LodInfo_Click(sender As Object, e As EventArgs) Handles ToolStripStatusMCX_LodInfo.Click
         Dim _ThisInfoBox As New frm_ModelViewerDialog
         Dim ThisCounter As Integer
-        If _currentObject Is Nothing = False Then
+        If _currentObject Is Nothing = False AndAlso _currentObject.FilePath <> "" Then
             Dim stat As ObjectStatistics
             stat = _currentObject.GetStatistics(False)
             _ThisInfoBox.TextBox1.AppendText("*****************************************************")
@@ -80,7 +80,7 @@ Partial Public Class frm_AIAE
 
         Dim _ThisInfoBox As New frm_ModelViewerDialog
         Dim ThisCounter As Integer
-        If _currentObject Is Nothing = False Then
+        If _currentObject Is Nothing = False AndAlso _currentObject.FilePath <> "" Then
             _ThisInfoBox.TextBox1.AppendText("*****************************************************")
             _ThisInfoBox.TextBox1.AppendText(Environment.NewLine & "Texture list for model: " & _currentObject.Name & ".mdl")
             _ThisInfoBox.TextBox1.AppendText(Environment.NewLine & "*****************************************************")
@@ -247,7 +247,7 @@ Partial Public Class frm_AIAE
             End If
 
             ' Check if the model file path is correct and we can access the model
-            If ThisCurrentMDLPath Is Nothing Then
+            If ThisCurrentMDLPath = "" Then
 
                 RaiseObjectChangedModelClear()
                 MsgBox("The aircraft cannot be displayed due to an error in the model configuration. Please check the fltsim section", vbCritical + vbSystemModal)
@@ -333,19 +333,28 @@ Partial Public Class frm_AIAE
         Try
             If Application.OpenForms().OfType(Of frm_LoadScreen)().Any Then
                 ' Dispose of the form
-                frmLoader.BeginInvoke(New Action(Sub() frmLoader.Close()))
+                frmLoader.BeginInvoke(New Action(AddressOf frmLoader.Close))
             End If
         Catch ex As Exception
         End Try
 
         ' The title is set before the thread starts so that Task_ShowLoader can pick it up.
         ThisLoaderTitle = ThisTitle
+        frmLoader = Nothing
 
         ' Start loading animation
         Dim loadThread As New Thread(AddressOf Task_ShowLoader)
         ' The loader form gets its own thread, and Windows Forms needs that thread to be STA.
         loadThread.SetApartmentState(ApartmentState.STA)
         loadThread.Start()
+        ' CloseLoaderAnimation closes only a loader listed in OpenForms, so this waits until the new one is.
+        Do While loadThread.IsAlive
+            Try
+                If Application.OpenForms().OfType(Of frm_LoadScreen)().Contains(frmLoader) Then Exit Do
+            Catch ex As Exception
+            End Try
+            Thread.Sleep(10)
+        Loop
 
     End Sub
 
@@ -358,7 +367,7 @@ Partial Public Class frm_AIAE
         Try
             If Application.OpenForms().OfType(Of frm_LoadScreen)().Any Then
                 ' Dispose of the form
-                frmLoader.BeginInvoke(New Action(Sub() frmLoader.Close()))
+                frmLoader.BeginInvoke(New Action(AddressOf frmLoader.Close))
             End If
         Catch ex As Exception
         End Try
