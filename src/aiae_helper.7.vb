@@ -311,9 +311,7 @@ Partial Module aiae_helper
     End Structure
 
     Public Sub ClearEffectList()
-        For Each i As ListViewItem In frm_AIAE.ListView1.Items
-            frm_AIAE.ListView1.Items.Remove(i)
-        Next
+        frm_AIAE.ListView1.Items.Clear()
     End Sub
 
     ''' <summary>

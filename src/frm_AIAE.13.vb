@@ -253,10 +253,7 @@ Partial Public Class frm_AIAE
             End If
         End If
 
-        Dim item As System.Windows.Forms.ListViewItem
-        For Each item In ListView1.Items
-            ListView1.Items.Remove(item)
-        Next item
+        ListView1.Items.Clear()
 
         ' The file is read back after writing, so the list and checkboxes show what the file
         ' actually holds. This pass only sets boxes to checked and never clears them.

@@ -38,7 +38,8 @@ Partial Public Class frm_Effects
                                 Temp_Value = Split(Temp_Value, ";")(0).Trim
                             End If
                             ' In VB, a Nothing string compares equal to "", so a missing or empty
-                            ' key leaves every control as it was. Nothing is ever unchecked here.
+                            ' key unticks the box and its _R_ box (not the caption-less _R_ boxes
+                            ' themselves, nor the on/off box 11).
                             If Temp_Value <> Nothing Then
                                 ' Checkbox 11 is a plain on/off key. It is checked only when the
                                 ' value is exactly "1".
@@ -67,6 +68,10 @@ Partial Public Class frm_Effects
                                 Else
                                     chk_FS9_11.Checked = If(Temp_Value = "1", True, False)
                                 End If
+                            ElseIf C.Text <> "" AndAlso C.Name <> "chk_FS9_11" Then
+                                DirectCast(C, CheckBox).Checked = False
+                                Dim found_R() As Control = Me.Controls.Find(C.Name.Replace("chk_FS9_", "chk_FS9_R_"), True)
+                                If found_R.Length > 0 Then DirectCast(found_R(0), CheckBox).Checked = False
                             End If
                         End If
                     End If
@@ -104,6 +109,10 @@ Partial Public Class frm_Effects
                                 Else
                                     chk_FSX_11.Checked = If(Temp_Value = "1", True, False)
                                 End If
+                            ElseIf C.Text <> "" AndAlso C.Name <> "chk_FSX_11" Then
+                                DirectCast(C, CheckBox).Checked = False
+                                Dim found_R() As Control = Me.Controls.Find(C.Name.Replace("chk_FSX_", "chk_FSX_R_"), True)
+                                If found_R.Length > 0 Then DirectCast(found_R(0), CheckBox).Checked = False
                             End If
                         End If
                     End If
@@ -141,6 +150,10 @@ Partial Public Class frm_Effects
                                 Else
                                     chk_P3D_28.Checked = If(Temp_Value = "1", True, False)
                                 End If
+                            ElseIf C.Text <> "" AndAlso C.Name <> "chk_P3D_28" Then
+                                DirectCast(C, CheckBox).Checked = False
+                                Dim found_R() As Control = Me.Controls.Find(C.Name.Replace("chk_P3D_", "chk_P3D_R_"), True)
+                                If found_R.Length > 0 Then DirectCast(found_R(0), CheckBox).Checked = False
                             End If
                         End If
                     End If

@@ -174,10 +174,20 @@ Public Class BesideCfgTests
                    ShowTab(f.cmd_ApplyEffects)
                    f.chk_Effect_Water.Checked = True
                    f.cmd_ApplyEffects.PerformClick()
+                   f.cmd_ApplyEffects.PerformClick()
                End Sub)
         Dim cfg = File.ReadAllText(Path.Combine(ac, "aircraft.cfg"))
         Assert.Contains("wake=fx_wake" & vbCrLf & "water=fx_spray", cfg)
-        Assert.Contains("water fx_spray", Ui.Get(Function() String.Join(";", f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(0).Text & " " & i.SubItems(1).Text))))
+        Dim listed = Function() Ui.Get(Function() String.Join(";", f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(0).Text & " " & i.SubItems(1).Text)))
+        Assert.Equal("wake fx_wake;water fx_spray", listed())
+        ' the next aircraft shows its own effects only, and Apply there writes no tick of the one before
+        ac = Load(Fixtures.Cfg.Replace("wake=fx_wake", "dirt=fx_tchdrt"))
+        Assert.Equal("dirt fx_tchdrt", listed())
+        Assert.Equal("001", Ui.Get(Function() String.Join("", {f.chk_Effect_Wake, f.chk_Effect_Water, f.chk_Effect_Dirt}.Select(Function(c) If(c.Checked, "1", "0")))))
+        Ui.Run(Sub() f.cmd_ApplyEffects.PerformClick())
+        cfg = File.ReadAllText(Path.Combine(ac, "aircraft.cfg"))
+        Assert.DoesNotContain("wake", cfg)
+        Assert.DoesNotContain("water", cfg)
     End Sub
 
     <Fact>
@@ -200,7 +210,7 @@ Public Class BesideCfgTests
 
     <Fact>
     Public Sub EffectManagerLoadsTickedEffectsAndAppliesANewOne()
-        Dim ac = Load(Fixtures.Cfg.Replace("wake=fx_wake", "wake=fx_wake // wake" & vbCrLf & "touchdown=fx_tchdwn, 1"))
+        Dim ac = Load(Fixtures.Cfg.Replace("wake=fx_wake", "wake=fx_wake // wake" & vbCrLf & "touchdown=fx_tchdwn, 1" & vbCrLf & "water=fx_spray"))
         Dim f = Ui.MainForm()
         ' "Open Effect Manager" opens the form as a dialog (closed here by the test harness)
         Ui.Run(Sub() Press(f.cmd_OpenEffects))
@@ -209,18 +219,25 @@ Public Class BesideCfgTests
         Ui.Run(Sub()
                    fx = New frm_Effects()
                    fx.Show()
+                   ' "Load Effects" unticks a box (and its look-alike) whose key is not in the file
+                   fx.chk_FSX_3.Checked = True
+                   fx.chk_FSX_R_3.Checked = True
                    fx.cmd_Load_FSX.PerformClick()
                End Sub)
         Assert.True(Ui.Get(Function() fx.chk_FSX_1.Checked))
         Assert.Equal("fx_wake", Ui.Get(Function() fx.txt_FSX_1.Text))
         Assert.True(Ui.Get(Function() fx.chk_FSX_5.Checked AndAlso fx.chk_FSX_R_5.Checked))
         Assert.Equal("fx_tchdwn", Ui.Get(Function() fx.txt_FSX_5.Text))
-        Assert.False(Ui.Get(Function() fx.chk_FSX_3.Checked))
+        Assert.False(Ui.Get(Function() fx.chk_FSX_3.Checked OrElse fx.chk_FSX_R_3.Checked))
         Ui.Run(Sub()
                    fx.chk_FSX_3.Checked = True
+                   fx.chk_FSX_2.Checked = False
                    fx.cmd_Apply_FSX.PerformClick()
                End Sub)
         Assert.Contains("The effect section has been updated", Ui.DialogText())
+        ' Apply FS9 afterwards leaves the water that Apply FSX removed out
+        Ui.Run(Sub() fx.cmd_Apply_FS9.PerformClick())
+        Assert.DoesNotContain("water", File.ReadAllText(Path.Combine(ac, "aircraft.cfg")))
         Ui.Run(Sub() fx.Close())
         Dim lines = File.ReadAllLines(Path.Combine(ac, "aircraft.cfg"))
         Assert.Contains("dirt=fx_tchdrt", lines)
