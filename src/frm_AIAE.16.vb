@@ -69,8 +69,9 @@ Partial Public Class frm_AIAE
                     Dim prc As New ProcessStartInfo
                     Dim selectedRowIndex As Integer = DataGridView2.CurrentRow.Index
                     prc.FileName = aiae_helper.ThisEditorPath
-                    ' The quotes keep a path with spaces as one argument to the editor.
-                    prc.Arguments = """" & DataGridView2.Rows(selectedRowIndex).Cells(9).Value & """"
+                    ' The quotes keep a path with spaces as one argument to the editor, which gets the
+                    ' path with the system's separator.
+                    prc.Arguments = """" & CStr(DataGridView2.Rows(selectedRowIndex).Cells(9).Value).Replace("\"c, IO.Path.DirectorySeparatorChar) & """"
                     Process.Start(prc)
                 ElseIf e.ColumnIndex = 12 Then
                     Dim selRowIndex As Integer = DataGridView2.CurrentRow.Index
@@ -108,6 +109,8 @@ Partial Public Class frm_AIAE
 
         ' The viewer follows the selection only while it is open; this handler never opens it.
         If Application.OpenForms.OfType(Of frm_textureViewer).Any Then ' 2.1.10.3
+            ' Under Mono a row being added is current before it has its values (its path).
+            If DataGridView2.CurrentRow Is Nothing OrElse DataGridView2.CurrentRow.Cells(9).Value Is Nothing Then Return
 
             Dim selRowIndex As Integer = DataGridView2.CurrentRow.Index
             frm_textureViewer.ThisTexturePath = CStr(DataGridView2.Rows(selRowIndex).Cells(9).Value)

@@ -277,6 +277,14 @@ Public Class BesideCfgTests
         Assert.Equal(Color.FromArgb(128, 128, 128).ToArgb(), Ui.Get(Function() CType(viewer.PictureBox1.Image, Bitmap).GetPixel(1, 1).ToArgb()))
         Ui.Run(Sub() f.DataGridView2.CurrentCell = f.DataGridView2(1, 1))
         Assert.Equal("Texture Viewer - wing.dds (8 x 8)", Ui.Get(Function() viewer.Text))
+        ' another aircraft row and "Load all textures" fill every row while the viewer is open
+        Ui.Run(Sub() f.DataGridView1.CurrentCell = f.DataGridView1(1, 1))
+        Assert.Equal({"texture.DLH|body.dds|DDS|8|8|8|True|True|DXT5"}, Ui.Get(Function() Rows(f.DataGridView2)))
+        Ui.Run(Sub() f.cmd_LoadTextures.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of frm_LoadScreen)().Any()), "loading window closed")
+        Assert.Equal({"DLH|body.dds", "KLM|body.bmp", "KLM|wing.dds"}, Ui.Get(Function() Rows(f.DataGridView2)).Select(Function(r) r.Substring(0, 12)).OrderBy(Function(r) r).ToArray())
+        Ui.Run(Sub() f.DataGridView2.CurrentCell = f.DataGridView2(1, 2))
+        Assert.StartsWith("Texture Viewer - " & Ui.Get(Function() CStr(f.DataGridView2(1, 2).Value)) & " (", Ui.Get(Function() viewer.Text))
         Ui.Run(Sub() viewer.Close())
     End Sub
 
@@ -300,7 +308,7 @@ Public Class BesideCfgTests
         Dim argsFile = script & ".args"
         File.WriteAllText(script, "#!/bin/sh" & vbLf & "printf '%s\n' ""$@"" > '" & argsFile & "'" & vbLf)
         Process.Start("chmod", "+x """ & script & """").WaitForExit()
-        Load()
+        Dim ac = Load()
         Dim f = Ui.MainForm()
         Try
             SetEditor(f, script)
@@ -312,11 +320,8 @@ Public Class BesideCfgTests
             Do Until File.Exists(argsFile) OrElse DateTime.Now > until
                 Threading.Thread.Sleep(100)
             Loop
-            ' the editor gets the path of the row's path column, as the program joins it ("\" before texture.KLM)
-            Dim texture = Ui.Get(Function() CStr(f.DataGridView2(9, 0).Value))
-            Assert.Equal(texture, File.ReadAllText(argsFile).TrimEnd(ChrW(10)))
-            Assert.EndsWith("body.bmp", texture)
-            Assert.True(File.Exists(texture))
+            ' the editor gets the row's texture path with this system's separator, a path that exists here
+            Assert.Equal(Path.Combine(ac, "texture.KLM", "body.bmp"), File.ReadAllText(argsFile).TrimEnd(ChrW(10)))
         Finally
             SetEditor(f, "")
         End Try
