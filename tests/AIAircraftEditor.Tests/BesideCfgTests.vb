@@ -174,10 +174,20 @@ Public Class BesideCfgTests
                    ShowTab(f.cmd_ApplyEffects)
                    f.chk_Effect_Water.Checked = True
                    f.cmd_ApplyEffects.PerformClick()
+                   f.cmd_ApplyEffects.PerformClick()
                End Sub)
         Dim cfg = File.ReadAllText(Path.Combine(ac, "aircraft.cfg"))
         Assert.Contains("wake=fx_wake" & vbCrLf & "water=fx_spray", cfg)
-        Assert.Contains("water fx_spray", Ui.Get(Function() String.Join(";", f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(0).Text & " " & i.SubItems(1).Text))))
+        Dim listed = Function() Ui.Get(Function() String.Join(";", f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(0).Text & " " & i.SubItems(1).Text)))
+        Assert.Equal("wake fx_wake;water fx_spray", listed())
+        ' the next aircraft shows its own effects only, and Apply there writes no tick of the one before
+        ac = Load(Fixtures.Cfg.Replace("wake=fx_wake", "dirt=fx_tchdrt"))
+        Assert.Equal("dirt fx_tchdrt", listed())
+        Assert.Equal("001", Ui.Get(Function() String.Join("", {f.chk_Effect_Wake, f.chk_Effect_Water, f.chk_Effect_Dirt}.Select(Function(c) If(c.Checked, "1", "0")))))
+        Ui.Run(Sub() f.cmd_ApplyEffects.PerformClick())
+        cfg = File.ReadAllText(Path.Combine(ac, "aircraft.cfg"))
+        Assert.DoesNotContain("wake", cfg)
+        Assert.DoesNotContain("water", cfg)
     End Sub
 
     <Fact>
@@ -200,7 +210,7 @@ Public Class BesideCfgTests
 
     <Fact>
     Public Sub EffectManagerLoadsTickedEffectsAndAppliesANewOne()
-        Dim ac = Load(Fixtures.Cfg.Replace("wake=fx_wake", "wake=fx_wake // wake" & vbCrLf & "touchdown=fx_tchdwn, 1"))
+        Dim ac = Load(Fixtures.Cfg.Replace("wake=fx_wake", "wake=fx_wake // wake" & vbCrLf & "touchdown=fx_tchdwn, 1" & vbCrLf & "water=fx_spray"))
         Dim f = Ui.MainForm()
         ' "Open Effect Manager" opens the form as a dialog (closed here by the test harness)
         Ui.Run(Sub() Press(f.cmd_OpenEffects))
@@ -209,18 +219,25 @@ Public Class BesideCfgTests
         Ui.Run(Sub()
                    fx = New frm_Effects()
                    fx.Show()
+                   ' "Load Effects" unticks a box (and its look-alike) whose key is not in the file
+                   fx.chk_FSX_3.Checked = True
+                   fx.chk_FSX_R_3.Checked = True
                    fx.cmd_Load_FSX.PerformClick()
                End Sub)
         Assert.True(Ui.Get(Function() fx.chk_FSX_1.Checked))
         Assert.Equal("fx_wake", Ui.Get(Function() fx.txt_FSX_1.Text))
         Assert.True(Ui.Get(Function() fx.chk_FSX_5.Checked AndAlso fx.chk_FSX_R_5.Checked))
         Assert.Equal("fx_tchdwn", Ui.Get(Function() fx.txt_FSX_5.Text))
-        Assert.False(Ui.Get(Function() fx.chk_FSX_3.Checked))
+        Assert.False(Ui.Get(Function() fx.chk_FSX_3.Checked OrElse fx.chk_FSX_R_3.Checked))
         Ui.Run(Sub()
                    fx.chk_FSX_3.Checked = True
+                   fx.chk_FSX_2.Checked = False
                    fx.cmd_Apply_FSX.PerformClick()
                End Sub)
         Assert.Contains("The effect section has been updated", Ui.DialogText())
+        ' Apply FS9 afterwards leaves the water that Apply FSX removed out
+        Ui.Run(Sub() fx.cmd_Apply_FS9.PerformClick())
+        Assert.DoesNotContain("water", File.ReadAllText(Path.Combine(ac, "aircraft.cfg")))
         Ui.Run(Sub() fx.Close())
         Dim lines = File.ReadAllLines(Path.Combine(ac, "aircraft.cfg"))
         Assert.Contains("dirt=fx_tchdrt", lines)
@@ -260,6 +277,13 @@ Public Class BesideCfgTests
         Assert.Equal(Color.FromArgb(128, 128, 128).ToArgb(), Ui.Get(Function() CType(viewer.PictureBox1.Image, Bitmap).GetPixel(1, 1).ToArgb()))
         Ui.Run(Sub() f.DataGridView2.CurrentCell = f.DataGridView2(1, 1))
         Assert.Equal("Texture Viewer - wing.dds (8 x 8)", Ui.Get(Function() viewer.Text))
+        ' another aircraft row and "Load all textures" fill every row while the viewer is open
+        Ui.Run(Sub() f.DataGridView1.CurrentCell = f.DataGridView1(1, 1))
+        Assert.Equal({"texture.DLH|body.dds|DDS|8|8|8|True|True|DXT5"}, Ui.Get(Function() Rows(f.DataGridView2)))
+        Ui.Run(Sub() f.cmd_LoadTextures.PerformClick())
+        Assert.Equal({"DLH|body.dds", "KLM|body.bmp", "KLM|wing.dds"}, Ui.Get(Function() Rows(f.DataGridView2)).Select(Function(r) r.Substring(0, 12)).OrderBy(Function(r) r).ToArray())
+        Ui.Run(Sub() f.DataGridView2.CurrentCell = f.DataGridView2(1, 2))
+        Assert.StartsWith("Texture Viewer - " & Ui.Get(Function() CStr(f.DataGridView2(1, 2).Value)) & " (", Ui.Get(Function() viewer.Text))
         Ui.Run(Sub() viewer.Close())
     End Sub
 
@@ -283,7 +307,7 @@ Public Class BesideCfgTests
         Dim argsFile = script & ".args"
         File.WriteAllText(script, "#!/bin/sh" & vbLf & "printf '%s\n' ""$@"" > '" & argsFile & "'" & vbLf)
         Process.Start("chmod", "+x """ & script & """").WaitForExit()
-        Load()
+        Dim ac = Load()
         Dim f = Ui.MainForm()
         Try
             SetEditor(f, script)
@@ -295,11 +319,8 @@ Public Class BesideCfgTests
             Do Until File.Exists(argsFile) OrElse DateTime.Now > until
                 Threading.Thread.Sleep(100)
             Loop
-            ' the editor gets the path of the row's path column, as the program joins it ("\" before texture.KLM)
-            Dim texture = Ui.Get(Function() CStr(f.DataGridView2(9, 0).Value))
-            Assert.Equal(texture, File.ReadAllText(argsFile).TrimEnd(ChrW(10)))
-            Assert.EndsWith("body.bmp", texture)
-            Assert.True(File.Exists(texture))
+            ' the editor gets the row's texture path with this system's separator, a path that exists here
+            Assert.Equal(Path.Combine(ac, "texture.KLM", "body.bmp"), File.ReadAllText(argsFile).TrimEnd(ChrW(10)))
         Finally
             SetEditor(f, "")
         End Try
