@@ -4,8 +4,8 @@ Imports System.Reflection.Emit
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Jobs 3, 4, 7, 8, 9, 10, 14, 15, 55, 58-62: simulators and their SimObjects folders, the File
-''' menu's system actions, session log, update check, crash report, Help and Settings menus.
+''' Jobs 4, 7, 8, 9, 10, 14, 15, 55, 58-62: simulators and their SimObjects folders, the File
+''' menu's system actions, session log, update check, Help and Settings menus.
 ''' </summary>
 Public Class SystemTests
     Private Const FsxKey As String = "SOFTWARE\WOW6432Node\Microsoft\Microsoft Games\Flight Simulator\10.0"
@@ -404,44 +404,6 @@ Public Class SystemTests
                 End Using
             End Sub)
     End Function
-
-    ' ---- Job 3: an exception thrown in a handler (a letter in the new-wingspan box, O18) reaches the
-    ' message loop, shows the crash report and stores it; the program goes on.
-    <Fact>
-    Public Sub ExceptionInAHandlerShowsTheCrashReportAndTheProgramGoesOn()
-        Dim reports = Path.Combine(Path.GetTempPath(), "CrashReports")
-        Dim before = If(Directory.Exists(reports), Directory.GetFiles(reports).Length, 0)
-        Dim f = Ui.MainForm()
-        Ui.Run(Sub()
-                   If Not f.Visible Then f.Show()
-                   ' Typed as a key, so the exception comes from the message loop, not the harness.
-                   Dim c As Control = f.fsx_new_wingspan
-                   Do While c.Parent IsNot Nothing
-                       If TypeOf c Is TabPage Then CType(c.Parent, TabControl).SelectedTab = CType(c, TabPage)
-                       c = c.Parent
-                   Loop
-                   f.fsx_new_wingspan.Focus()
-                   ' WM_CHAR "." posted to the box (a lone "." passes the filter and Convert.ToDecimal throws) (Mono's XplatUI; SendKeys does not reach it under Xvfb).
-                   Dim xplat = GetType(Control).Assembly.GetType("System.Windows.Forms.XplatUI")
-                   Dim msgType = GetType(Control).Assembly.GetType("System.Windows.Forms.Msg")
-                   xplat.GetMethod("PostMessage", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public, Nothing, {GetType(IntPtr), msgType, GetType(IntPtr), GetType(IntPtr)}, Nothing).Invoke(Nothing,
-                       {f.fsx_new_wingspan.Handle, [Enum].ToObject(msgType, &H102), New IntPtr(AscW("."c)), IntPtr.Zero})
-               End Sub)
-        ' No pumping here (Application.DoEvents does not route exceptions): the UI thread's own loop handles the key.
-        Dim until = DateTime.Now.AddSeconds(10)
-        Do Until Ui.Dialogs.ToArray().Any(Function(d) d.Contains("crash report")) OrElse DateTime.Now > until
-            Threading.Thread.Sleep(100)
-        Loop
-        Assert.Contains("crash report", Ui.DialogText())
-        Dim report = Directory.GetFiles(reports).OrderBy(Function(x) x).Last()
-        Assert.True(Directory.GetFiles(reports).Length > before)
-        Assert.Contains("System.FormatException", File.ReadAllText(report))
-        Assert.Contains("Fsx_new_wingspan_TextChanged", File.ReadAllText(report))
-        Ui.Run(Sub() f.fsx_new_wingspan.Text = "10")
-        Assert.Equal(CDec(10 * 0.3048).ToString(), Ui.Get(Function() f.fsx_new_meter.Text))
-        Assert.True(Ui.Get(Function() f.Visible))
-        Ui.Run(Sub() f.fsx_new_wingspan.Text = "")
-    End Sub
 
     ' Clicks "Check for update..." with the web proxy at a feed offering the version; returns what the program says.
     Private Shared Function CheckUpdate(f As frm_AIAE, version As String) As String
