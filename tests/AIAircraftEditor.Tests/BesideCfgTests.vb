@@ -281,6 +281,7 @@ Public Class BesideCfgTests
         Ui.Run(Sub() f.DataGridView1.CurrentCell = f.DataGridView1(1, 1))
         Assert.Equal({"texture.DLH|body.dds|DDS|8|8|8|True|True|DXT5"}, Ui.Get(Function() Rows(f.DataGridView2)))
         Ui.Run(Sub() f.cmd_LoadTextures.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of frm_LoadScreen)().Any()), "loading window closed")
         Assert.Equal({"DLH|body.dds", "KLM|body.bmp", "KLM|wing.dds"}, Ui.Get(Function() Rows(f.DataGridView2)).Select(Function(r) r.Substring(0, 12)).OrderBy(Function(r) r).ToArray())
         Ui.Run(Sub() f.DataGridView2.CurrentCell = f.DataGridView2(1, 2))
         Assert.StartsWith("Texture Viewer - " & Ui.Get(Function() CStr(f.DataGridView2(1, 2).Value)) & " (", Ui.Get(Function() viewer.Text))
