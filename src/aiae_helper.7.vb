@@ -312,6 +312,16 @@ Partial Module aiae_helper
 
     Public Sub ClearEffectList()
         frm_AIAE.ListView1.Items.Clear()
+        ' All eight main-form switches are unticked before the list is rebuilt, so none stays
+        ' ticked from the old settings.
+        frm_AIAE.chk_Effect_Wake.Checked = False
+        frm_AIAE.chk_Effect_Water.Checked = False
+        frm_AIAE.chk_Effect_Concrete.Checked = False
+        frm_AIAE.chk_Effect_Dirt.Checked = False
+        frm_AIAE.chk_Effect_Contrail.Checked = False
+        frm_AIAE.chk_Effect_Touchdown_S.Checked = False
+        frm_AIAE.chk_Effect_Touchdown_M.Checked = False
+        frm_AIAE.chk_Effect_Touchdown_L.Checked = False
     End Sub
 
     ''' <summary>

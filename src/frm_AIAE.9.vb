@@ -1271,15 +1271,6 @@ Restart:
         Next
 
         ClearEffectList()
-        ' The effect boxes are unticked first, so none keeps a tick of the aircraft loaded before.
-        chk_Effect_Wake.Checked = False
-        chk_Effect_Water.Checked = False
-        chk_Effect_Concrete.Checked = False
-        chk_Effect_Dirt.Checked = False
-        chk_Effect_Contrail.Checked = False
-        chk_Effect_Touchdown_S.Checked = False
-        chk_Effect_Touchdown_M.Checked = False
-        chk_Effect_Touchdown_L.Checked = False
         FillEffectList()
 
         ' A ListView column width of -2 sizes the column to fit its header text.

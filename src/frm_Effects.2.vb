@@ -79,17 +79,6 @@ Partial Public Class frm_Effects
         Next
         '--- clear the memory settings in the main form -----------------------------    
         aiae_helper.ClearEffectList()
-        '--- clear the tick marks in the lower right checkboxes (switches) of the main form -----
-        frm_AIAE.chk_Effect_Wake.Checked = False
-        ' All eight main-form switches are unticked before the list is rebuilt, so none stays
-        ' ticked from the old settings.
-        frm_AIAE.chk_Effect_Water.Checked = False
-        frm_AIAE.chk_Effect_Concrete.Checked = False
-        frm_AIAE.chk_Effect_Dirt.Checked = False
-        frm_AIAE.chk_Effect_Contrail.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_S.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_M.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_L.Checked = False
         '--- reload the effect list in the main form, reload the settings here -----
         aiae_helper.FillEffectList()
         ' The other tabs use the same section, so they are reloaded to match the file; this tab is
@@ -145,15 +134,6 @@ Partial Public Class frm_Effects
         Next
         '--- clear the memory settings in the main form -----------------------------    
         aiae_helper.ClearEffectList()
-        '--- clear the tick marks in the lower right checkboxes (switches) of the main form -----
-        frm_AIAE.chk_Effect_Wake.Checked = False
-        frm_AIAE.chk_Effect_Water.Checked = False
-        frm_AIAE.chk_Effect_Concrete.Checked = False
-        frm_AIAE.chk_Effect_Dirt.Checked = False
-        frm_AIAE.chk_Effect_Contrail.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_S.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_M.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_L.Checked = False
         '--- reload the effect list in the main form, reload the settings here -----
         aiae_helper.FillEffectList()
         ' Reloads the two tabs that share the section just written.
@@ -207,15 +187,6 @@ Partial Public Class frm_Effects
         Next
         '--- clear the memory settings in the main form -----------------------------    
         aiae_helper.ClearEffectList()
-        '--- clear the tick marks in the lower right checkboxes (switches) of the main form -----
-        frm_AIAE.chk_Effect_Wake.Checked = False
-        frm_AIAE.chk_Effect_Water.Checked = False
-        frm_AIAE.chk_Effect_Concrete.Checked = False
-        frm_AIAE.chk_Effect_Dirt.Checked = False
-        frm_AIAE.chk_Effect_Contrail.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_S.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_M.Checked = False
-        frm_AIAE.chk_Effect_Touchdown_L.Checked = False
         '--- reload the effect list in the main form, reload the settings here -----
         aiae_helper.FillEffectList()
         ' Only the P3D tab is reloaded here; the FS9 and FSX tabs keep what they showed before.
