@@ -149,6 +149,8 @@ Partial Public Class frm_AIAE
             Files = Dir()
             FileCount += 1
         Loop
+        ' An open texture viewer shows the first row of the new list.
+        DataGridView2_SelectionChanged(DataGridView2, EventArgs.Empty)
         DataGridView2.Select()
         CloseLoaderAnimation()
     End Sub

@@ -348,6 +348,8 @@ Partial Public Class frm_AIAE
 
 
         cmb_DriveList.SelectedIndex = cmb_DriveList.FindStringExact(aiae_helper.ThisDrive)
+        ' A drive that is not in the list (no "C:\" here) gives way to the list's first drive.
+        If cmb_DriveList.SelectedIndex < 0 AndAlso cmb_DriveList.Items.Count > 0 Then cmb_DriveList.SelectedIndex = 0
         aiae_helper.cmb_drives_oldvalue = cmb_DriveList.Text
 
         'Select the startup path
@@ -491,6 +493,9 @@ Partial Public Class frm_AIAE
             Next counter
         End If
 
+        ' An open texture viewer shows the first row of the new list.
+        DataGridView2_SelectionChanged(DataGridView2, EventArgs.Empty)
+
     End Sub
 
 
@@ -575,6 +580,8 @@ Partial Public Class frm_AIAE
         End If
         ToolStripStatusMCX_CurrentModel.Text = "no model"
         ToolStripStatusMCX_CurrentTexture.Text = "no texture"
+        ToolStripStatusMCX_LodCounter.Text = "0 LODs"
+        ToolStripStatusMCX_TextureCounter.Text = "0 Textures"
 
         RaiseEvent ITransmitObjectChanged_ObjectChanged(ObjectChangeLevel.ModelClear, Nothing, Me, "New model")
 

@@ -418,6 +418,7 @@ nextIteration:
         ThisACError = False
         ' ThisACError is cleared first so that the reload starts from a clean error state.
         ReadINIFile(ThisAircraftPath & "aircraft.cfg")
+        FillFltsimDetails()
 
     End Sub
     Private Sub ToolStripGrid_DeleteSectionTexture_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_DeleteSectionTexture.Click
@@ -565,6 +566,7 @@ nextIteration:
         'reload model
         ThisACError = False
         ReadINIFile(ThisAircraftPath & "aircraft.cfg")
+        FillFltsimDetails()
 
     End Sub
     Private Sub ToolStripGrid_Find_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ToolStripGrid_Find.Click

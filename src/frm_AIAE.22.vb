@@ -329,6 +329,9 @@ Partial Public Class frm_AIAE
     ''' call does not wait for it to close.
     ''' </summary>
     Private Sub ShowLoaderAnimation(Optional ThisTitle As String = "Loading AI Aircraft Editor...")
+        ' While the program shuts down, closing its forms can fill the details again; no loader is started then.
+        If IsShuttingDown Then Exit Sub
+
         ' Remove any leftover frm_LoadScreen in AppDomain
         Try
             If Application.OpenForms().OfType(Of frm_LoadScreen)().Any Then

@@ -38,8 +38,8 @@ Partial Public Class frm_Effects
                                 Temp_Value = Split(Temp_Value, ";")(0).Trim
                             End If
                             ' In VB, a Nothing string compares equal to "", so a missing or empty
-                            ' key unticks the box and its _R_ box (not the caption-less _R_ boxes
-                            ' themselves, nor the on/off box 11).
+                            ' key unticks the box and leaves its _R_ box as it is (the caption-less
+                            ' _R_ boxes and the on/off box 11 are not unticked).
                             If Temp_Value <> Nothing Then
                                 ' Checkbox 11 is a plain on/off key. It is checked only when the
                                 ' value is exactly "1".
@@ -70,8 +70,6 @@ Partial Public Class frm_Effects
                                 End If
                             ElseIf C.Text <> "" AndAlso C.Name <> "chk_FS9_11" Then
                                 DirectCast(C, CheckBox).Checked = False
-                                Dim found_R() As Control = Me.Controls.Find(C.Name.Replace("chk_FS9_", "chk_FS9_R_"), True)
-                                If found_R.Length > 0 Then DirectCast(found_R(0), CheckBox).Checked = False
                             End If
                         End If
                     End If
@@ -111,8 +109,6 @@ Partial Public Class frm_Effects
                                 End If
                             ElseIf C.Text <> "" AndAlso C.Name <> "chk_FSX_11" Then
                                 DirectCast(C, CheckBox).Checked = False
-                                Dim found_R() As Control = Me.Controls.Find(C.Name.Replace("chk_FSX_", "chk_FSX_R_"), True)
-                                If found_R.Length > 0 Then DirectCast(found_R(0), CheckBox).Checked = False
                             End If
                         End If
                     End If
@@ -152,8 +148,6 @@ Partial Public Class frm_Effects
                                 End If
                             ElseIf C.Text <> "" AndAlso C.Name <> "chk_P3D_28" Then
                                 DirectCast(C, CheckBox).Checked = False
-                                Dim found_R() As Control = Me.Controls.Find(C.Name.Replace("chk_P3D_", "chk_P3D_R_"), True)
-                                If found_R.Length > 0 Then DirectCast(found_R(0), CheckBox).Checked = False
                             End If
                         End If
                     End If

@@ -210,7 +210,7 @@ Public Class BesideCfgTests
 
     <Fact>
     Public Sub EffectManagerLoadsTickedEffectsAndAppliesANewOne()
-        Dim ac = Load(Fixtures.Cfg.Replace("wake=fx_wake", "wake=fx_wake // wake" & vbCrLf & "touchdown=fx_tchdwn, 1" & vbCrLf & "water=fx_spray"))
+        Dim ac = Load(Fixtures.Cfg.Replace("wake=fx_wake", "wake=fx_wake // wake" & vbCrLf & "concrete=fx_sparks, 1" & vbCrLf & "startup=fx_engstrt" & vbCrLf & "water=fx_spray"))
         Dim f = Ui.MainForm()
         ' "Open Effect Manager" opens the form as a dialog (closed here by the test harness)
         Ui.Run(Sub() Press(f.cmd_OpenEffects))
@@ -219,18 +219,20 @@ Public Class BesideCfgTests
         Ui.Run(Sub()
                    fx = New frm_Effects()
                    fx.Show()
-                   ' "Load Effects" unticks a box (and its look-alike) whose key is not in the file
-                   fx.chk_FSX_3.Checked = True
-                   fx.chk_FSX_R_3.Checked = True
+                   ' "Load Effects" unticks a box whose key is not in the file and leaves its flag box (ticked for touchdown)
+                   fx.chk_FSX_5.Checked = True
                    fx.cmd_Load_FSX.PerformClick()
                End Sub)
         Assert.True(Ui.Get(Function() fx.chk_FSX_1.Checked))
         Assert.Equal("fx_wake", Ui.Get(Function() fx.txt_FSX_1.Text))
-        Assert.True(Ui.Get(Function() fx.chk_FSX_5.Checked AndAlso fx.chk_FSX_R_5.Checked))
-        Assert.Equal("fx_tchdwn", Ui.Get(Function() fx.txt_FSX_5.Text))
-        Assert.False(Ui.Get(Function() fx.chk_FSX_3.Checked OrElse fx.chk_FSX_R_3.Checked))
+        ' ", 1" ticks the flag box, a value without it unticks it
+        Assert.True(Ui.Get(Function() fx.chk_FSX_4.Checked AndAlso fx.chk_FSX_R_4.Checked))
+        Assert.Equal("fx_sparks", Ui.Get(Function() fx.txt_FSX_4.Text))
+        Assert.True(Ui.Get(Function() fx.chk_FSX_6.Checked AndAlso Not fx.chk_FSX_R_6.Checked))
+        Assert.True(Ui.Get(Function() Not fx.chk_FSX_5.Checked AndAlso fx.chk_FSX_R_5.Checked))
         Ui.Run(Sub()
                    fx.chk_FSX_3.Checked = True
+                   fx.chk_FSX_5.Checked = True
                    fx.chk_FSX_2.Checked = False
                    fx.cmd_Apply_FSX.PerformClick()
                End Sub)
@@ -243,6 +245,8 @@ Public Class BesideCfgTests
         Assert.Contains("dirt=fx_tchdrt", lines)
         Assert.Contains("wake=fx_wake", lines)
         Assert.Contains("touchdown=fx_tchdwn, 1", lines)
+        Assert.Contains("concrete=fx_sparks, 1", lines)
+        Assert.Contains("startup=fx_engstrt", lines)
         Assert.DoesNotContain(lines, Function(l) l.StartsWith("="))
         Assert.Contains("wake fx_wake", Ui.Get(Function() String.Join(";", f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(0).Text & " " & i.SubItems(1).Text))))
         Assert.Contains("dirt fx_tchdrt", Ui.Get(Function() String.Join(";", f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(0).Text & " " & i.SubItems(1).Text))))
@@ -277,14 +281,16 @@ Public Class BesideCfgTests
         Assert.Equal(Color.FromArgb(128, 128, 128).ToArgb(), Ui.Get(Function() CType(viewer.PictureBox1.Image, Bitmap).GetPixel(1, 1).ToArgb()))
         Ui.Run(Sub() f.DataGridView2.CurrentCell = f.DataGridView2(1, 1))
         Assert.Equal("Texture Viewer - wing.dds (8 x 8)", Ui.Get(Function() viewer.Text))
-        ' another aircraft row and "Load all textures" fill every row while the viewer is open
-        Ui.Run(Sub() f.DataGridView1.CurrentCell = f.DataGridView1(1, 1))
-        Assert.Equal({"texture.DLH|body.dds|DDS|8|8|8|True|True|DXT5"}, Ui.Get(Function() Rows(f.DataGridView2)))
+        ' "Load all textures" and another aircraft row fill every row while the viewer is open, which shows the first
         Ui.Run(Sub() f.cmd_LoadTextures.PerformClick())
         Assert.True(Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of frm_LoadScreen)().Any()), "loading window closed")
         Assert.Equal({"DLH|body.dds", "KLM|body.bmp", "KLM|wing.dds"}, Ui.Get(Function() Rows(f.DataGridView2)).Select(Function(r) r.Substring(0, 12)).OrderBy(Function(r) r).ToArray())
-        Ui.Run(Sub() f.DataGridView2.CurrentCell = f.DataGridView2(1, 2))
-        Assert.StartsWith("Texture Viewer - " & Ui.Get(Function() CStr(f.DataGridView2(1, 2).Value)) & " (", Ui.Get(Function() viewer.Text))
+        Assert.StartsWith("Texture Viewer - " & Ui.Get(Function() CStr(f.DataGridView2(1, 0).Value)) & " (", Ui.Get(Function() viewer.Text))
+        Ui.Run(Sub() f.DataGridView2.CurrentCell = f.DataGridView2(1, 1))
+        Assert.StartsWith("Texture Viewer - " & Ui.Get(Function() CStr(f.DataGridView2(1, 1).Value)) & " (", Ui.Get(Function() viewer.Text))
+        Ui.Run(Sub() f.DataGridView1.CurrentCell = f.DataGridView1(1, 1))
+        Assert.Equal({"texture.DLH|body.dds|DDS|8|8|8|True|True|DXT5"}, Ui.Get(Function() Rows(f.DataGridView2)))
+        Assert.Equal("Texture Viewer - body.dds (8 x 8)", Ui.Get(Function() viewer.Text))
         Ui.Run(Sub() viewer.Close())
     End Sub
 

@@ -1,8 +1,8 @@
 ''' <summary>
 ''' Lets a test run the program in a process of its own, for the jobs that start or end the process:
 ''' "[args] start [select=folder]" starts it as the program does (My.Application with its splash
-''' screen), answers message boxes with OK, selects the folder in the tree if given, clicks the menu
-''' items named by "click=Name1,Name2" (issue 9: settings toggles, update check; "yes" answers Yes instead of OK,
+''' screen), answers message boxes with OK, selects the folder in the tree if given (with "viewer" also the
+''' Model Viewer tab), clicks the menu items named by "click=Name1,Name2" (issue 9: settings toggles, update check; "yes" answers Yes instead of OK,
 ''' and a restart with the same arguments clicks nothing), writes what the main window shows
 ''' (with the ticked Settings menu items) into start-state.txt in the temp folder, then clicks File > Exit.
 ''' </summary>
@@ -31,6 +31,7 @@ Public Module Program
                                If shownAt = DateTime.MaxValue Then
                                    shownAt = DateTime.Now
                                    If folder IsNot Nothing Then f.ExpTree1.ExpandANode(ExpTreeLib.CShItem.GetCShItem(folder), True)
+                                   If args.Contains("viewer") Then f.TabControl1.SelectedTab = f.TabPage3
                                    checkedAtStart = ticked(f)
                                    ' Clicked after this tick, so the timer answers the boxes they open.
                                    For Each item In clicks
@@ -41,12 +42,12 @@ Public Module Program
                                t.Stop()
                                File.WriteAllLines(Path.Combine(Path.GetTempPath(), "start-state.txt"), {
                                    "caption=" & f.Text, "splash=" & splashSeen, "rows=" & f.DataGridView1.Rows.Count, "panels=" & f.txt_CountPanel.Text & "/" & f.txt_CountOwlPanel.Text,
-                                   "folder=" & If(f.ExpTree1.SelectedItem Is Nothing, "", f.ExpTree1.SelectedItem.Path),
+                                   "folder=" & If(f.ExpTree1.SelectedItem Is Nothing, "", f.ExpTree1.SelectedItem.Path), "drive=" & f.cmb_DriveList.Text, "tabs=" & f.TabPage1.Enabled,
                                    "state=" & f.WindowState.ToString(),
                                    "checkedAtStart=" & checkedAtStart, "checked=" & ticked(f), "messages=" & String.Join(" | ", messages).Replace(vbCr, " ").Replace(vbLf, " ")})
                                f.ToolStripMenuFile_CloseApp.PerformClick()
                            End Sub
         t.Start()
-        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso a <> "yes" AndAlso Not a.StartsWith("select=") AndAlso Not a.StartsWith("click=")).ToArray())
+        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso a <> "yes" AndAlso a <> "viewer" AndAlso Not a.StartsWith("select=") AndAlso Not a.StartsWith("click=")).ToArray())
     End Sub
 End Module

@@ -78,6 +78,11 @@ ui_type=737-800
         Return Ui.Get(Function() AI_Aircraft_Editor.My.MyProject.Forms.frm_LogViewer.txt_error_log.Lines.Where(Function(l) l.Contains("«" & ac & "\aircraft.cfg»")).ToArray())
     End Function
 
+    ''' <summary>The details below the grid show the current row.</summary>
+    Private Shared Sub DetailsShowCurrentRow()
+        Assert.Equal(Ui.Get(Function() CStr(Ui.MainForm().DataGridView1.CurrentRow.Cells(2).Value)), Ui.Get(Function() Ui.MainForm().txt_title.Text))
+    End Sub
+
     Private Shared Sub SetCurrentRow(row As Integer)
         Ui.Run(Sub() Ui.MainForm().DataGridView1.CurrentCell = Ui.MainForm().DataGridView1.Rows(row).Cells(2))
     End Sub
@@ -87,16 +92,17 @@ ui_type=737-800
     Public Sub DeleteCurrentSectionRenumbersBacksUpAndReloads()
         Dim ac = Load()
         Dim f = Ui.MainForm()
-        SetCurrentRow(1)
         SetCurrentRow(0)
-        Assert.Equal("Delete [fltsim.0] section", Ui.Get(Function() f.ToolStripGrid_DeleteSection.Text))
+        SetCurrentRow(1)
+        Assert.Equal("Delete [fltsim.1] section", Ui.Get(Function() f.ToolStripGrid_DeleteSection.Text))
         Ui.Run(Sub() f.ToolStripGrid_DeleteSection.PerformClick(), "Yes")
         Assert.Contains("Do you really want to delete", Ui.DialogText())
         Assert.Equal({"[fltsim.0]", "[fltsim.1]"}, CfgLines(ac).Where(Function(l) l.StartsWith("[fltsim.")).ToArray())
-        Assert.Equal("Test 737 DLH", Key(ac, "fltsim.0", "title"))
+        Assert.Equal("Test 737 KLM // KLM livery", Key(ac, "fltsim.0", "title"))
         Assert.Equal("Test 737 SAS", Key(ac, "fltsim.1", "title"))
         Assert.Equal(1, Backups(ac))
-        Assert.Equal({"0:Test 737 DLH", "1:Test 737 SAS"}, Titles())
+        Assert.Equal({"0:Test 737 KLM", "1:Test 737 SAS"}, Titles())
+        DetailsShowCurrentRow()
     End Sub
 
     <Fact>
@@ -129,6 +135,7 @@ ui_type=737-800
         Assert.True(Directory.Exists(Path.Combine(ac, "texture.DLH")))
         Assert.Equal({"0:Test 737 DLH", "1:Test 737 SAS"}, Titles())
         Assert.Equal(1, Backups(ac))
+        DetailsShowCurrentRow()
     End Sub
 
     ' ---- job 25 ----

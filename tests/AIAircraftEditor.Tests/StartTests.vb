@@ -34,7 +34,10 @@ Public Class StartTests
         Assert.Equal("2", s("rows"))
         Assert.Equal("2/0", s("panels"))
         s = StartProgram("/reset")
-        Assert.NotEqual(ac, s("folder"))
+        ' A first start selects the list's first drive ("C:\" on Windows) and its folder, whose tabs are shut.
+        Assert.Equal("/", s("drive"))
+        Assert.Equal("/", s("folder"))
+        Assert.Equal("False", s("tabs"))
         Assert.Equal("0", s("rows"))
     End Sub
 

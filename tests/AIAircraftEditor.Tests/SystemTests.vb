@@ -256,6 +256,7 @@ Public Class SystemTests
         File.Delete(Path.Combine(Path.GetTempPath(), "aiae_watchdog.log")) ' left by the main form of this process
         Dim p = Process.Start(New ProcessStartInfo("mono", """" & GetType(SystemTests).Assembly.Location & """ " & String.Join(" ", args.Select(Function(a) """" & a & """")) & " start") With {.UseShellExecute = False})
         Assert.True(p.WaitForExit(90000), "the program did not end after File > Exit")
+        Assert.True(Not File.Exists(state) OrElse File.GetLastWriteTime(state) > DateTime.Now.AddSeconds(-15), "File > Exit took longer than 15 s")
         Dim until = DateTime.Now.AddSeconds(60)
         Do Until File.Exists(state) OrElse DateTime.Now > until
             Threading.Thread.Sleep(200)
@@ -277,7 +278,8 @@ Public Class SystemTests
         File.WriteAllText(log, New String("x"c, 2500000))
         Dim toggles = {"ToolStripMenuSettings_ConfirmTextureDeletion", "ToolStripMenuSettings_CFGAutoBackup", "ToolStripMenuSettings_StrictModelMode"}
         ' Loading the aircraft logs its model's lines.
-        Dim s1 = StartProgram("select=" & MakeAircraft(), "click=" & String.Join(",", toggles))
+        ' Exit from the Model Viewer tab ends the program as well.
+        Dim s1 = StartProgram("select=" & MakeAircraft(), "viewer", "click=" & String.Join(",", toggles))
         ' The session's lines push the log past the limit: it is moved aside, with them.
         Dim archived = Directory.GetFiles(logDir, "AI-Aircraft-Editor_*.log")
         Assert.Single(archived)
@@ -297,7 +299,7 @@ Public Class SystemTests
         Assert.Equal(s1("checked"), s2("checkedAtStart"))
         Assert.Equal(s1("checkedAtStart"), s2("checked"))
     End Sub
-    ' ---- Job 58: "Delete AIAE settings..." deletes the settings file; the restart shows the defaults.
+    ' ---- Job 58: "Delete AIAE settings..." (here from the Model Viewer tab) deletes the settings file; the restart shows the defaults.
     <Fact>
     Public Sub DeleteSettingsRestartsWithTheDefaults()
         For Each old In Directory.GetDirectories(LocalAppData, "AIAircraftEditor.Tests.exe_Url_*", SearchOption.AllDirectories)
@@ -306,7 +308,7 @@ Public Class SystemTests
         Dim defaults = StartProgram()("checkedAtStart")
         Assert.NotEqual(defaults, StartProgram("click=ToolStripMenuSettings_StrictModelMode")("checked"))
         ' The first process deletes and restarts; the state comes from the restarted one.
-        Assert.Equal(defaults, StartProgram("yes", "click=ToolStripMenuSettings_DeleteSettings")("checkedAtStart"))
+        Assert.Equal(defaults, StartProgram("yes", "select=" & MakeAircraft(), "viewer", "click=ToolStripMenuSettings_DeleteSettings")("checkedAtStart"))
     End Sub
 
     ' ---- Jobs 61, 59, 60: About box (version; Esc closes); Open Manual hands the pdf to xdg-open;
