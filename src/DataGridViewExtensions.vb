@@ -44,7 +44,9 @@ Module DataGridViewExtensions
             sbCSV.AppendLine(listString)
         Next
 
-        Clipboard.SetText(sbCSV.ToString)
+        If sbCSV.Length > 0 Then
+            Clipboard.SetText(sbCSV.ToString)
+        End If
     End Sub
 
 End Module
