@@ -305,16 +305,9 @@ Partial Module aiae_helper
         Dim hdrmdlversion As String = Nothing
         Dim ThisMDLLogLine As String = Nothing
         Try
-            Dim attributes As FileAttributes = File.GetAttributes(ThisMDLFile)
-            If (attributes And FileAttributes.ReadOnly) = FileAttributes.ReadOnly Then
-                attributes = RemoveFileAttribute(attributes, FileAttributes.ReadOnly)
-                File.SetAttributes(ThisMDLFile, attributes)
-            End If
-
-            ' File.Open with only a mode asks for read and write access, which fails on a
-            ' read-only file, so the read-only flag is cleared first. The file stays writable
-            ' afterwards.
-            Using reader As New BinaryReader(File.Open(ThisMDLFile, FileMode.Open))
+            ' The file is opened for reading only and shared with other programs, so read-only
+            ' files and files open elsewhere can be read and their attributes stay as they are.
+            Using reader As New BinaryReader(File.Open(ThisMDLFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
                 ' Only the first 30 bytes are looked at. A shorter file ends the loop early,
                 ' leaving a partial header that falls to Case Else.
                 For i As Int32 = 0 To CInt(reader.BaseStream.Length) - 1
