@@ -36,7 +36,7 @@ Partial Module aiae_helper
             ' FileGet positions are 1-based, so the first block header starts at byte 1.
             myposition = 1
             TypeError = False
-            Do Until EOF(1) Or TypeError
+            Do Until EOF(FileNum) Or TypeError
                 FileGet(FileNum, blockvalue, myposition)    ' get header block id
                 FileGet(FileNum, headerlength, myposition + 4)    ' get header block length
 
@@ -100,6 +100,7 @@ Partial Module aiae_helper
                         frm_AIAE.GroupBox5.Enabled = False
                         frm_AIAE.txt_AIRemovables.Text = "unknown type - use at your own risk"
                         frm_AIAE.txt_AIRemovables.BackColor = Color.RosyBrown
+                        RepAirfileType = "unknown"
                         Exit Do
                     Else
                         RepAirfileType = "unknown"
