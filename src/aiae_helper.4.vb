@@ -75,7 +75,7 @@ Partial Module aiae_helper
             If IsDirty_Text = ",,,," Then
                 IsDirty_Text = Nothing
             End If
-            If ThisGeneralSectionComments.Exit0 IsNot Nothing Then
+            If ThisGeneralSectionComments.Exit0 IsNot Nothing AndAlso IsDirty_Text IsNot Nothing Then
                 If ThisGeneralSectionComments.Exit0.Length > 0 Then
                     ' The trailing comment read from the file is put back after the value. The
                     ' value is padded with spaces so the comment starts at column 140. For
@@ -110,7 +110,7 @@ Partial Module aiae_helper
             If IsDirty_Text = ",,,," Then
                 IsDirty_Text = Nothing
             End If
-            If ThisGeneralSectionComments.Exit1 IsNot Nothing Then
+            If ThisGeneralSectionComments.Exit1 IsNot Nothing AndAlso IsDirty_Text IsNot Nothing Then
                 If ThisGeneralSectionComments.Exit1.Length > 0 Then
                     ThisLine = StrDup(140 - IsDirty_Text.Length, " ") + ThisGeneralSectionComments.Exit1
                     IsDirty_Text = IsDirty_Text + ThisLine
@@ -140,7 +140,7 @@ Partial Module aiae_helper
             If IsDirty_Text = ",,,," Then
                 IsDirty_Text = Nothing
             End If
-            If ThisGeneralSectionComments.Exit2 IsNot Nothing Then
+            If ThisGeneralSectionComments.Exit2 IsNot Nothing AndAlso IsDirty_Text IsNot Nothing Then
                 If ThisGeneralSectionComments.Exit2.Length > 0 Then
                     ThisLine = StrDup(140 - IsDirty_Text.Length, " ") + ThisGeneralSectionComments.Exit2
                     IsDirty_Text = IsDirty_Text + ThisLine
