@@ -124,10 +124,11 @@ Partial Module aiae_helper
             ' ThisErrorList must not be Nothing here. Each failure adds one entry at the end.
             Array.Resize(ThisErrorList, ThisErrorList.Length + 1)
             ThisErrorList(ThisErrorList.Length - 1) = errortxt
+            Exit Sub
 
         End Try
 
-        ' This is cleared after both success and failure.
+        ' This is cleared only after success.
         IsDetailDirty = False
 
     End Sub
