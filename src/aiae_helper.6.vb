@@ -260,7 +260,7 @@ Partial Module aiae_helper
                 End If
 
                 Dim TextureCfg As String
-                If rtmt = Nothing Then
+                If rtmt = Nothing Or rtmt = "texture" Then
                     TextureCfg = "texture"
                 Else
                     TextureCfg = "texture" & "." & rtmt
