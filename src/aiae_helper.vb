@@ -402,8 +402,8 @@ Partial Module aiae_helper
                 PrintLine(ReportFilenum, text)
                 PrintLine(ReportFilenum, sep)
                 PrintLine(ReportFilenum, "")
-                PrintLine(ReportFilenum, Rep_TexEmp & EmpTxtq.Count)
             End If
+            PrintLine(ReportFilenum, Rep_TexEmp & EmpTxtq.Count)
             For i = 0 To EmpTxtq.Count - 1
                 PrintLine(ReportFilenum, "  -->  !!! empty texture folder !!!   " & EmpTxtq(i).Texture)
             Next
