@@ -44,8 +44,8 @@ Public Class cls_SaveSimObjects
                 If Not irow Is Nothing Then
                     Dim DiscoveryPath As String = IniContent.GetKeyValue(irow.Name, "path")
 
-                    Dim foundFiles As String() = System.IO.Directory.GetFiles(DiscoveryPath, "add-on.xml",
-                    System.IO.SearchOption.AllDirectories)
+                    Dim foundFiles As String() = If(System.IO.Directory.Exists(DiscoveryPath), System.IO.Directory.GetFiles(DiscoveryPath, "add-on.xml",
+                    System.IO.SearchOption.AllDirectories), New String() {})
 
                     For Each FileXML In foundFiles
                         addOnReader = New XmlFilteredReader
@@ -208,7 +208,7 @@ Public Class SimObjectStruct
         Return IO.Directory.Exists(Path)
     End Function
 
-    Public Sub New(Category1 As String, Path1 As String)
+    Public Sub New(<JsonProperty("Category")> Category1 As String, <JsonProperty("Path")> Path1 As String)
         Category = Category1
         Path = Path1
     End Sub
