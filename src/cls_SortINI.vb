@@ -109,6 +109,7 @@ Public Class cls_SortIni
             EmtySectionList.Add(mRow)
         Next
         ' Stores the final section, since no later header triggers it inside the loop.
+        If SectionName = Nothing Then SectionName = "Comment"
         IniSections.Add(thisSection.Create(SectionName, EmtySectionList))
 
         ' TOP PRIORITY
@@ -210,7 +211,7 @@ Public Class cls_SortIni
 
         ' Weights are -1 for the header, 10000 plus the position for a recognised key (title at
         ' position 1 gives 10001), and 20000 for anything else.
-        If SectionName.StartsWith("[") Then
+        If SectionName.Trim().StartsWith("[") Then
             Return -1
         ElseIf SectionName.ToLower.StartsWith("title") Then
             Return (10000) + sort_title
