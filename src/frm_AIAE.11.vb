@@ -41,7 +41,11 @@ Partial Public Class frm_AIAE
                 ' With no resolver, external DTDs and entities referenced by the file are not
                 ' fetched while loading.
                 myXMLDocument.XmlResolver = Nothing
-                myXMLDocument.Load(XMLFilename)
+                Try
+                    myXMLDocument.Load(XMLFilename)
+                Catch
+                    Continue For
+                End Try
 
                 If IsNothing(myXMLDocument.SelectNodes("/SimBase.Document/AddOn.Name")) Then Continue For
 
@@ -464,7 +468,7 @@ Partial Public Class frm_AIAE
                 MyResponse = String.Format("App version {0} is available", args.CurrentVersion)
                 MsgBox(MyResponse, MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
             Else
-                If My.Application.Info.Version.ToString > args.CurrentVersion Then
+                If My.Application.Info.Version > New Version(args.CurrentVersion) Then
                     MyResponse = String.Format("AI-Aircraft Editor V." & My.Application.Info.Version.ToString & " is more recent than the web update which is V." & args.CurrentVersion)
                     MsgBox(MyResponse, MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
                 Else
