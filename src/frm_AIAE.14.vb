@@ -52,21 +52,29 @@ Partial Public Class frm_AIAE
                 If FileCounter > 0 Then
                     ' On an empty array this runs from 0 to -1, so the body is skipped.
                     For LoopController = LBound(BMPCounter) To UBound(BMPCounter)
-                        Dim TextureLoaded = MCX_TextureLoader.Read(BMPCounter(LoopController))
-                        TextureName = TextureLoaded.DXTCompression.ToString
-                        ' The first column is the suffix after "texture.", which is 8 characters
-                        ' long. For example, "texture.AAL" gives "AAL". The order of the values
-                        ' must match the columns of DataGridView2.
-                        Dim Line As String() = {Files.Substring(8, CInt(Trim(Len(Files) - 8))), Path.GetFileName(BMPCounter(LoopController)), TextureLoaded.SourceFormat.ToString, TextureLoaded.Size.Width.ToString, TextureLoaded.Size.Height.ToString, TextureLoaded.ColorDepthbit, TextureLoaded.hasmipmaps, TextureLoaded.HasAlphaChannel, TextureName, BMPCounter(LoopController), "Show"}
-                        DataGridView2.Rows.Add(Line)
+                        Try
+                            Dim TextureLoaded = MCX_TextureLoader.Read(BMPCounter(LoopController))
+                            TextureName = TextureLoaded.DXTCompression.ToString
+                            ' The first column is the suffix after "texture.", which is 8 characters
+                            ' long. For example, "texture.AAL" gives "AAL". The order of the values
+                            ' must match the columns of DataGridView2.
+                            Dim Line As String() = {Files.Substring(8, CInt(Trim(Len(Files) - 8))), Path.GetFileName(BMPCounter(LoopController)), TextureLoaded.SourceFormat.ToString, TextureLoaded.Size.Width.ToString, TextureLoaded.Size.Height.ToString, TextureLoaded.ColorDepthbit, TextureLoaded.hasmipmaps, TextureLoaded.HasAlphaChannel, TextureName, BMPCounter(LoopController), "Show"}
+                            DataGridView2.Rows.Add(Line)
+                        Catch
+                            MsgBox("Invalid bitmap file: " & Path.GetFileName(BMPCounter(LoopController)), CType(MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, MsgBoxStyle))
+                        End Try
 
                     Next
 
                     For LoopController = LBound(DDSCounter) To UBound(DDSCounter)
-                        Dim TextureLoaded = MCX_TextureLoader.Read(DDSCounter(LoopController))
-                        TextureName = TextureLoaded.DXTCompression.ToString
-                        Dim Line As String() = {Files.Substring(8, CInt(Trim(Len(Files) - 8))), Path.GetFileName(DDSCounter(LoopController)), TextureLoaded.SourceFormat.ToString, TextureLoaded.Size.Width.ToString, TextureLoaded.Size.Height.ToString, TextureLoaded.ColorDepthbit, TextureLoaded.hasmipmaps, TextureLoaded.HasAlphaChannel, TextureName, DDSCounter(LoopController), "Show"}
-                        DataGridView2.Rows.Add(Line)
+                        Try
+                            Dim TextureLoaded = MCX_TextureLoader.Read(DDSCounter(LoopController))
+                            TextureName = TextureLoaded.DXTCompression.ToString
+                            Dim Line As String() = {Files.Substring(8, CInt(Trim(Len(Files) - 8))), Path.GetFileName(DDSCounter(LoopController)), TextureLoaded.SourceFormat.ToString, TextureLoaded.Size.Width.ToString, TextureLoaded.Size.Height.ToString, TextureLoaded.ColorDepthbit, TextureLoaded.hasmipmaps, TextureLoaded.HasAlphaChannel, TextureName, DDSCounter(LoopController), "Show"}
+                            DataGridView2.Rows.Add(Line)
+                        Catch
+                            MsgBox("Invalid bitmap file: " & Path.GetFileName(DDSCounter(LoopController)), CType(MsgBoxStyle.Critical + MsgBoxStyle.SystemModal, MsgBoxStyle))
+                        End Try
                     Next
 
                 Else
