@@ -214,7 +214,7 @@ Partial Public Class frm_AIAE
         ' waiting for the edit to commit.
         If IsNothing(e) Then Exit Sub
 
-        If e.ColumnIndex = 0 Then
+        If e.ColumnIndex = 0 AndAlso e.RowIndex > -1 Then
             Dim checked As Boolean = CBool(DataGridView1.CurrentCell.Value)  ' without Commit() throws error if ENTER is type after checkbox value has been changed
 
             If checked Then
@@ -357,12 +357,12 @@ Partial Public Class frm_AIAE
             End If
         End If
 
-        ' The counter is rebuilt from all rows on each change instead of being adjusted, so a cell
+        ' The counter is rebuilt from all rows on each data cell change instead of being adjusted, so a cell
         ' edited back to its Tag value lowers the total. Example: two changed cells in row 0 and
         ' one in row 3 give 3.
-        aiae_helper.FormDirtyCounter = 0
         ' Cells
         If e.ColumnIndex > 0 Then  ' Do not evaluate this for the checkbox column
+            aiae_helper.FormDirtyCounter = 0
             ' Each IsDirty array is indexed by row and must hold at least RowCount entries. Each
             ' entry is 0 or 1, so the sum is the number of changed cells.
             For i = 0 To DataGridView1.RowCount - 1
