@@ -14,6 +14,8 @@ Partial Public Class frm_AIAE
 	Inherits System.Windows.Forms.Form
 	Implements IReceiveObjectChanged, ITransmitObjectChanged, IReceiveEventLogMessage
 
+	Private TimerTask As System.Threading.Timer
+
 #Region "Setup Model Viewer"
 
 
@@ -475,7 +477,7 @@ Partial Public Class frm_AIAE
 
 			IsShuttingDown = True
 			' This fires once, after 2500 ms, because the period is Infinite.
-			Dim TimerTask As System.Threading.Timer = New System.Threading.Timer(AddressOf ShutDownAIAE, Nothing, 2500, System.Threading.Timeout.Infinite)
+			TimerTask = New System.Threading.Timer(AddressOf ShutDownAIAE, Nothing, 2500, System.Threading.Timeout.Infinite)
 			Application.Exit()
 		End If
 	End Sub
