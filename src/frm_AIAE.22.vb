@@ -390,7 +390,16 @@ Partial Public Class frm_AIAE
 
         ' Despite its name, this list holds the full path of every aircraft.cfg below the selected
         ' tree folder. Each path is then passed as the INI file to the profile API.
-        Dim allSubdirectories As List(Of String) = Directory.GetFiles(ExpTree1.SelectedItem.Path, "aircraft.cfg", SearchOption.AllDirectories).ToList
+        Dim allSubdirectories As List(Of String) = Nothing
+        Try
+            allSubdirectories = Directory.GetFiles(ExpTree1.SelectedItem.Path, "aircraft.cfg", SearchOption.AllDirectories).ToList
+        Catch ex As UnauthorizedAccessException
+            Me.Cursor = Cursors.Default
+            ToolStripStatusAIAE_ProgressLabel.Text = Nothing
+            CloseLoaderAnimation()
+            MsgBox("Some subfolders below " & ExpTree1.SelectedItem.Path & " cannot be accessed. Please select another folder.", vbInformation + vbSystemModal)
+            Exit Sub
+        End Try
 
         If allSubdirectories.Count = 0 Then
             MsgBox("No accessible subfolders found below " & ExpTree1.SelectedItem.Path, vbInformation + vbSystemModal)
@@ -584,21 +593,26 @@ Partial Public Class frm_AIAE
                 Dim lstBackupFiles As List(Of String) = New List(Of String)
 
                 lstBackupFiles.AddRange(My.Computer.FileSystem.GetFiles(ThisAircraftPath, FileIO.SearchOption.SearchTopLevelOnly, "aircraft.cfg.???????????????????.owl"))
-                ' A file that cannot be deleted is skipped without notice. The count is still
-                ' reset to "0".
+                ' A file that cannot be deleted is skipped and counted. The count shows the
+                ' backups that remain.
+                Dim FailedCount As Integer = 0
                 For Each lf As String In lstBackupFiles
                     Try
                         My.Computer.FileSystem.DeleteFile(lf)
                     Catch
-
+                        FailedCount += 1
                     End Try
 
                 Next
                 ' The button stays enabled only while matching backups remain in the selected tree
                 ' folder.
                 btn_DeleteAllBackups.Enabled = Directory.GetFiles(ExpTree1.SelectedItem.Path, "aircraft.cfg.???????????????????.owl").Length > 0
-                txt_CountBackup.Text = "0"
-                frm_LogViewer.txt_error_log.AppendText("All aircraft.cfg backups made by AIAE have been deleted " & vbCrLf)
+                txt_CountBackup.Text = CStr(FailedCount)
+                If FailedCount = 0 Then
+                    frm_LogViewer.txt_error_log.AppendText("All aircraft.cfg backups made by AIAE have been deleted " & vbCrLf)
+                Else
+                    frm_LogViewer.txt_error_log.AppendText(CStr(FailedCount) & " aircraft.cfg backups made by AIAE could not be deleted " & vbCrLf)
+                End If
 
                 If DataGridView3.Rows.Count > 0 Then
                     DataGridView3.Rows.Clear()
