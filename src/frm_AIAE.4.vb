@@ -110,7 +110,8 @@ Partial Public Class frm_AIAE
         End If
 
         ' The loop exits only through Exit Do, after the viewer settings were read without an
-        ' exception. If the read throws, other forms are closed and the read is tried again.
+        ' exception. If the read throws, other forms are closed, the viewer defaults are written
+        ' instead and the read is tried again.
         Do ' reset model viewer settings after settings reset
             Try
                 ' On first run, or after a settings reset, defaults are written and the flag is
@@ -139,6 +140,7 @@ Partial Public Class frm_AIAE
                     End If
                 Next
 
+                My.Settings.AIAE_ViewerInit = False
                 Continue Do
             End Try
             Exit Do
