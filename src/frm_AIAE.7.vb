@@ -458,7 +458,7 @@ Partial Public Class frm_AIAE
 
             Else
 
-                If Microsoft.VisualBasic.Left(DataGridView1(4, DataGridView1.CurrentRow.Index).Value.tolower, 8) <> "texture." Then
+                If Microsoft.VisualBasic.Left(CStr(DataGridView1(4, DataGridView1.CurrentRow.Index).Value), 8).ToLower <> "texture." Then
                     LoadSpecificTexture("texture." & DataGridView1(4, DataGridView1.CurrentRow.Index).Value)
                 Else
                     LoadSpecificTexture(DataGridView1(4, DataGridView1.CurrentRow.Index).Value)
