@@ -13,7 +13,7 @@ Partial Public Class frm_AIAE
         ' Match the string exactly without regards to case.
         Dim FindIndex As Integer = -1
         If ctl Is Nothing Then
-            Return 0
+            Return -1
         Else
             ' Loop through the ComboBox items.
             Dim I As Integer
