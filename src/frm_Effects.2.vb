@@ -153,6 +153,7 @@ Partial Public Class frm_Effects
             If TypeOf (ThisObj) Is CheckBox AndAlso ThisObj.Text <> "" Then
                 ' Same pairing, e.g. chk_P3D_3 with chk_P3D_R_3. Not every number has a declared R
                 ' box on this tab.
+                IstlookalikeChecked = False
                 EntryFound = Controls.Find(ThisObj.Name.Replace("chk_P3D_", "chk_P3D_R_"), True)
                 If EntryFound.Length > 0 Then
                     IstlookalikeChecked = DirectCast(EntryFound(0), CheckBox).Checked
@@ -189,7 +190,9 @@ Partial Public Class frm_Effects
         aiae_helper.ClearEffectList()
         '--- reload the effect list in the main form, reload the settings here -----
         aiae_helper.FillEffectList()
-        ' Only the P3D tab is reloaded here; the FS9 and FSX tabs keep what they showed before.
+        ' All three tabs are reloaded here, since they share the section just written.
+        LoadEffects("FS9")
+        LoadEffects("FSX")
         LoadEffects("P3D")
         MsgBox("The effect section has been updated", vbOKOnly + vbInformation)
     End Sub
@@ -229,6 +232,7 @@ Partial Public Class frm_Effects
         If Isloading = True Then Return
         ' sender is used late bound, so Name and Checked are looked up at run time.
         If sender.name = Nothing Then Return
+        If sender.Name = "chk_P3D_28" Then Return
         '--- look for the effect name ----------------------------------------
         Dim EntryFound As Control() = Controls.Find(sender.Name.Replace("chk", "txt"), True)
         If EntryFound.Length > 0 Then
