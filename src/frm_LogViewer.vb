@@ -8,6 +8,7 @@ Public Class frm_LogViewer
 
     Private Sub frm_LogViewer_Load(sender As Object, e As EventArgs) Handles Me.Load
         RestoreWindowLocation()
+        ViewerLoadingComplete = True
     End Sub
 
     Private Sub frm_LogViewer_Move(sender As Object, e As EventArgs) Handles Me.Move
