@@ -149,67 +149,70 @@ Partial Public Class frm_AIAE
         Renderer3DControl1.Refresh()
 
         Dim MyImage As Bitmap = aiae_helper.ControlToBitmap(Renderer3DControl1, False)
+        Try
 
-        Dim SaveFileDialog1 As New Microsoft.Win32.SaveFileDialog()
+            Dim SaveFileDialog1 As New Microsoft.Win32.SaveFileDialog()
 
-        Select Case CStr(My.Settings.AIAE_Screenshot_Path)
-            Case Nothing
-                SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyPictures
-            Case Else
-
-                ' Dir returns an empty string for a missing folder, which equals Nothing in a VB
-                ' string comparison.
-                If Dir(CStr(My.Settings.AIAE_Screenshot_Path), vbDirectory) = Nothing Then
+            Select Case CStr(My.Settings.AIAE_Screenshot_Path)
+                Case Nothing
                     SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyPictures
-                Else
-                    SaveFileDialog1.InitialDirectory = CStr(My.Settings.AIAE_Screenshot_Path)
-                End If
+                Case Else
 
-        End Select
+                    ' Dir returns an empty string for a missing folder, which equals Nothing in a VB
+                    ' string comparison.
+                    If Dir(CStr(My.Settings.AIAE_Screenshot_Path), vbDirectory) = Nothing Then
+                        SaveFileDialog1.InitialDirectory = My.Computer.FileSystem.SpecialDirectories.MyPictures
+                    Else
+                        SaveFileDialog1.InitialDirectory = CStr(My.Settings.AIAE_Screenshot_Path)
+                    End If
 
-        ' The name is the date alone, or the date plus the count of files already containing it.
-        ' With two such files the suffix is _2.
-        SaveFileDialog1.FileName =
-            If(System.IO.Directory.GetFiles(SaveFileDialog1.InitialDirectory).Where(
-                Function(file As String) System.IO.Path.GetFileName(file).ToString().Contains(
-                    Now.ToString("yyyy-MM-dd"))).Count() = 0, Now.ToString("yyyy-MM-dd"),
-               Now.ToString("yyyy-MM-dd") & "_" & System.IO.Directory.GetFiles(
-                   SaveFileDialog1.InitialDirectory).Where(Function(file As String) System.IO.Path.GetFileName(file).ToString(
-                ).Contains(Now.ToString("yyyy-MM-dd"))).Count().ToString())
-
-
-        SaveFileDialog1.FileName = "AIAE_Screenshot_" & SaveFileDialog1.FileName
-
-        SaveFileDialog1.Filter = "JPeg Image|*.jpg|Bitmap Image|*.bmp|PNG Image|*.png"
-        SaveFileDialog1.Title = "Save Model Viewer Screenshot"
-
-
-        ' This WPF dialog returns a nullable Boolean. A cancelled or closed dialog does not count
-        ' as True.
-        Dim Result = SaveFileDialog1.ShowDialog
-
-        If Result Then
-
-            ' FilterIndex is 1-based and follows the order of the Filter string.
-            Select Case SaveFileDialog1.FilterIndex
-                Case 1
-                    MyImage.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
-                Case 2
-                    MyImage.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Bmp)
-                Case 3
-                    MyImage.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Png)
             End Select
 
+            ' The name is the date alone, or the date plus the count of files already containing it.
+            ' With two such files the suffix is _2.
+            SaveFileDialog1.FileName =
+                If(System.IO.Directory.GetFiles(SaveFileDialog1.InitialDirectory).Where(
+                    Function(file As String) System.IO.Path.GetFileName(file).ToString().Contains(
+                        Now.ToString("yyyy-MM-dd"))).Count() = 0, Now.ToString("yyyy-MM-dd"),
+                   Now.ToString("yyyy-MM-dd") & "_" & System.IO.Directory.GetFiles(
+                       SaveFileDialog1.InitialDirectory).Where(Function(file As String) System.IO.Path.GetFileName(file).ToString(
+                    ).Contains(Now.ToString("yyyy-MM-dd"))).Count().ToString())
+
+
+            SaveFileDialog1.FileName = "AIAE_Screenshot_" & SaveFileDialog1.FileName
+
+            SaveFileDialog1.Filter = "JPeg Image|*.jpg|Bitmap Image|*.bmp|PNG Image|*.png"
+            SaveFileDialog1.Title = "Save Model Viewer Screenshot"
+
+
+            ' This WPF dialog returns a nullable Boolean. A cancelled or closed dialog does not count
+            ' as True.
+            Dim Result = SaveFileDialog1.ShowDialog
+
+            If Result Then
+
+                ' FilterIndex is 1-based and follows the order of the Filter string.
+                Select Case SaveFileDialog1.FilterIndex
+                    Case 1
+                        MyImage.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Jpeg)
+                    Case 2
+                        MyImage.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Bmp)
+                    Case 3
+                        MyImage.Save(SaveFileDialog1.FileName, Imaging.ImageFormat.Png)
+                End Select
+
+            End If
+
+            Renderer3DControl1.ShowToolbar = TmpToolBarStatus
+            Renderer3DControl1.Refresh()
+
+            If Result Then
+                My.Settings.AIAE_Screenshot_Path = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
+            End If
+
+        Finally
             MyImage.Dispose()
-
-        End If
-
-        Renderer3DControl1.ShowToolbar = TmpToolBarStatus
-        Renderer3DControl1.Refresh()
-
-        If Result Then
-            My.Settings.AIAE_Screenshot_Path = System.IO.Path.GetDirectoryName(SaveFileDialog1.FileName)
-        End If
+        End Try
 
     End Sub
 
