@@ -492,7 +492,7 @@ Partial Public Class frm_AIAE
         Dim idx As Integer = -1 ' Default to "not found" (like Combobox.FindStringExact)
 
         ' Exit if there's no ComboBox to examine
-        If ctl Is Nothing Then Return 0
+        If ctl Is Nothing Then Return -1
 
         ' Loop through the list of items
         For idx = 0 To (ctl.Items.Count - 1)
