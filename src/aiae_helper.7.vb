@@ -60,7 +60,7 @@ Partial Module aiae_helper
         ' Each record holds a 4-byte id at ThisPos and a 4-byte payload length at ThisPos + 4. The
         ' payload starts at ThisPos + 8. FileGet positions are 1-based, so the first record is
         ' read from position 1.
-        Do While Not EOF(1) And Not ExitLoop
+        Do While Not EOF(AirFile) And Not ExitLoop
             FileGet(AirFile, Ret1%, ThisPos)
             Try
                 FileGet(AirFile, Ret2%, ThisPos + 4)
