@@ -240,6 +240,14 @@ Public Class BesideCfgTests
         ' Apply FS9 afterwards leaves the water that Apply FSX removed out
         Ui.Run(Sub() fx.cmd_Apply_FS9.PerformClick())
         Assert.DoesNotContain("water", File.ReadAllText(Path.Combine(ac, "aircraft.cfg")))
+        ' The P3D tab's rain switch has no name box. It is ticked (Apply FS9 wrote 1); a click
+        ' unticks it and the next one ticks it again.
+        Dim click = GetType(Control).GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic)
+        Ui.Run(Sub()
+                   click.Invoke(fx.chk_P3D_28, {EventArgs.Empty})
+                   click.Invoke(fx.chk_P3D_28, {EventArgs.Empty})
+               End Sub)
+        Assert.True(Ui.Get(Function() fx.chk_P3D_28.Checked), Ui.DialogText())
         Ui.Run(Sub() fx.Close())
         Dim lines = File.ReadAllLines(Path.Combine(ac, "aircraft.cfg"))
         Assert.Contains("dirt=fx_tchdrt", lines)
@@ -352,5 +360,9 @@ Public Class BesideCfgTests
         Assert.Contains("texture.KLM|alpha.bmp|BMP|2|2|32|False|True|None", shown)
         Assert.Contains("texture.KLM|mips.dds|DDS|16|4|8|True|True|DXT3", shown)
         Assert.Equal(4, shown.Count)
+        ' "Load all textures" reports it too and lists every other texture.
+        Ui.Run(Sub() f.cmd_LoadTextures.PerformClick())
+        Assert.Contains("Invalid bitmap file: broken.bmp", Ui.DialogText())
+        Assert.Equal(5, Ui.Get(Function() Rows(f.DataGridView2)).Count)
     End Sub
 End Class

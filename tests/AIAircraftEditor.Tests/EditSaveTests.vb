@@ -202,6 +202,18 @@ Public Class EditSaveTests
         Assert.Equal("<data changed>", Ui.Get(Function() f.txt_Dirty.Text))
         Ui.Run(Sub() Press(f.btn_Save))
         Assert.Equal({"number_of_exits=1", "exit.0=0.4, 50.0, -5.0, 7.0,1"}, Section(ac, "exits"))
+
+        ' A row cleared in full goes, comment and all, and the save goes on to [General].
+        ac = Load(Fixtures.Cfg.Replace("7.0, 0", "7.0, 0 // main door"))
+        Ui.Run(Sub()
+                   For Each box In {f.txt_Exit_0_0, f.txt_Exit_0_1, f.txt_Exit_0_2, f.txt_Exit_0_3, f.txt_Exit_0_4}
+                       box.Text = ""
+                   Next
+                   f.txt_general_atc_type.Text = "AIRBUS"
+               End Sub)
+        Ui.Run(Sub() Press(f.btn_Save))
+        Assert.DoesNotContain("main door", CfgOf(ac))
+        Assert.Equal({"atc_type=AIRBUS", "atc_model=B738"}, Section(ac, "General"))
     End Sub
 
     <Fact>
@@ -312,6 +324,8 @@ Public Class EditSaveTests
         Dim ac = Load()
         Dim before = CfgOf(ac)
         TypeTitleInRow2(f, "Test 737 LH")
+        ' A row ticked after the edit leaves the edit pending.
+        Ui.Run(Sub() MouseClick(f.DataGridView1, 0, 0))
         Ui.SelectFolder(MakeAircraft(), "No")
         Assert.Contains("Do you want to save the changes", Ui.DialogText())
         Assert.Equal(before, CfgOf(ac))

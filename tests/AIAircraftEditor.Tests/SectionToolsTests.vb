@@ -414,6 +414,10 @@ ui_type=737-800
         Ui.Run(Sub() Call New cls_SortIni().SortIni(cfgFile))
         Assert.Equal({"[fltsim.0]", "title=t", "sim=B737", "ui_typerole=x", "ui_type=y", "atc_id_color=z", "atc_id=w", "// note", "foo=bar", "",
                       "[FLTSIM.1]", "sim=a", "title=b", "[General]", "atc_type=BOEING", "[alpha]", "[zeta]", "z=1"}, File.ReadAllLines(cfgFile))
+        ' An indented header stays above its keys.
+        File.WriteAllText(cfgFile, String.Join(vbCrLf, {"[General]", "atc_type=BOEING", "  [fltsim.0]", "sim=B737", "title=t"}))
+        Ui.Run(Sub() Call New cls_SortIni().SortIni(cfgFile))
+        Assert.Equal({"  [fltsim.0]", "title=t", "sim=B737", "[General]", "atc_type=BOEING"}, File.ReadAllLines(cfgFile))
     End Sub
 
     <Fact>

@@ -147,7 +147,8 @@ Public Class SystemTests
         Register(P3D4Key, "SetupPath", p3d4)
         Dim f = StartNewMainForm()
         Ui.Run(Sub() f.ComboFlightSim.SelectedItem = "P3Dv4")
-        File.WriteAllText(cfg, "[DiscoveryPath.0]" & vbCrLf & "Path=" & disc & vbCrLf & "Title=Addons" & vbCrLf)
+        ' A discovery path that is gone is passed over.
+        File.WriteAllText(cfg, "[DiscoveryPath.0]" & vbCrLf & "Path=" & Path.Combine(disc, "Gone") & vbCrLf & "[DiscoveryPath.1]" & vbCrLf & "Path=" & disc & vbCrLf & "Title=Addons" & vbCrLf)
         Try
             Ui.Run(Sub() f.cmd_SimObjectsRefresh.PerformClick(), "Yes", "OK")
             Assert.Contains("The SimObjects paths have been re-analyzed", Ui.DialogText())

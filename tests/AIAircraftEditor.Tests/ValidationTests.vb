@@ -97,6 +97,7 @@ Audio.1=1
     <Fact>
     Public Sub ErrorReportWritesTheHeaderOnceAndNamesDuplicatesAndMissingParts()
         Dim ac = MakeAircraft(BadCfg)
+        File.Delete(Path.Combine(ac, "texture.DLH", "body.dds"))
         Ui.SelectFolder(ac, "No", "No", "No", "No")
         Try
             Dim text = RunReport(2, Function(m) m.ToolStripMenuTools_ValidateAircraft)
@@ -112,6 +113,7 @@ Audio.1=1
             Assert.Contains(Rep_AirDup & "yes --> 1 section(s) with more than 1 sim key found" & vbCrLf & "-->  section [fltsim.1]" & vbCrLf, text)
             Assert.DoesNotContain(Rep_TexDup, text)
             Assert.Contains(Rep_TexMis & "1" & vbCrLf & "-->  [fltsim.1]  -->  XYZ" & vbCrLf, text)
+            Assert.Contains(Rep_TexEmp & "1" & vbCrLf & "  -->  !!! empty texture folder !!!   texture.DLH" & vbCrLf, text)
             Assert.Contains(Rep_RadVal & "no", text)
             Assert.DoesNotContain(Rep_AirMis, text)
 
