@@ -3,12 +3,12 @@ Imports System.Drawing
 Imports System.Text
 
 ''' <summary>
-''' Jobs 31-36 and 43-46: the files beside aircraft.cfg (.air type, FS9 .mdl radius, panel folders,
+''' The files beside aircraft.cfg (.air type, FS9 .mdl radius, panel folders,
 ''' AI-removable sections, [effects], textures), each through the program's own handlers.
 ''' </summary>
 Public Class BesideCfgTests
 
-    ''' <summary>Loads a new F1 fixture (a previous aircraft's edits are not saved) and returns its folder.</summary>
+    ''' <summary>Loads a new fixture aircraft (a previous aircraft's edits are not saved) and returns its folder.</summary>
     Private Shared Function Load(Optional cfgText As String = Fixtures.Cfg) As String
         Dim ac = MakeAircraft(cfgText)
         Ui.SelectFolder(ac, "No")
@@ -62,7 +62,7 @@ Public Class BesideCfgTests
         Return grid.Rows.Cast(Of DataGridViewRow)().Select(Function(r) String.Join("|", Enumerable.Range(0, 9).Select(Function(i) CStr(r.Cells(i).Value)))).ToList()
     End Function
 
-    ' ---- job 32: aircraft type in the .air file ----
+    ' ---- Aircraft type in the .air file ----
 
     <Fact>
     Public Sub TypeRadiosWriteZeroOneTwoIntoAirFileAndReloadShowsThem()
@@ -100,7 +100,7 @@ Public Class BesideCfgTests
         Assert.False(Ui.Get(Function() f.GroupBox5.Enabled))
     End Sub
 
-    ' ---- job 31: FS9 model radius ----
+    ' ---- FS9 model radius ----
 
     <Fact>
     Public Sub ChangeWritesTheNewRadiusByteAndReloadShowsIt()
@@ -124,7 +124,7 @@ Public Class BesideCfgTests
         Assert.Equal("40", Ui.Get(Function() f.txt_AC_Radius.Text))
     End Sub
 
-    ' ---- job 33: hide from / show in the selection screen ----
+    ' ---- Hide from / show in the selection screen ----
 
     <Fact>
     Public Sub HideRenamesPanelToOwlPanelAndShowRenamesItBack()
@@ -142,7 +142,7 @@ Public Class BesideCfgTests
         Assert.Equal("1/0", Ui.Get(Function() f.txt_CountPanel.Text & "/" & f.txt_CountOwlPanel.Text))
     End Sub
 
-    ' ---- job 34: AI-removable sections ----
+    ' ---- AI-removable sections ----
 
     <Fact>
     Public Sub RemovableSectionIsListedAndRemovedAfterABackup()
@@ -164,7 +164,7 @@ Public Class BesideCfgTests
         Assert.Equal(0, Ui.Get(Function() f.lst_AI_removables.Items.Count))
     End Sub
 
-    ' ---- job 35: quick effects ----
+    ' ---- Quick effects ----
 
     <Fact>
     Public Sub TickingWaterAndApplyWritesFxSprayAndListsIt()
@@ -206,7 +206,7 @@ Public Class BesideCfgTests
         Assert.Contains("touchdown=fx_nicks_tchdwn_l, 1", File.ReadAllText(Path.Combine(ac, "aircraft.cfg")))
     End Sub
 
-    ' ---- job 36: effect manager ----
+    ' ---- Effect manager ----
 
     <Fact>
     Public Sub EffectManagerLoadsTickedEffectsAndAppliesANewOne()
@@ -260,7 +260,7 @@ Public Class BesideCfgTests
         Assert.Contains("dirt fx_tchdrt", Ui.Get(Function() String.Join(";", f.ListView1.Items.Cast(Of ListViewItem)().Select(Function(i) i.SubItems(0).Text & " " & i.SubItems(1).Text))))
     End Sub
 
-    ' ---- jobs 43-46: textures ----
+    ' ---- Textures ----
 
     <Fact>
     Public Sub TexturesTabListsTheLiveryAndLoadAllListsEveryTexture()

@@ -2,12 +2,12 @@ Imports System.Reflection
 Imports System.Text.RegularExpressions
 
 ''' <summary>
-''' Jobs 17-20, 28-30, 47, 48: editing the loaded aircraft's [fltsim.N], [General], wingspan and
+''' Editing the loaded aircraft's [fltsim.N], [General], wingspan and
 ''' exits, saving, and the Backups tab; and the rules the save rests on.
 ''' </summary>
 Public Class EditSaveTests
 
-    ' F1 written and loaded through the folder tree (a leftover edit of an earlier test is not saved).
+    ' The fixture written and loaded through the folder tree (a leftover edit of an earlier test is not saved).
     Private Shared Function Load(Optional cfgText As String = Fixtures.Cfg, Optional mdlTag As String = "MDL9") As String
         Dim ac = MakeAircraft(cfgText)
         File.WriteAllBytes(Path.Combine(ac, "model", "b737.mdl"), Mdl(mdlTag, 32))
@@ -69,7 +69,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job17_TypingATitleChangesTheRowsCellAndMarksItChanged()
+    Public Sub TypingATitleChangesTheRowsCellAndMarksItChanged()
         Load()
         Dim f = Ui.MainForm()
         TypeTitleInRow2(f, "Test 737 LH")
@@ -95,7 +95,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job18_ApplyButtonsChangeAllRowsOrOnlyTheTickedOnesAndReachTheFile()
+    Public Sub ApplyButtonsChangeAllRowsOrOnlyTheTickedOnesAndReachTheFile()
         Dim ac = Load()
         Dim f = Ui.MainForm()
         Ui.Run(Sub()
@@ -117,7 +117,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job19_SelColumnSpaceKeyAndContextMenuTickRows()
+    Public Sub SelColumnSpaceKeyAndContextMenuTickRows()
         Load()
         Dim f = Ui.MainForm()
         Ui.Run(Sub() MouseClick(f.DataGridView1, 0, 0))
@@ -145,7 +145,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job20_SaveWritesOnlyTheChangedKeyAndTheBackupAppearsInTheBackupsTab()
+    Public Sub SaveWritesOnlyTheChangedKeyAndTheBackupAppearsInTheBackupsTab()
         Dim ac = Load()
         Dim f = Ui.MainForm()
         Dim before = CfgOf(ac)
@@ -178,7 +178,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job28_AtcTypeAndModelAreSavedToGeneral()
+    Public Sub AtcTypeAndModelAreSavedToGeneral()
         Dim ac = Load()
         Dim f = Ui.MainForm()
         Ui.Run(Sub()
@@ -192,7 +192,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job29_AnEditedExitIsSavedToExits()
+    Public Sub AnEditedExitIsSavedToExits()
         Dim ac = Load()
         Dim f = Ui.MainForm()
         Assert.Equal(0, Ui.Get(Function() IsDirty_Exit_0_4))
@@ -217,7 +217,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job30_NewFsxWingspanIsConvertedAndSavedToAirplaneGeometry()
+    Public Sub NewFsxWingspanIsConvertedAndSavedToAirplaneGeometry()
         Dim ac = Load(mdlTag:="MDLX")
         Dim f = Ui.MainForm()
         Assert.True(Ui.Get(Function() f.fsx_new_wingspan.Enabled))
@@ -232,7 +232,7 @@ Public Class EditSaveTests
     Public Sub Rule_NumberBoxesDropOtherCharacters()
         Load(mdlTag:="MDLX")
         Dim f = Ui.MainForm()
-        ' O18: a letter in the new span box was kept and made Convert.ToDecimal throw.
+        ' A letter in the new span box was kept and made Convert.ToDecimal throw.
         Ui.Run(Sub() f.fsx_new_wingspan.Text = "12a")
         Assert.Equal("12", Ui.Get(Function() f.fsx_new_wingspan.Text))
         ' Typed key by key, a letter between two digits leaves the digits in order.
@@ -248,7 +248,7 @@ Public Class EditSaveTests
             Ui.Run(Sub() f.fsx_new_wingspan.Text = t)
             Assert.Equal("", Ui.Get(Function() f.fsx_new_meter.Text))
         Next
-        ' O17: + ( ) * $ passed the prop_anim_ratio filter.
+        ' + ( ) * $ passed the prop_anim_ratio filter.
         Ui.Run(Sub() f.txt_prop_anim_ratio.Text = "-1.5)*+$x")
         Assert.Equal("-1.5", Ui.Get(Function() f.txt_prop_anim_ratio.Text))
         Ui.Run(Sub()
@@ -258,7 +258,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job47_RestoringTheFirstBackupBringsTheOldFileBackAndReloads()
+    Public Sub RestoringTheFirstBackupBringsTheOldFileBackAndReloads()
         Dim ac = Load()
         Dim f = Ui.MainForm()
         Dim original = CfgOf(ac)
@@ -301,7 +301,7 @@ Public Class EditSaveTests
     End Sub
 
     <Fact>
-    Public Sub Job48_DeleteAndDeleteAllRemoveBackupsAndTheCountFollows()
+    Public Sub DeleteAndDeleteAllRemoveBackupsAndTheCountFollows()
         Dim ac = MakeAircraft()
         For n = 1 To 3
             File.Copy(Path.Combine(ac, "aircraft.cfg"), Path.Combine(ac, $"aircraft.cfg.2020-01-0{n}_00-00-00.owl"))
@@ -353,14 +353,14 @@ Public Class EditSaveTests
 
     <Fact>
     Public Sub Rule_SaveKeepsExitsItDidNotLoadAndWritesAShipsSimCfg()
-        ' O21: an [EXITS] header (other case) is not loaded into the boxes; a save dropped it.
+        ' An [EXITS] header (other case) is not loaded into the boxes; a save dropped it.
         Dim ac = Load(Fixtures.Cfg.Replace("[exits]", "[EXITS]"))
         Dim f = Ui.MainForm()
         Ui.Run(Sub() f.txt_general_atc_type.Text = "AIRBUS")
         Ui.Run(Sub() Press(f.btn_Save))
         Assert.Contains("exit.0=0.4, 50.0, -5.0, 7.0, 0", CfgOf(ac))
 
-        ' O22: a ship's edit went to a new aircraft.cfg ("Cannot find aircraft.cfg"), sim.cfg stayed.
+        ' A ship's edit went to a new aircraft.cfg ("Cannot find aircraft.cfg"), sim.cfg stayed.
         Dim ship = MakeAircraft(Fixtures.Cfg.Replace("[exits]" & vbLf & "number_of_exits=1" & vbLf & "exit.0=0.4, 50.0, -5.0, 7.0, 0", ""))
         File.Move(Path.Combine(ship, "aircraft.cfg"), Path.Combine(ship, "sim.cfg"))
         Ui.SelectFolder(ship, "No")

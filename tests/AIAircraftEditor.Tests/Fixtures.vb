@@ -1,6 +1,6 @@
 Imports System.Text
 
-''' <summary>Aircraft folders written by the tests (fixture F1 of shared/jobs.md), all ASCII.</summary>
+''' <summary>Aircraft folders written by the tests, all ASCII.</summary>
 Public Module Fixtures
     Public Const Cfg As String =
 "[fltsim.0]
@@ -52,7 +52,7 @@ wake=fx_wake
         Return p
     End Function
 
-    ''' <summary>Writes fixture F1 (optionally with another aircraft.cfg) into a new folder and returns its path.</summary>
+    ''' <summary>Writes the fixture aircraft (optionally with another aircraft.cfg) into a new folder and returns its path.</summary>
     Public Function MakeAircraft(Optional cfgText As String = Cfg, Optional folder As String = Nothing) As String
         Dim ac = If(folder, NewFolder("B737"))
         Directory.CreateDirectory(ac)

@@ -1,7 +1,7 @@
 Imports System.Text
 
 ''' <summary>
-''' Jobs 5, 6, 11, 12, 13 and 16: browse folders and load an aircraft through the folder tree, and
+''' Browse folders and load an aircraft through the folder tree, and
 ''' the rules the load rests on (profile-string functions, IniFile, BuildModelList, renumber offer).
 ''' </summary>
 Public Class LoadTests
@@ -17,7 +17,7 @@ Public Class LoadTests
         Return tree.Nodes.Cast(Of TreeNode)().Select(Function(n) CType(n.Tag, ExpTreeLib.CShItem).Path).ToArray()
     End Function
 
-    ' Job 11 (and O11: a section without atc_heavy shows the default "0").
+    ' A section without atc_heavy shows the default "0".
     <Fact>
     Public Sub SelectingAnAircraftFolderFillsGridDetailsAndStatus()
         Dim ac = MakeAircraft()
@@ -49,7 +49,6 @@ Public Class LoadTests
         Assert.False(Ui.Get(Function() Application.OpenForms.OfType(Of frm_LoadScreen)().Any()), "the load screen stayed open")
     End Sub
 
-    ' Job 16
     <Fact>
     Public Sub SelectingTheSecondRowFillsTheDetailsFromIt()
         Ui.SelectFolder(MakeAircraft())
@@ -65,7 +64,7 @@ Public Class LoadTests
         Assert.Equal("Test 737 KLM", Ui.Get(Function() f.txt_title.Text))
     End Sub
 
-    ' Job 12: a missing .air file makes the aircraft NOK and is named in the error list; an
+    ' A missing .air file makes the aircraft NOK and is named in the error list; an
     ' aircraft without errors gets the congratulation instead.
     <Fact>
     Public Sub ErrorListNamesTheMissingAirFile()
@@ -88,7 +87,6 @@ Public Class LoadTests
         Assert.Contains("Congratulations! No errors detected for this aircraft", Ui.DialogText())
     End Sub
 
-    ' Job 13
     <Fact>
     Public Sub LogButtonShowsAndHidesTheLoadLines()
         Ui.SelectFolder(MakeAircraft())
@@ -101,11 +99,11 @@ Public Class LoadTests
         Ui.Run(Sub() f.cmd_ShowLog.PerformClick())
         Assert.False(Ui.Get(Function() AI_Aircraft_Editor.My.MyProject.Forms.frm_LogViewer.Visible))
         ' Closed (the next use makes a new one): under Mono a load that writes to a viewer once
-        ' shown can hang after a message box (see the report of issue 3).
+        ' shown can hang after a message box.
         Ui.Run(Sub() AI_Aircraft_Editor.My.MyProject.Forms.frm_LogViewer.Close())
     End Sub
 
-    ' Job 5: choosing the drive opens the tree at its root ("/" here, a one-character path).
+    ' Choosing the drive opens the tree at its root ("/" here, a one-character path).
     <Fact>
     Public Sub ChoosingADriveSelectsItsRootInTheTree()
         Ui.SelectFolder(MakeAircraft())
@@ -124,7 +122,7 @@ Public Class LoadTests
                End Sub)
     End Sub
 
-    ' Job 6: the radios move the tree's root; "Folder View" ends on the desktop folder.
+    ' The radios move the tree's root; "Folder View" ends on the desktop folder.
     <Fact>
     Public Sub ViewRadiosMoveTheTreeRoot()
         Dim f = Ui.MainForm()
@@ -146,7 +144,7 @@ Public Class LoadTests
         Assert.Equal({desktop}, Ui.Get(Function() TreeRoots(f)))
     End Sub
 
-    ' Job 11: a folder with neither aircraft.cfg nor sim.cfg shows nothing; Reload reads the
+    ' A folder with neither aircraft.cfg nor sim.cfg shows nothing; Reload reads the
     ' selected folder's file again.
     <Fact>
     Public Sub FolderWithoutCfgIsEmptyAndReloadRereads()

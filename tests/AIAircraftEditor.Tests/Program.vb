@@ -2,7 +2,7 @@
 ''' Lets a test run the program in a process of its own, for the jobs that start or end the process:
 ''' "[args] start [select=folder]" starts it as the program does (My.Application with its splash
 ''' screen), answers message boxes with OK, selects the folder in the tree if given (with "viewer" also the
-''' Model Viewer tab), clicks the menu items named by "click=Name1,Name2" (issue 9: settings toggles, update check; "yes" answers Yes instead of OK,
+''' Model Viewer tab), clicks the menu items named by "click=Name1,Name2" (settings toggles, update check; "yes" answers Yes instead of OK,
 ''' and a restart with the same arguments clicks nothing), writes what the main window shows
 ''' (with the ticked Settings menu items) into start-state.txt in the temp folder, then clicks File > Exit.
 ''' </summary>

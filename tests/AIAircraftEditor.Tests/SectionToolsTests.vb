@@ -1,10 +1,10 @@
 ''' <summary>
-''' Jobs 21-27, 53, 54, 56, 57: the grid's context menu and the Tools menu acting on the loaded
+''' The grid's context menu and the Tools menu acting on the loaded
 ''' aircraft.cfg as a whole (delete, renumber, sort, key order, delete keys, find, copy, comments,
 ''' grid columns), on an aircraft with sections [fltsim.0], [fltsim.1], [fltsim.5].
 ''' </summary>
 Public Class SectionToolsTests
-    ' F1's general sections behind three variations numbered 0, 1, 5, with comments behind keys.
+    ' The fixture's general sections behind three variations numbered 0, 1, 5, with comments behind keys.
     Private Shared ReadOnly Cfg3 As String =
 "// test aircraft
 [fltsim.0]
@@ -87,7 +87,6 @@ ui_type=737-800
         Ui.Run(Sub() Ui.MainForm().DataGridView1.CurrentCell = Ui.MainForm().DataGridView1.Rows(row).Cells(2))
     End Sub
 
-    ' ---- job 23 / O31 ----
     <Fact>
     Public Sub DeleteCurrentSectionRenumbersBacksUpAndReloads()
         Dim ac = Load()
@@ -123,7 +122,6 @@ ui_type=737-800
         Assert.Equal({"0:Test 737 DLH"}, Titles())
     End Sub
 
-    ' ---- job 24 ----
     <Fact>
     Public Sub DeleteSectionAndTextureFolderRemovesBoth()
         Dim ac = Load()
@@ -138,7 +136,6 @@ ui_type=737-800
         DetailsShowCurrentRow()
     End Sub
 
-    ' ---- job 25 ----
     <Fact>
     Public Sub RenumberAsSortedTurns015Into012()
         Dim ac = Load()
@@ -151,7 +148,6 @@ ui_type=737-800
         Assert.Single(LogLines(ac), Function(l) l.EndsWith("has been renumbered as sorted"))
     End Sub
 
-    ' ---- job 26 ----
     <Fact>
     Public Sub SortPutsSectionsAndKeysInOrder()
         Dim ac = Load("[General]" & vbLf & "atc_type=BOEING" & vbLf & vbLf & Cfg3.Replace("[General]", "[Unknown]"))
@@ -196,7 +192,6 @@ ui_type=737-800
         End Try
     End Sub
 
-    ' ---- job 27 ----
     <Fact>
     Public Sub DeleteKeysRemovesTheTickedKeyFromEverySection()
         Dim ac = Load()
@@ -217,7 +212,6 @@ ui_type=737-800
         Assert.Equal("", Ui.Get(Function() CStr(f.DataGridView1.Rows(0).Cells("atc_id").Value)))
     End Sub
 
-    ' ---- job 21 ----
     <Fact>
     Public Sub CtrlFAndFindSelectTheMatchingRow()
         Load()
@@ -237,7 +231,6 @@ ui_type=737-800
         End Try
     End Sub
 
-    ' ---- job 22 ----
     <Fact>
     Public Sub CopyPutsHeaderAndRowsOnTheClipboard()
         Load()
@@ -254,7 +247,6 @@ ui_type=737-800
         Assert.DoesNotContain(vbLf, row)
     End Sub
 
-    ' ---- job 53 ----
     <Fact>
     Public Sub RemoveAllCommentsKeepsKeysAndDropsComments()
         Dim ac = Load()
@@ -268,7 +260,6 @@ ui_type=737-800
         Assert.Equal(1, Backups(ac))
     End Sub
 
-    ' ---- jobs 54, 56 ----
     <Fact>
     Public Sub FormatAlignsCommentsAtTheChosenColumnAndSeparator()
         Dim ac = Load()
@@ -303,7 +294,6 @@ ui_type=737-800
         End Try
     End Sub
 
-    ' ---- job 57 / O13 ----
     <Fact>
     Public Sub HiddenGridColumnStaysHiddenAfterRestart()
         Load()

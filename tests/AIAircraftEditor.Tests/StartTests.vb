@@ -1,4 +1,4 @@
-''' <summary>Jobs 1, 2 and 62 and the start-up sequence (shared/jobs.md §3), each in a process of its own.</summary>
+''' <summary>The start, /reset, the crash watchdog and Exit, each in a process of its own.</summary>
 Public Class StartTests
     Private Shared ReadOnly Watchdog As String = Path.Combine(Path.GetTempPath(), "aiae_watchdog.log")
 

@@ -4,7 +4,7 @@ Imports System.Reflection.Emit
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Jobs 4, 7, 8, 9, 10, 14, 15, 55, 58-62: simulators and their SimObjects folders, the File
+''' Simulators and their SimObjects folders, the File
 ''' menu's system actions, session log, update check, Help and Settings menus.
 ''' </summary>
 Public Class SystemTests
@@ -46,7 +46,7 @@ Public Class SystemTests
         Return Ui.MainForm()
     End Function
 
-    ' ---- Job 8: a registered FSX is found with its version; its SimObjects folder opens in the tree.
+    ' ---- A registered FSX is found with its version; its SimObjects folder opens in the tree.
     <Fact>
     Public Sub RegisteredFsxIsListedAndItsSimObjectsFolderOpensInTheTree()
         Dim root = NewFolder("FSX")
@@ -126,7 +126,7 @@ Public Class SystemTests
         End Try
     End Sub
 
-    ' ---- Job 9: "Refresh" reads add-ons.cfg's discovery paths and rewrites AIAE-SimObjects.json.
+    ' ---- "Refresh" reads add-ons.cfg's discovery paths and rewrites AIAE-SimObjects.json.
     <Fact>
     Public Sub RefreshRereadsAddOnPathsAndRewritesTheSimObjectsJson()
         Dim disc = NewFolder("Addons")
@@ -170,7 +170,7 @@ Public Class SystemTests
         Assert.Empty(Newtonsoft.Json.Linq.JObject.Parse(File.ReadAllText(json))("SimObjects4"))
     End Sub
 
-    ' ---- Jobs 7, 10, 14: network drive dialogs (cancelled), folder in Explorer, cfg in the default program.
+    ' ---- Network drive dialogs (cancelled), folder in Explorer, cfg in the default program.
     <Fact>
     Public Sub FileMenuOpensFolderInExplorerAndCfgInDefaultProgram()
         Dim ac = MakeAircraft()
@@ -211,7 +211,7 @@ Public Class SystemTests
         End Try
     End Function
 
-    ' ---- Job 15: "Log-Files..." lists the logs, opens and deletes the selected one.
+    ' ---- "Log-Files..." lists the logs, opens and deletes the selected one.
     <Fact>
     Public Sub LogFilesListsAndDeletesTheLogs()
         Dim logDir = Path.Combine(AppData, "AI-Aircraft Editor")
@@ -266,7 +266,7 @@ Public Class SystemTests
         Return File.ReadAllLines(state).ToDictionary(Function(l) l.Split("="c)(0), Function(l) l.Substring(l.IndexOf("="c) + 1))
     End Function
 
-    ' ---- Jobs 62 and 55: Exit appends the session log and moves it aside past 2,500,000 bytes;
+    ' ---- Exit appends the session log and moves it aside past 2,500,000 bytes;
     ' each Settings toggle stores its own setting, which the next start shows.
     <Fact>
     Public Sub ExitArchivesTheLogPastItsSizeAndSettingsTogglesSurviveARestart()
@@ -300,7 +300,7 @@ Public Class SystemTests
         Assert.Equal(s1("checked"), s2("checkedAtStart"))
         Assert.Equal(s1("checkedAtStart"), s2("checked"))
     End Sub
-    ' ---- Job 58: "Delete AIAE settings..." (here from the Model Viewer tab) deletes the settings file; the restart shows the defaults.
+    ' ---- "Delete AIAE settings..." (here from the Model Viewer tab) deletes the settings file; the restart shows the defaults.
     <Fact>
     Public Sub DeleteSettingsRestartsWithTheDefaults()
         For Each old In Directory.GetDirectories(LocalAppData, "AIAircraftEditor.Tests.exe_Url_*", SearchOption.AllDirectories)
@@ -312,7 +312,7 @@ Public Class SystemTests
         Assert.Equal(defaults, StartProgram("yes", "select=" & MakeAircraft(), "viewer", "click=ToolStripMenuSettings_DeleteSettings")("checkedAtStart"))
     End Sub
 
-    ' ---- Jobs 61, 59, 60: About box (version; Esc closes); Open Manual hands the pdf to xdg-open;
+    ' ---- About box (version; Esc closes); Open Manual hands the pdf to xdg-open;
     ' the web items enabled, and opening their page, only when the network is there.
     <Fact>
     Public Sub HelpMenuShowsAboutOpensManualAndWebItemsFollowTheNetwork()
@@ -346,7 +346,7 @@ Public Class SystemTests
         Ui.Run(Sub() f.ToolStripMenuHelp_ReleaseNotes.PerformClick())
         Assert.Equal(online, Ui.Opened(If(online, "http://www.appvendor.example/app_patches/aiae-releasenotes.html", Nothing)))
     End Sub
-    ' ---- Job 4: "Check for update..." against a feed served on this machine (the web proxy points
+    ' ---- "Check for update..." against a feed served on this machine (the web proxy points
     ' at it, so the real host is never asked): newer (also by the last part only) -> available;
     ' same -> up-to-date; older -> the program is more recent. The last two compare with
     ' My.Application's version, which only the program's own process has.

@@ -1,4 +1,4 @@
-''' <summary>Jobs 49-52: validation reports (Tools ▸ Validate…, Settings ▸ report style) and the [Radios] repair.</summary>
+''' <summary>Validation reports (Tools ▸ Validate…, Settings ▸ report style) and the [Radios] repair.</summary>
 Public Class ValidationTests
     Private Shared ReadOnly Report As String = Path.Combine(Path.GetTempPath(), "aiae-aircraftcheck.log")
 
@@ -26,7 +26,7 @@ Public Class ValidationTests
         Return (text.Length - text.Replace(part, "").Length) \ part.Length
     End Function
 
-    ' ---- Job 49 + 51: validate one aircraft, Overview and Detailed ----
+    ' ---- Validate one aircraft, Overview and Detailed ----
     <Fact>
     Public Sub ValidateAircraftWritesTheOverviewOrDetailedReportAndOpensIt()
         Dim ac = MakeAircraft()
@@ -60,7 +60,7 @@ Public Class ValidationTests
         End Try
     End Sub
 
-    ' ---- Job 49 in Error style: clean aircraft ----
+    ' ---- Error style: a clean aircraft ----
     <Fact>
     Public Sub ErrorReportOfACleanAircraftIsEmptyAndSaysFreeOfErrors()
         Ui.SelectFolder(MakeAircraft(), "No")
@@ -128,7 +128,7 @@ Audio.1=1
         End Try
     End Sub
 
-    ' ---- Job 50: validate all aircraft below a parent folder ----
+    ' ---- Validate all aircraft below a parent folder ----
     <Fact>
     Public Sub ValidateAllBelowWritesOneReportForEveryAircraftAndNamesTheFolder()
         Dim parent = NewFolder("Airplanes")
@@ -170,7 +170,7 @@ Audio.1=1
         End Try
     End Sub
 
-    ' ---- Job 52: add missing [Radios] in every aircraft.cfg below ----
+    ' ---- Add missing [Radios] in every aircraft.cfg below ----
     <Fact>
     Public Sub AddMissingRadiosRebuildsOnlyTheIncompleteSection()
         Dim parent = NewFolder("Airplanes")
