@@ -466,14 +466,14 @@ Partial Public Class frm_AIAE
 
             If args.IsUpdateAvailable Then
                 MyResponse = String.Format("App version {0} is available", args.CurrentVersion)
-                MsgBox(MyResponse, MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
+                MsgBox(MyResponse, MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground)
             Else
                 If My.Application.Info.Version > New Version(args.CurrentVersion) Then
                     MyResponse = String.Format("AI-Aircraft Editor V." & My.Application.Info.Version.ToString & " is more recent than the web update which is V." & args.CurrentVersion)
-                    MsgBox(MyResponse, MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
+                    MsgBox(MyResponse, MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground)
                 Else
                     MyResponse = String.Format("AI-Aircraft Editor V." & args.CurrentVersion & " is up-to-date")
-                    MsgBox(MyResponse, MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
+                    MsgBox(MyResponse, MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground)
                 End If
             End If
         End If
@@ -491,7 +491,7 @@ Partial Public Class frm_AIAE
         If MsgBox("Are you sure you want to remove the selected section(s)?" & vbNewLine & vbNewLine & "You are strongly advised to make a backup of the aircraft.cfg beforehand!", MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2) = MsgBoxResult.No Then Exit Sub
 
         If lst_AI_removables.CheckedIndices.Count = 0 Then
-            MsgBox("You have to select at least one section to be deleted!", MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
+            MsgBox("You have to select at least one section to be deleted!", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground)
             Exit Sub
         End If
 

@@ -154,7 +154,7 @@ Partial Public Class frm_AIAE
             ' serves as a probe before anything is saved or expanded.
             Dir(cmb_DriveList.Text, vbDirectory)
         Catch ex As Exception
-            MsgBox("The device Is Not ready Or you don't have access to it!", vbCritical + &H40000)
+            MsgBox("The device Is Not ready Or you don't have access to it!", vbCritical + vbMsgBoxSetForeground)
             driveListException = True
             If cmb_drives_oldvalue <> Nothing Then
                 cmb_DriveList.Text = cmb_drives_oldvalue
@@ -334,7 +334,7 @@ Partial Public Class frm_AIAE
                         End If
                     Next
                 Else
-                    MsgBox("The size change could not be written to the model!", vbCritical + &H40000, Nothing)
+                    MsgBox("The size change could not be written to the model!", vbCritical + vbMsgBoxSetForeground, Nothing)
                 End If
 
             Case vbYes
@@ -359,7 +359,7 @@ Partial Public Class frm_AIAE
         ' hides it.
         path = Directory.GetDirectories(ThisAircraftPath, "panel*.*")
         If path.Count = 0 Then
-            MsgBox("No panel folder found in this aircraft folder", vbOKOnly + vbInformation + &H40000, Nothing)
+            MsgBox("No panel folder found in this aircraft folder", vbOKOnly + vbInformation + vbMsgBoxSetForeground, Nothing)
             Exit Sub
         Else
             Dim count = path.Length
@@ -380,12 +380,12 @@ Partial Public Class frm_AIAE
             Next
             If count - cntx > 0 Then
                 If count - cntx = 1 Then
-                    MsgBox((count - cntx).ToString & " panel folder has been renamed to owl.panel*", vbOKOnly + vbInformation + &H40000, Nothing)
+                    MsgBox((count - cntx).ToString & " panel folder has been renamed to owl.panel*", vbOKOnly + vbInformation + vbMsgBoxSetForeground, Nothing)
                 Else
-                    MsgBox((count - cntx).ToString & " panel folders have been renamed to owl.panel*", vbOKOnly + vbInformation + &H40000, Nothing)
+                    MsgBox((count - cntx).ToString & " panel folders have been renamed to owl.panel*", vbOKOnly + vbInformation + vbMsgBoxSetForeground, Nothing)
                 End If
             Else
-                MsgBox("No panel folders have been renamed", vbOKOnly + vbInformation + &H40000, Nothing)
+                MsgBox("No panel folders have been renamed", vbOKOnly + vbInformation + vbMsgBoxSetForeground, Nothing)
             End If
         End If
         ' Both counts are read again from disk after the renames rather than computed.

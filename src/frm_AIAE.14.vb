@@ -169,7 +169,7 @@ Partial Public Class frm_AIAE
     ''' </summary>
     Private Sub cmd_OpenEffects_Click(sender As Object, e As EventArgs) Handles cmd_OpenEffects.Click
         If ThisAircraftPath = vbNullString Then
-            MsgBox("You have to select an aircraft to chose this option!", CType(MsgBoxStyle.Information + 262144, MsgBoxStyle))
+            MsgBox("You have to select an aircraft to chose this option!", CType(MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle))
             Exit Sub
         End If
 
@@ -213,7 +213,7 @@ Partial Public Class frm_AIAE
                 ExpTree1.SelectedItem.UpdateRefresh(True, True)
                 Temp = IO.Directory.GetDirectories(ThisAircraftPath, "panel*.*")
                 txt_CountPanel.Text = Trim(Temp.Count)
-                MsgBox("No renamed panel folder found. A new panel folder has been created", CType(MsgBoxStyle.Information + 262144, Microsoft.VisualBasic.MsgBoxStyle))
+                MsgBox("No renamed panel folder found. A new panel folder has been created", CType(MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, Microsoft.VisualBasic.MsgBoxStyle))
             Else
                 MsgBox("This aircraft has a panel folder and is visible already", MsgBoxStyle.Information + MsgBoxStyle.SystemModal)
             End If
@@ -252,12 +252,12 @@ Partial Public Class frm_AIAE
             ' reports "2 renamed owl.* panel folders have been restored".
             If VisibleCounter - RestoredCounter > 0 Then
                 If VisibleCounter - RestoredCounter = 1 Then
-                    MsgBox((VisibleCounter - RestoredCounter).ToString & " renamed owl.* panel folder has been restored", CType(MsgBoxStyle.Information + 262144, Microsoft.VisualBasic.MsgBoxStyle))
+                    MsgBox((VisibleCounter - RestoredCounter).ToString & " renamed owl.* panel folder has been restored", CType(MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, Microsoft.VisualBasic.MsgBoxStyle))
                 Else
-                    MsgBox((VisibleCounter - RestoredCounter).ToString & " renamed owl.* panel folders have been restored", CType(MsgBoxStyle.Information + 262144, Microsoft.VisualBasic.MsgBoxStyle))
+                    MsgBox((VisibleCounter - RestoredCounter).ToString & " renamed owl.* panel folders have been restored", CType(MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, Microsoft.VisualBasic.MsgBoxStyle))
                 End If
             Else
-                MsgBox("No owl.* panel folders have been restored", CType(MsgBoxStyle.Information + 262144, Microsoft.VisualBasic.MsgBoxStyle))
+                MsgBox("No owl.* panel folders have been restored", CType(MsgBoxStyle.Information + MsgBoxStyle.MsgBoxSetForeground, Microsoft.VisualBasic.MsgBoxStyle))
             End If
             ' The tree and both counters are refreshed after renaming, so they show the new folder
             ' names.

@@ -78,7 +78,7 @@ Partial Public Class frm_AIAE
                     If ToolStripMenuSettings_ConfirmTextureDeletion.Checked() Then
                         ' vbDefaultButton2 makes No the default, so pressing Enter does not
                         ' delete. Cell 1 is only the name shown in the prompt.
-                        If MsgBox("Do you want to delete this texture?" & vbCrLf & vbCrLf & DataGridView2.Rows(selRowIndex).Cells(1).Value, vbYesNo + vbQuestion + vbDefaultButton2 + CType(&H40000, MsgBoxStyle), Nothing) = MsgBoxResult.No Then
+                        If MsgBox("Do you want to delete this texture?" & vbCrLf & vbCrLf & DataGridView2.Rows(selRowIndex).Cells(1).Value, vbYesNo + vbQuestion + vbDefaultButton2 + vbMsgBoxSetForeground, Nothing) = MsgBoxResult.No Then
                             Return
                         End If
                     End If
@@ -163,7 +163,7 @@ Partial Public Class frm_AIAE
         ' The title rules apply only when this handler receives txt_title.
         If thissender.Name = "txt_title" Then
             If thissender.Text.Length = 0 Then
-                MsgBox("The title of any aircraft cannot be empty!", vbOKOnly + vbInformation + CType(&H40000, MsgBoxStyle))
+                MsgBox("The title of any aircraft cannot be empty!", vbOKOnly + vbInformation + vbMsgBoxSetForeground)
                 txt_title.Text = aiae_helper.txt_title_oldvalue
             End If
             Dim countTitles As Integer = 0
@@ -175,7 +175,7 @@ Partial Public Class frm_AIAE
                 ' More than one match is required, because one match may be the edited row's own
                 ' title cell.
                 If countTitles > 1 Then
-                    MsgBox("The title of any aircraft must always be unique!", vbOKOnly + vbInformation + CType(&H40000, MsgBoxStyle))
+                    MsgBox("The title of any aircraft must always be unique!", vbOKOnly + vbInformation + vbMsgBoxSetForeground)
                     txt_title.Text = aiae_helper.txt_title_oldvalue
                 End If
             End If

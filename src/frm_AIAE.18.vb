@@ -84,13 +84,13 @@ Partial Public Class frm_AIAE
 			Exit Sub
 		End If
 
-		' 262144 is MsgBoxStyle.MsgBoxSetForeground, which keeps the prompt in front. Yes saves
+		' MsgBoxSetForeground keeps the prompt in front. Yes saves
 		' everything and No discards only the general section. Closing the box without an answer
 		' leaves both dirty flags set.
 		If ToolStripMenuSettings_CFGConfirmUpdates.Checked Then
 			If IsGeneralDirty Or IsDetailDirty Then
 				Select Case MsgBox("Do you want to save the changes to the aircraft configuration file?" & vbNewLine &
-													   "(this dialog can be disabled in the settings menu)", MsgBoxStyle.Question + MsgBoxStyle.YesNo + 262144,)
+													   "(this dialog can be disabled in the settings menu)", MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxSetForeground,)
 					Case MsgBoxResult.Yes
 						SaveDataChanges()
 						txt_Dirty.Text = "<data unchanged>"
@@ -219,7 +219,7 @@ Partial Public Class frm_AIAE
 				If AlreadyLoaded = True Then
 					If Not IsNothing(CorrectedText) Then
 						If CorrectedText.Length > 0 Then
-							MsgBox("Some errors have been automatically corrected. Please click on the 'Show Aircraft Errors' button to see the details.", vbInformation + vbOKOnly + 262144)
+							MsgBox("Some errors have been automatically corrected. Please click on the 'Show Aircraft Errors' button to see the details.", vbInformation + vbOKOnly + vbMsgBoxSetForeground)
 						End If
 					End If
 					CorrectedText = Nothing

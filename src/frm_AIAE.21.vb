@@ -357,7 +357,7 @@ Partial Public Class frm_AIAE
         End With
     End Sub
     Private Sub ToolStripMenuTools_FormatComments_Click(sender As Object, e As EventArgs) Handles ToolStripMenuTools_FormatComments.Click
-        If MsgBox("Format this aircraft.cfg?", CType(262144 + MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, MsgBoxStyle)) = MsgBoxResult.Yes Then
+        If MsgBox("Format this aircraft.cfg?", CType(MsgBoxStyle.MsgBoxSetForeground + MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, MsgBoxStyle)) = MsgBoxResult.Yes Then
             FormatAircraftCFG(True)
         End If
     End Sub

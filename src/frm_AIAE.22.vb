@@ -171,11 +171,11 @@ Partial Public Class frm_AIAE
     Private Sub Txt_AC_NewRadius_Validating(sender As Object, e As CancelEventArgs) Handles txt_AC_NewRadius.Validating
         If txt_AC_NewRadius.TextLength > 0 Then
             If Int(txt_AC_NewRadius.Text) = 0 Then
-                MsgBox("This value must be between 1 - 200!", vbOKOnly + vbInformation + &H40000)
+                MsgBox("This value must be between 1 - 200!", vbOKOnly + vbInformation + vbMsgBoxSetForeground)
                 txt_AC_NewRadius.Text = "1"
             End If
             If Int(txt_AC_NewRadius.Text) > 200 Then
-                MsgBox("This value must be between 1 - 200!", vbOKOnly + vbInformation + &H40000)
+                MsgBox("This value must be between 1 - 200!", vbOKOnly + vbInformation + vbMsgBoxSetForeground)
                 txt_AC_NewRadius.Text = "200"
             End If
         End If
@@ -531,11 +531,11 @@ Partial Public Class frm_AIAE
 
     Private Sub ToolStripMenuTools_RemoveAllComments_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuTools_RemoveAllComments.Click
         If ThisAircraftPath = Nothing Then
-            MsgBox("You have to select an aircraft to chose this option!", vbOKOnly + vbInformation + &H40000)
+            MsgBox("You have to select an aircraft to chose this option!", vbOKOnly + vbInformation + vbMsgBoxSetForeground)
 
             Exit Sub
         End If
-        If MsgBox("Really remove all comments from this aircraft.cfg?", vbYesNo + vbQuestion + vbDefaultButton2 + &H40000) = vbNo Then
+        If MsgBox("Really remove all comments from this aircraft.cfg?", vbYesNo + vbQuestion + vbDefaultButton2 + vbMsgBoxSetForeground) = vbNo Then
             Exit Sub
         End If
         ' A backup is taken before the file is overwritten, because comments cannot be recovered
@@ -589,7 +589,7 @@ Partial Public Class frm_AIAE
         ' Backups are aircraft.cfg files with exactly nineteen characters between "aircraft.cfg."
         ' and ".owl".
         If Directory.GetFiles(ExpTree1.SelectedItem.Path, "aircraft.cfg.???????????????????.owl").Length > 0 Then
-            If MsgBox("Are you absolutely sure that you want to delete all aircraft.cfg backups made by AIAE?", vbYesNo + vbQuestion + vbDefaultButton2 + &H40000) = vbYes Then
+            If MsgBox("Are you absolutely sure that you want to delete all aircraft.cfg backups made by AIAE?", vbYesNo + vbQuestion + vbDefaultButton2 + vbMsgBoxSetForeground) = vbYes Then
                 Dim lstBackupFiles As List(Of String) = New List(Of String)
 
                 lstBackupFiles.AddRange(My.Computer.FileSystem.GetFiles(ThisAircraftPath, FileIO.SearchOption.SearchTopLevelOnly, "aircraft.cfg.???????????????????.owl"))

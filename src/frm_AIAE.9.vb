@@ -177,7 +177,7 @@ Rescan:
             ReDim Preserve ThisErrorList(ThisErrorList.Length)
             ThisErrorList(ThisErrorList.Length - 1) = ErrMsg
             Correct = MsgBox("This aircraft.cfg contains wrongly formatted comment separator '/ /' and cannot be loaded. Do you want to correct this?",
-                             CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + &H40000, MsgBoxStyle), Nothing)
+                             CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), Nothing)
             If Correct = MsgBoxResult.Yes Then
                 ' dispose resources and create aircraft.cfg backup
                 CreateCFGBackup("Correct wrongly formatted comment separator --> '/ /'")
@@ -206,7 +206,7 @@ Rescan:
             ReDim Preserve ThisErrorList(ThisErrorList.Length)
             ThisErrorList(ThisErrorList.Length - 1) = ErrMsg
             Correct = MsgBox("This aircraft.cfg contains wrongly formatted comment separator '\\' and cannot be loaded. Do you want to correct this?",
-                             CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + &H40000, MsgBoxStyle), Nothing)
+                             CType(MsgBoxStyle.YesNo + MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), Nothing)
             If Correct = MsgBoxResult.Yes Then
                 ' dispose resources and create aircraft.cfg backup
                 CreateCFGBackup("Correct wrongly formatted comment separator --> '\\'")
@@ -552,11 +552,11 @@ Restart:
             RaiseObjectChangedModelClear()
             If ThisConfigFile <> "sim.cfg" Then
                 MsgBox("This aircraft.cfg does not contain any [fltsim.x] section and cannot be processed!",
-                       CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal + &H40000, MsgBoxStyle), Nothing)
+                       CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), Nothing)
                 ErrMsg = "Error - this aircraft.cfg does not contain any [fltsim.x] section and cannot be processed" & vbCrLf
             Else
                 MsgBox("This sim.cfg does not contain any [fltsim.x] section and cannot be processed!",
-                       CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal + &H40000, MsgBoxStyle), Nothing)
+                       CType(MsgBoxStyle.Critical + MsgBoxStyle.OkOnly + MsgBoxStyle.SystemModal + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), Nothing)
                 ErrMsg = "Error - this sim.cfg does not contain any [fltsim.x] section and cannot be processed" & vbCrLf
             End If
             frm_LogViewer.txt_error_log.AppendText(ErrMsg)
@@ -619,7 +619,7 @@ Restart:
 
             If ThisConfigFile <> "sim.cfg" Then
                 Dim Renum As MsgBoxResult = MsgBox("This aircraft.cfg contains unnumbered [fltsim.x] sections and cannot be displayed. Do you want to renumber the sections?",
-                   CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + &H40000, MsgBoxStyle), Nothing)
+                   CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), Nothing)
 
                 If Renum = MsgBoxResult.Yes Then
                     ' write to log BEFORE taking backup
@@ -640,7 +640,7 @@ Restart:
                 End If
             Else
                 Dim Renum As MsgBoxResult = MsgBox("This sim.cfg contains unnumered [fltsim.x] sections and cannot be displayed. Do you want to renumber the sections?",
-                    CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + &H40000, MsgBoxStyle), Nothing)
+                    CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), Nothing)
                 If Renum = MsgBoxResult.Yes Then
                     ' write to log BEFORE taking backup
                     CreateCFGBackup("Correct unnumbered [fltsim.x] sections")
@@ -679,7 +679,7 @@ Restart:
 
             If ThisConfigFile <> "sim.cfg" Then
                 Dim Renum As MsgBoxResult = MsgBox("This aircraft.cfg contains duplicated [fltsim.x] sections and cannot be displayed. Do you want to renumber the sections?",
-                                                   CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + &H40000, MsgBoxStyle), Nothing)
+                                                   CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), Nothing)
 
                 If Renum = MsgBoxResult.Yes Then
                     ' write to log BEFORE taking backup
@@ -698,7 +698,7 @@ Restart:
                 End If
             Else
                 Dim Renum As MsgBoxResult = MsgBox("This sim.cfg contains duplicated [fltsim.x] sections and cannot be displayed. Do you want to renumber the sections?",
-                                                   CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + &H40000, MsgBoxStyle), Nothing)
+                                                   CType(MsgBoxStyle.Critical + MsgBoxStyle.YesNo + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle), Nothing)
                 If Renum = MsgBoxResult.Yes Then
                     ' write to log BEFORE taking backup
                     CreateCFGBackup("Correct duplicate [fltsim.x] sections")

@@ -22,7 +22,7 @@ Public Class frm_DeleteKeys
 
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         If CheckedListBox1.CheckedItems.Count = 0 Then
-            MsgBox("You have to select at least one key to be deleted!", MsgBoxStyle.Information Or CType(&H40000, MsgBoxStyle))
+            MsgBox("You have to select at least one key to be deleted!", MsgBoxStyle.Information Or MsgBoxStyle.MsgBoxSetForeground)
             Exit Sub
         End If
         ' The file is read again afterwards, which would drop unsaved grid edits.
@@ -37,7 +37,7 @@ Public Class frm_DeleteKeys
         Next
         Dim KeyText As String = "(" & String.Join("¦", DeleteKeys) & ")"
 
-        If MsgBox("Are you sure you want to delete these keys from all [fltsim.x] sections?" & vbNewLine & vbNewLine & KeyText, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + CType(&H40000, MsgBoxStyle)) = MsgBoxResult.No Then
+        If MsgBox("Are you sure you want to delete these keys from all [fltsim.x] sections?" & vbNewLine & vbNewLine & KeyText, MsgBoxStyle.Question + MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.MsgBoxSetForeground) = MsgBoxResult.No Then
             Exit Sub
         End If
 

@@ -35,7 +35,7 @@ Public Class frm_LogFiles
     Private Sub btnDelete_Click(sender As Object, e As EventArgs) Handles btnDelete.Click
         If ListBox1.SelectedIndex < 0 Then Exit Sub
         Dim LogFile As String = LogFilePaths(ListBox1.SelectedIndex)
-        If MsgBox("Do you want to delete this log file?" & vbCrLf & vbCrLf & LogFile, CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + &H40000, MsgBoxStyle)) = MsgBoxResult.Yes Then
+        If MsgBox("Do you want to delete this log file?" & vbCrLf & vbCrLf & LogFile, CType(MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.MsgBoxSetForeground, MsgBoxStyle)) = MsgBoxResult.Yes Then
             File.Delete(LogFile)
             FillLogFileList()
         End If
