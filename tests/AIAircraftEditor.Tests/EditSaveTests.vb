@@ -316,6 +316,9 @@ Public Class EditSaveTests
         Assert.Contains("delete all aircraft.cfg backups", Ui.DialogText())
         Assert.Empty(Owls(ac))
         Assert.Equal("0|0|False", Ui.Get(Function() f.txt_CountBackup.Text & "|" & f.DataGridView3.Rows.Count & "|" & f.btn_DeleteAllBackups.Enabled))
+        ' Back to the first tab: under Mono a shown grid that scrolls while the loading animation
+        ' runs can freeze the X11 layer (the next load fills this grid).
+        Ui.Run(Sub() f.TabControl1.SelectedTab = f.TabPage1)
     End Sub
 
     <Fact>
