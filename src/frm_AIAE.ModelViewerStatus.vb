@@ -394,11 +394,8 @@ Partial Public Class frm_AIAE
         Try
             allSubdirectories = Directory.GetFiles(ExpTree1.SelectedItem.Path, "aircraft.cfg", SearchOption.AllDirectories).ToList
         Catch ex As UnauthorizedAccessException
-            Me.Cursor = Cursors.Default
-            ToolStripStatusAIAE_ProgressLabel.Text = Nothing
-            CloseLoaderAnimation()
-            MsgBox("Some subfolders below " & ExpTree1.SelectedItem.Path & " cannot be accessed. Please select another folder.", vbInformation + vbSystemModal)
-            Exit Sub
+            ' An inaccessible subfolder ends the scan as a folder without accessible subfolders.
+            allSubdirectories = New List(Of String)
         End Try
 
         If allSubdirectories.Count = 0 Then
@@ -593,25 +590,25 @@ Partial Public Class frm_AIAE
                 Dim lstBackupFiles As List(Of String) = New List(Of String)
 
                 lstBackupFiles.AddRange(My.Computer.FileSystem.GetFiles(ThisAircraftPath, FileIO.SearchOption.SearchTopLevelOnly, "aircraft.cfg.???????????????????.owl"))
-                ' A file that cannot be deleted is skipped and counted. The count shows the
-                ' backups that remain.
-                Dim FailedCount As Integer = 0
+                ' A file that cannot be deleted is skipped; the count below shows the backups that
+                ' remain.
                 For Each lf As String In lstBackupFiles
                     Try
                         My.Computer.FileSystem.DeleteFile(lf)
                     Catch
-                        FailedCount += 1
+
                     End Try
 
                 Next
                 ' The button stays enabled only while matching backups remain in the selected tree
                 ' folder.
-                btn_DeleteAllBackups.Enabled = Directory.GetFiles(ExpTree1.SelectedItem.Path, "aircraft.cfg.???????????????????.owl").Length > 0
-                txt_CountBackup.Text = CStr(FailedCount)
-                If FailedCount = 0 Then
+                Dim RemainingCount As Integer = Directory.GetFiles(ExpTree1.SelectedItem.Path, "aircraft.cfg.???????????????????.owl").Length
+                btn_DeleteAllBackups.Enabled = RemainingCount > 0
+                txt_CountBackup.Text = CStr(RemainingCount)
+                If RemainingCount = 0 Then
                     frm_LogViewer.txt_error_log.AppendText("All aircraft.cfg backups made by AIAE have been deleted " & vbCrLf)
                 Else
-                    frm_LogViewer.txt_error_log.AppendText(CStr(FailedCount) & " aircraft.cfg backups made by AIAE could not be deleted " & vbCrLf)
+                    frm_LogViewer.txt_error_log.AppendText(CStr(RemainingCount) & " aircraft.cfg backups made by AIAE could not be deleted " & vbCrLf)
                 End If
 
                 If DataGridView3.Rows.Count > 0 Then
