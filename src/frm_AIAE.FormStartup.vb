@@ -173,7 +173,7 @@ Partial Public Class frm_AIAE
         If ToolStripMenuSettings_AppAutoUpdate.Checked = True Then
 
             If aiae_helper.CheckForInternetConnection = True Then
-                AutoUpdater.Start("http://www.sample-vendor.example/app_patches/aiae_update.xml")
+                AutoUpdater.Start("https://www.sample-vendor.example/app_patches/aiae_update.xml")
             End If
 
         End If

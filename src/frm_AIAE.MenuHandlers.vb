@@ -93,7 +93,7 @@ Partial Public Class frm_AIAE
     End Sub
     Private Sub ToolStripMenuHelp_CheckForUpdate_Click(sender As Object, e As EventArgs) Handles ToolStripMenuHelp_CheckForUpdate.Click
         If CheckForInternetConnection() Then
-            AutoUpdater.Start("http://www.appvendor.example/app_patches/aiae_update.xml")
+            AutoUpdater.Start("https://www.appvendor.example/app_patches/aiae_update.xml")
             AddHandler AutoUpdater.CheckForUpdateEvent,
             AddressOf AutoUpdater_AutoUpdaterEvent
         End If

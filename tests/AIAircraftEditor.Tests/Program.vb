@@ -2,7 +2,7 @@
 ''' Lets a test run the program in a process of its own, for the jobs that start or end the process:
 ''' "[args] start [select=folder]" starts it as the program does (My.Application with its splash
 ''' screen), answers message boxes with OK, selects the folder in the tree if given (with "viewer" also the
-''' Model Viewer tab), clicks the menu items named by "click=Name1,Name2" (settings toggles, update check; "yes" answers Yes instead of OK,
+''' Model Viewer tab), with "feed=file" reads the update feed from that file, clicks the menu items named by "click=Name1,Name2" (settings toggles, update check; "yes" answers Yes instead of OK,
 ''' and a restart with the same arguments clicks nothing), writes what the main window shows
 ''' (with the ticked Settings menu items) into start-state.txt in the temp folder, then clicks File > Exit.
 ''' </summary>
@@ -11,6 +11,8 @@ Public Module Program
         If Not args.Contains("start") Then Return
         Dim folder = args.Where(Function(a) a.StartsWith("select=")).Select(Function(a) a.Substring(7)).FirstOrDefault()
         Dim clicks = args.Where(Function(a) a.StartsWith("click=")).SelectMany(Function(a) a.Substring(6).Split(","c)).ToArray()
+        FeedFile.Feed = args.Where(Function(a) a.StartsWith("feed=")).Select(Function(a) a.Substring(5)).FirstOrDefault()
+        If FeedFile.Feed IsNot Nothing Then FeedFile.Register()
         Dim clicked = Path.Combine(Path.GetTempPath(), "start-clicked.txt")
         If File.Exists(clicked) Then clicks = {}
         File.WriteAllText(clicked, "")
@@ -48,6 +50,6 @@ Public Module Program
                                f.ToolStripMenuFile_CloseApp.PerformClick()
                            End Sub
         t.Start()
-        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso a <> "yes" AndAlso a <> "viewer" AndAlso Not a.StartsWith("select=") AndAlso Not a.StartsWith("click=")).ToArray())
+        AI_Aircraft_Editor.My.MyProject.Application.Run(args.Where(Function(a) a <> "start" AndAlso a <> "yes" AndAlso a <> "viewer" AndAlso Not a.StartsWith("select=") AndAlso Not a.StartsWith("click=") AndAlso Not a.StartsWith("feed=")).ToArray())
     End Sub
 End Module

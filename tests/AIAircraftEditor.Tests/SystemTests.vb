@@ -346,80 +346,59 @@ Public Class SystemTests
         Ui.Run(Sub() f.ToolStripMenuHelp_ReleaseNotes.PerformClick())
         Assert.Equal(online, Ui.Opened(If(online, "http://www.appvendor.example/app_patches/aiae-releasenotes.html", Nothing)))
     End Sub
-    ' ---- "Check for update..." against a feed served on this machine (the web proxy points
-    ' at it, so the real host is never asked): newer (also by the last part only) -> available;
-    ' same -> up-to-date; older -> the program is more recent. The last two compare with
-    ' My.Application's version, which only the program's own process has.
+    ' ---- "Check for update..." against a feed file on this machine (the program's https requests
+    ' to the feed's host read it, so the real host is never asked): newer (also by the last part
+    ' only) -> available; same -> up-to-date; older -> the program is more recent. The last two
+    ' compare with My.Application's version, which only the program's own process has.
     <Fact>
     Public Sub CheckForUpdateComparesTheFeedVersionWithTheProgram()
         Dim f = Ui.MainForm()
         Ui.Run(Sub() If Not f.Visible Then f.Show())
         Dim running = GetType(frm_AIAE).Assembly.GetName().Version
-        Dim proxy = Net.WebRequest.DefaultWebProxy
-        Try
-            ' A failed check (nothing listens at the proxy) says nothing, and the next one shows its result once.
-            Dim closed As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-            closed.Start()
-            closed.Stop()
-            Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(closed.LocalEndpoint, Net.IPEndPoint).Port)
-            Ui.Run(Sub() f.ToolStripMenuHelp_CheckForUpdate.PerformClick())
-            Ui.Pump(2000)
-            Assert.Equal("", Ui.DialogText())
-            Assert.Equal("App version 99.0.0.0 is available", CheckUpdate(f, "99.0.0.0"))
-            Ui.WaitFor(Function() Ui.Dialogs.Count > 1, 2)
-            Assert.Single(Ui.Dialogs)
-            Dim nextRevision = New Version(running.Major, running.Minor, running.Build, running.Revision + 1).ToString()
-            Assert.Equal("App version " & nextRevision & " is available", CheckUpdate(f, nextRevision))
-        Finally
-            Net.WebRequest.DefaultWebProxy = proxy
-        End Try
+        FeedFile.Register()
+        ' A failed check (no feed file) says nothing, and the next one shows its result once.
+        FeedFile.Feed = Path.Combine(NewFolder("feed"), "none.xml")
+        Ui.Run(Sub() f.ToolStripMenuHelp_CheckForUpdate.PerformClick())
+        Ui.Pump(2000)
+        Assert.Equal("", Ui.DialogText())
+        Assert.Equal("App version 99.0.0.0 is available", CheckUpdate(f, "99.0.0.0"))
+        Ui.WaitFor(Function() Ui.Dialogs.Count > 1, 2)
+        Assert.Single(Ui.Dialogs)
+        Dim nextRevision = New Version(running.Major, running.Minor, running.Build, running.Revision + 1).ToString()
+        Assert.Equal("App version " & nextRevision & " is available", CheckUpdate(f, nextRevision))
         For Each feed In {running.ToString(), "0.9.0.0"}
-            Dim listener As Net.Sockets.TcpListener = Nothing
-            Dim served = ServeFeed(feed, listener)
-            Environment.SetEnvironmentVariable("http_proxy", "http://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
-            Try
-                Dim s = StartProgram("click=ToolStripMenuHelp_CheckForUpdate")
-                Assert.True(served.Wait(5000), "the feed was not asked for")
-                Assert.Equal(If(feed = "0.9.0.0", "AI-Aircraft Editor V." & running.ToString() & " is more recent than the web update which is V.0.9.0.0",
-                                "AI-Aircraft Editor V." & running.ToString() & " is up-to-date"), s("messages"))
-            Finally
-                Environment.SetEnvironmentVariable("http_proxy", Nothing)
-                listener.Stop()
-            End Try
+            Dim s = StartProgram("feed=" & WriteFeed(feed), "click=ToolStripMenuHelp_CheckForUpdate")
+            Assert.Equal(If(feed = "0.9.0.0", "AI-Aircraft Editor V." & running.ToString() & " is more recent than the web update which is V.0.9.0.0",
+                            "AI-Aircraft Editor V." & running.ToString() & " is up-to-date"), s("messages"))
         Next
     End Sub
 
-    ' Serves one request with an update feed offering the version.
-    Private Shared Function ServeFeed(version As String, ByRef listener As Net.Sockets.TcpListener) As Threading.Tasks.Task
-        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
-        l.Start()
-        listener = l
-        Return Threading.Tasks.Task.Run(
-            Sub()
-                Using client = l.AcceptTcpClient(), stream = client.GetStream()
-                    Dim reader As New StreamReader(stream)
-                    Do While reader.ReadLine() <> ""
-                    Loop
-                    Dim body = System.Text.Encoding.UTF8.GetBytes("<?xml version=""1.0""?><item><version>" & version & "</version><url>http://127.0.0.1/aiae.zip</url></item>")
-                    Dim head = System.Text.Encoding.ASCII.GetBytes("HTTP/1.1 200 OK" & vbCrLf & "Content-Type: text/xml" & vbCrLf & "Content-Length: " & body.Length & vbCrLf & "Connection: close" & vbCrLf & vbCrLf)
-                    stream.Write(head, 0, head.Length)
-                    stream.Write(body, 0, body.Length)
-                End Using
-            End Sub)
+    ' Writes an update feed offering the version and returns its path.
+    Private Shared Function WriteFeed(version As String) As String
+        Dim feed = Path.Combine(NewFolder("feed"), "aiae_update.xml")
+        File.WriteAllText(feed, "<?xml version=""1.0""?><item><version>" & version & "</version><url>http://127.0.0.1/aiae.zip</url></item>")
+        Return feed
     End Function
 
-    ' Clicks "Check for update..." with the web proxy at a feed offering the version; returns what the program says.
+    ' Clicks "Check for update..." with a feed offering the version; returns what the program says.
     Private Shared Function CheckUpdate(f As frm_AIAE, version As String) As String
-        Dim listener As Net.Sockets.TcpListener = Nothing
-        Dim served = ServeFeed(version, listener)
-        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & CType(listener.LocalEndpoint, Net.IPEndPoint).Port)
-        Try
-            Ui.Run(Sub() f.ToolStripMenuHelp_CheckForUpdate.PerformClick())
-            Ui.WaitFor(Function() Ui.Dialogs.Count > 0)
-            Assert.True(served.Wait(5000), "the feed was not asked for")
-            Return Ui.DialogText().Substring(Ui.DialogText().IndexOf(": ") + 2)
-        Finally
-            listener.Stop()
-        End Try
+        FeedFile.Feed = WriteFeed(version)
+        Ui.Run(Sub() f.ToolStripMenuHelp_CheckForUpdate.PerformClick())
+        Ui.WaitFor(Function() Ui.Dialogs.Count > 0)
+        Return Ui.DialogText().Substring(Ui.DialogText().IndexOf(": ") + 2)
+    End Function
+End Class
+
+''' <summary>Answers https requests to the update feed's host from the file Feed names.</summary>
+Public Class FeedFile
+    Implements Net.IWebRequestCreate
+    Public Shared Feed As String
+
+    Public Shared Sub Register()
+        Net.WebRequest.RegisterPrefix("https://www.appvendor.example/", New FeedFile)
+    End Sub
+
+    Public Function Create(uri As Uri) As Net.WebRequest Implements Net.IWebRequestCreate.Create
+        Return Net.WebRequest.Create(New Uri(Feed))
     End Function
 End Class
