@@ -450,6 +450,7 @@ Restart:
             Titles,
             Function(d) d.ToLower)
 
+        Dim HeaderLines As String() = Sections
         Sections = Array.ConvertAll(Of String, String)(
             Sections,
             Function(d) d.ToLower)
@@ -468,10 +469,10 @@ Restart:
             If Sections(K).Length > Sections(K).IndexOf("]") + 1 Then
                 'Section is 1 line only
                 Dim Section As String = Sections(K).Substring(0, Sections(K).IndexOf("]") + 1)
-                ' Section and Keyvalue come from the lowercased Sections entry, so the header and
-                ' key written back to the file are in lower case. Trailing text without "=" is
-                ' kept as a "// " comment line instead of a key.
-                Dim Keyvalue As String = Sections(K).Substring(Sections(K).IndexOf("]") + 1).Trim
+                ' Section comes from the lowercased Sections entry, so the header written back to
+                ' the file is in lower case; Keyvalue keeps the line's own case. Trailing text
+                ' without "=" is kept as a "// " comment line instead of a key.
+                Dim Keyvalue As String = HeaderLines(K).Substring(HeaderLines(K).IndexOf("]") + 1).Trim
                 Dim IniFileName As String = ThisINIFile
                 Dim NewComment As String
                 If Keyvalue.Contains("=") Then
@@ -743,8 +744,8 @@ Restart:
         Dim ini As New IniFile
         ini.Load(ThisINIFile, False)
         ' "//" is tested before ";", so a value containing both is split at "//". The text shown
-        ' stops one character before the comment and is then trimmed. For example, "B737 // note"
-        ' has the comment at 5 and shows "B737".
+        ' stops before the comment and is then trimmed. For example, "B737 // note" has the
+        ' comment at 5 and shows "B737".
         SectionTxt = ini.GetKeyValue("general", "atc_model").Trim
         If SectionTxt.Contains("//") Then
             CommentStartPos = SectionTxt.IndexOf("//")
@@ -758,8 +759,8 @@ Restart:
             ThisGeneralSectionComments.General_atc_model = Nothing
         End If
         If CommentStartPos > 0 Then ' there is a comment on the same line as model
-            txt_general_atc_model.Text = SectionTxt.Substring(0, CommentStartPos - 1).Trim
-            txt_general_atc_model.Tag = SectionTxt.Substring(0, CommentStartPos - 1).Trim
+            txt_general_atc_model.Text = SectionTxt.Substring(0, CommentStartPos).Trim
+            txt_general_atc_model.Tag = SectionTxt.Substring(0, CommentStartPos).Trim
         Else
             txt_general_atc_model.Text = SectionTxt.Trim
             txt_general_atc_model.Tag = SectionTxt.Trim
@@ -780,8 +781,8 @@ Restart:
             ThisGeneralSectionComments.General_atc_type = Nothing
         End If
         If CommentStartPos > 0 Then
-            txt_general_atc_type.Text = SectionTxt.Substring(0, CommentStartPos - 1).Trim
-            txt_general_atc_type.Tag = SectionTxt.Substring(0, CommentStartPos - 1).Trim
+            txt_general_atc_type.Text = SectionTxt.Substring(0, CommentStartPos).Trim
+            txt_general_atc_type.Tag = SectionTxt.Substring(0, CommentStartPos).Trim
         Else
             txt_general_atc_type.Text = SectionTxt.Trim
             txt_general_atc_type.Tag = SectionTxt.Trim
@@ -810,9 +811,9 @@ Restart:
         Dim p As New Regex("[^0-9][.][^0-9]")
         If CommentStartPos > 0 Then
             If FSXWingSpan <> Nothing Then
-                Dim SectionTemp As String = FSXWingSpan.Substring(0, CommentStartPos - 1).Trim
+                Dim SectionTemp As String = FSXWingSpan.Substring(0, CommentStartPos).Trim
                 If IsNumeric(SectionTemp) Then
-                    FSX_Wingspan = CDec(p.Replace(FSXWingSpan.Substring(0, CommentStartPos - 1).Trim, String.Empty))
+                    FSX_Wingspan = CDec(p.Replace(FSXWingSpan.Substring(0, CommentStartPos).Trim, String.Empty))
                 Else
                     ' For a value that is not numeric and has several dots, only the last dot is
                     ' removed. For example, "1.234.5" becomes "1.2345". A non-numeric value with
@@ -860,11 +861,11 @@ Restart:
                                 If keyvalue.Value.Contains("//") Then
                                     CommentStartPos = keyvalue.Value.IndexOf("//")
                                     Comment = keyvalue.Value.Substring(CommentStartPos)
-                                    Value = keyvalue.Value.Substring(0, CommentStartPos - 1)
+                                    Value = keyvalue.Value.Substring(0, CommentStartPos)
                                 ElseIf keyvalue.Value.Contains(";") Then
                                     CommentStartPos = keyvalue.Value.IndexOf(";")
                                     Comment = keyvalue.Value.Substring(CommentStartPos)
-                                    Value = keyvalue.Value.Substring(0, CommentStartPos - 1)
+                                    Value = keyvalue.Value.Substring(0, CommentStartPos)
                                 Else
                                     Value = keyvalue.Value
                                     Comment = Nothing
@@ -979,11 +980,11 @@ Restart:
                                         GetPrivateProfileString("models", "normal", "", ModelPath, ModelLPath, ThisAircraftPath & "model\model.cfg")
                                         ModelPath = ModelPath.Replace(vbNullChar, "").Trim
                                         If ModelPath.Contains("//") Then
-                                            ' Left stops one character before "//" to drop the
-                                            ' comment and the space in front of it. For example,
-                                            ' "b737.mdl //x" has "//" at 9, so Left(…, 8) gives
-                                            ' "b737.mdl".
-                                            ModelPath = Strings.Left(ModelPath, ModelPath.IndexOf("//") - 1)
+                                            ' Left stops before "//" to drop the comment, and the
+                                            ' Trim below drops the space in front of it. For
+                                            ' example, "b737.mdl //x" has "//" at 9, so Left(…, 9)
+                                            ' gives "b737.mdl ".
+                                            ModelPath = Strings.Left(ModelPath, ModelPath.IndexOf("//"))
                                         End If
                                         ModelPath = Trim(Replace(ModelPath, vbTab, Nothing))
 
@@ -1007,7 +1008,7 @@ Restart:
                                             GetPrivateProfileString("models", "normal", "", ModelPath, ModelLPath, ThisAircraftPath & Value.Trim & "\model.cfg")
                                             ModelPath = ModelPath.Replace(vbNullChar, "").Trim
                                             If ModelPath.Contains("//") Then
-                                                ModelPath = Strings.Left(ModelPath, ModelPath.IndexOf("//") - 1)
+                                                ModelPath = Strings.Left(ModelPath, ModelPath.IndexOf("//"))
                                             End If
                                             ModelPath = Trim(Replace(ModelPath, vbTab, Nothing))
                                             If Not ModelPath.EndsWith(".mdl") Then
@@ -1029,7 +1030,7 @@ Restart:
                                             GetPrivateProfileString("models", "normal", "", ModelPath, ModelLPath, ThisAircraftPath & "model." & Value.Trim & "\model.cfg")
                                             ModelPath = ModelPath.Replace(vbNullChar, "").Trim
                                             If ModelPath.Contains("//") Then
-                                                ModelPath = Strings.Left(ModelPath, ModelPath.IndexOf("//") - 1)
+                                                ModelPath = Strings.Left(ModelPath, ModelPath.IndexOf("//"))
                                             End If
                                             ModelPath = Trim(Replace(ModelPath, vbTab, Nothing))
                                             If Not ModelPath.EndsWith(".mdl") Then
@@ -1090,7 +1091,8 @@ Restart:
                                         ThisFltsim(I).texture = TxtToSave
                                     End If
                                     ' The default "texture" folder is checked by name. Any other
-                                    ' value is checked as "texture.<value>".
+                                    ' value is checked as "texture.<value>", or, when it holds "\",
+                                    ' as the relative folder it names.
                                     If ThisFltsim(I).texture = "texture" Then
                                         If Not Directory.Exists(ThisAircraftPath & "texture") Then
                                             ThisACError = True
@@ -1102,7 +1104,7 @@ Restart:
                                             ThisErrorList(ThisErrorList.Length - 1) = ErrMsg
                                         End If
                                     Else
-                                        If Not Directory.Exists(ThisAircraftPath & "texture." & Value) Then
+                                        If Not Directory.Exists(ThisAircraftPath & "texture." & Value) AndAlso Not (Value.Contains("\") AndAlso Directory.Exists(ThisAircraftPath & Value)) Then
                                             ThisACError = True
                                             ErrMsg = "Error - the texture specified in [" & Fltsim.Name & "] texture=" & Value.Trim & " does not exist" & vbCrLf
                                             frm_LogViewer.txt_error_log.AppendText(ErrMsg)
@@ -1476,7 +1478,7 @@ Restart:
             ThisACError = True
             ToolStripStatusAIAE_AC_Status.BackColor = Color.Red
             ToolStripStatusAIAE_AC_Status.ForeColor = Color.White
-        ElseIf Not Array.IndexOf(MyValue.ToArray, "[exits]") = -1 Then
+        ElseIf Not Array.IndexOf(MyValue.Select(Function(x) x.ToLower).ToArray, "[exits]") = -1 Then
 
             ' following code crashes if more than one [exits] sections exist
 
@@ -1495,12 +1497,12 @@ Restart:
                             ' fill txt_Exit_n_0 to txt_Exit_n_4, and any further fields are
                             ' ignored. chk_Exit_n ends up checked only when all five boxes hold
                             ' text.
-                            SectionArray0 = Split(Section.Substring(0, CommentStartPos - 1).Trim, ",")
+                            SectionArray0 = Split(Section.Substring(0, CommentStartPos).Trim, ",")
                         ElseIf Section.Contains(";") Then
                             CommentStartPos = Section.IndexOf(";")
                             Comment = Section.Substring(CommentStartPos)
                             ThisGeneralSectionComments.Exit0 = Comment
-                            SectionArray0 = Split(Section.Substring(0, CommentStartPos - 1).Trim, ",")
+                            SectionArray0 = Split(Section.Substring(0, CommentStartPos).Trim, ",")
                         Else
                             ThisGeneralSectionComments.Exit0 = Nothing
                             SectionArray0 = Split(keyvalue1.value.ToString, ",")
@@ -1535,12 +1537,12 @@ Restart:
                             CommentStartPos = Section.IndexOf("//")
                             Comment = Section.Substring(CommentStartPos)
                             ThisGeneralSectionComments.Exit1 = Comment
-                            SectionArray1 = Split(Section.Substring(0, CommentStartPos - 1).Trim, ",")
+                            SectionArray1 = Split(Section.Substring(0, CommentStartPos).Trim, ",")
                         ElseIf Section.Contains(";") Then
                             CommentStartPos = Section.IndexOf(";")
                             Comment = Section.Substring(CommentStartPos)
                             ThisGeneralSectionComments.Exit1 = Comment
-                            SectionArray1 = Split(Section.Substring(0, CommentStartPos - 1).Trim, ",")
+                            SectionArray1 = Split(Section.Substring(0, CommentStartPos).Trim, ",")
                         Else
                             ThisGeneralSectionComments.Exit1 = Nothing
                             SectionArray1 = Split(keyvalue1.value.ToString, ",")
@@ -1575,12 +1577,12 @@ Restart:
                             CommentStartPos = Section.IndexOf("//")
                             Comment = Section.Substring(CommentStartPos)
                             ThisGeneralSectionComments.Exit2 = Comment
-                            SectionArray2 = Split(Section.Substring(0, CommentStartPos - 1).Trim, ",")
+                            SectionArray2 = Split(Section.Substring(0, CommentStartPos).Trim, ",")
                         ElseIf Section.Contains(";") Then
                             CommentStartPos = Section.IndexOf(";")
                             Comment = Section.Substring(CommentStartPos)
                             ThisGeneralSectionComments.Exit2 = Comment
-                            SectionArray2 = Split(Section.Substring(0, CommentStartPos - 1).Trim, ",")
+                            SectionArray2 = Split(Section.Substring(0, CommentStartPos).Trim, ",")
                         Else
                             ThisGeneralSectionComments.Exit2 = Nothing
                             SectionArray2 = Split(keyvalue1.value.ToString, ",")
@@ -1844,7 +1846,7 @@ Restart:
 
         FormIsLoading = False
 
-        If DataGridView1.CurrentCell.RowIndex > -1 Then
+        If DataGridView1.CurrentCell IsNot Nothing AndAlso DataGridView1.CurrentCell.RowIndex > -1 Then
             Dim IsDelete As Boolean
             IsDelete = CBool(DataGridView1.CurrentRow.Cells.Item(0).Value)
             ' A ticked column 0 switches the context menu to the multi-section delete texts.

@@ -17,10 +17,12 @@ Public Class LoadTests
         Return tree.Nodes.Cast(Of TreeNode)().Select(Function(n) CType(n.Tag, ExpTreeLib.CShItem).Path).ToArray()
     End Function
 
-    ' A section without atc_heavy shows the default "0".
+    ' A section without atc_heavy shows the default "0". A comment right after a value, or as the
+    ' whole value, leaves the value (and its section) as it stands; an upper-case [EXITS] is read.
     <Fact>
     Public Sub SelectingAnAircraftFolderFillsGridDetailsAndStatus()
-        Dim ac = MakeAircraft()
+        Dim ac = MakeAircraft(Fixtures.Cfg.Replace("atc_airline=KLM", "atc_airline=KLM// carrier").Replace("atc_airline=Lufthansa", "atc_airline=Lufthansa" & vbLf & "atc_id= // none").
+                             Replace("atc_model=B738", "atc_model=B738// model").Replace("[exits]", "[EXITS]").Replace("7.0, 0", "7.0, 0//door"))
         Ui.SelectFolder(ac)
         Dim f = Ui.MainForm()
         Assert.Equal(2, Ui.Get(Function() f.DataGridView1.Rows.Count))
@@ -34,6 +36,8 @@ Public Class LoadTests
                    Assert.Equal(Drawing.Color.Green, f.ToolStripStatusAIAE_IsAC_Folder.BackColor)
                    Assert.Equal("Test 737 KLM", f.txt_title.Text)
                    Assert.Equal("KLM", f.txt_atc_airline.Text)
+                   Assert.Equal("B738", f.txt_general_atc_model.Text)
+                   Assert.Equal("0.4|0", f.txt_Exit_0_0.Text & "|" & f.txt_Exit_0_4.Text.Trim)
                    Assert.Equal("KLM", f.cmb_texture.Text)
                    Assert.Equal({"DLH", "KLM"}, f.cmb_texture.Items.Cast(Of Object)().Select(Function(i) CStr(i)).ToArray())
                    Assert.Equal({"B737"}, f.cmb_sim.Items.Cast(Of Object)().Select(Function(i) CStr(i)).ToArray())
@@ -64,13 +68,16 @@ Public Class LoadTests
         Assert.Equal("Test 737 KLM", Ui.Get(Function() f.txt_title.Text))
     End Sub
 
-    ' A missing .air file makes the aircraft NOK and is named in the error list; an
-    ' aircraft without errors gets the congratulation instead.
+    ' A missing .air file makes the aircraft NOK and is named in the error list; a key on the
+    ' header line moves below it as written; an aircraft without errors (its texture a folder
+    ' below a texture folder) gets the congratulation instead.
     <Fact>
     Public Sub ErrorListNamesTheMissingAirFile()
-        Dim b = MakeAircraft(Fixtures.Cfg.Replace("title=Test 737 DLH" & vbLf & "sim=B737", "title=Test 737 DLH" & vbLf & "sim=B777"))
+        Dim b = MakeAircraft(Fixtures.Cfg.Replace("[fltsim.1]" & vbLf & "title=Test 737 DLH" & vbLf & "sim=B737", "[fltsim.1] title=Test 737 DLH" & vbLf & "sim=B777"))
         Ui.SelectFolder(b)
         Dim f = Ui.MainForm()
+        Assert.Contains("title=Test 737 DLH", File.ReadAllLines(Path.Combine(b, "aircraft.cfg")))
+        Assert.Equal("Test 737 DLH", Ui.Get(Function() CStr(f.DataGridView1.Rows(1).Cells(2).Value)))
         Assert.Equal("AC Status: NOK", Ui.Get(Function() f.ToolStripStatusAIAE_AC_Status.Text))
         Assert.Equal(Drawing.Color.Red, Ui.Get(Function() f.ToolStripStatusAIAE_AC_Status.BackColor))
         Ui.Run(Sub() f.ToolStripStatusAIAE_ShowError.PerformClick())
@@ -82,7 +89,9 @@ Public Class LoadTests
                    errors.Close()
                End Sub)
 
-        Ui.SelectFolder(MakeAircraft())
+        Dim ok = MakeAircraft(Fixtures.Cfg.Replace("texture=DLH", "texture=texture.DLH\night"))
+        Directory.CreateDirectory(Path.Combine(ok, "texture.DLH", "night"))
+        Ui.SelectFolder(ok)
         Ui.Run(Sub() f.ToolStripStatusAIAE_ShowError.PerformClick())
         Assert.Contains("Congratulations! No errors detected for this aircraft", Ui.DialogText())
     End Sub
