@@ -490,10 +490,10 @@ nextIteration:
                 Else
 
                     ' Falls back to using the cell value directly as the folder name under the
-                    ' aircraft path.
+                    ' aircraft path. An empty cell names no folder, not the aircraft folder itself.
                     dirpath = ThisAircraftPath & DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value
 
-                    If Directory.Exists(dirpath) Then
+                    If DataGridView1.Rows(DataGridView1.CurrentRow.Index).Cells(4).Value <> "" AndAlso Directory.Exists(dirpath) Then
 
                         If DataGridView1.CurrentRow.Index = 0 Then
                             'row stays the same after delete
@@ -536,7 +536,7 @@ nextIteration:
                         If DataGridView1.Rows(i).Cells(4).Value.ToLower = "texture" Then
                             DeleteDirectory(ThisAircraftPath & "texture")
                         Else
-                            DeleteDirectory(ThisAircraftPath & "texture." & DataGridView1.Rows(i).Cells(4).Value)
+                            DeleteDirectory((ThisAircraftPath & "texture." & DataGridView1.Rows(i).Cells(4).Value).Replace("texture.texture.", "texture."))
                         End If
 
                         frm_LogViewer.txt_error_log.AppendText("Section [fltsim." & DataGridView1.Rows(i).Cells(1).Value & "] and texture folder has been deleted" & vbNewLine)

@@ -122,18 +122,31 @@ ui_type=737-800
         Assert.Equal({"0:Test 737 DLH"}, Titles())
     End Sub
 
+    ' A section without a texture key deletes no folder; a ticked row whose texture already
+    ' names its "texture." folder deletes that folder.
     <Fact>
     Public Sub DeleteSectionAndTextureFolderRemovesBoth()
-        Dim ac = Load()
+        Dim ac = Load(Cfg3.Replace("[fltsim.5]", "[fltsim.4]" & vbLf & "title=Test 737 Plain" & vbLf & "sim=B737" & vbLf & vbLf & "[fltsim.5]").Replace("texture=SAS", "texture=texture.SAS"))
         Dim f = Ui.MainForm()
         SetCurrentRow(0)
         Ui.Run(Sub() f.ToolStripGrid_DeleteSectionTexture.PerformClick(), "Yes")
         Assert.DoesNotContain("not found", Ui.DialogText())
         Assert.False(Directory.Exists(Path.Combine(ac, "texture.KLM")))
         Assert.True(Directory.Exists(Path.Combine(ac, "texture.DLH")))
-        Assert.Equal({"0:Test 737 DLH", "1:Test 737 SAS"}, Titles())
+        Assert.Equal({"0:Test 737 DLH", "1:Test 737 Plain", "2:Test 737 SAS"}, Titles())
         Assert.Equal(1, Backups(ac))
         DetailsShowCurrentRow()
+        SetCurrentRow(1)
+        Ui.Run(Sub() f.ToolStripGrid_DeleteSectionTexture.PerformClick(), "Yes")
+        Assert.True(File.Exists(Path.Combine(ac, "B737.air")))
+        Assert.Equal({"0:Test 737 DLH", "1:Test 737 SAS"}, Titles())
+        Ui.Run(Sub()
+                   f.DataGridView1.CurrentCell = f.DataGridView1.Rows(1).Cells(0)
+                   f.DataGridView1.Rows(1).Cells(0).Value = True
+               End Sub)
+        Ui.Run(Sub() f.ToolStripGrid_DeleteSectionTexture.PerformClick(), "Yes")
+        Assert.False(Directory.Exists(Path.Combine(ac, "texture.SAS")))
+        Assert.Equal({"0:Test 737 DLH"}, Titles())
     End Sub
 
     <Fact>
