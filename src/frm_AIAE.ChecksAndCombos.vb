@@ -338,15 +338,26 @@ Partial Public Class frm_AIAE
                 End If
 
             Case vbYes
-                ' Every cached entry is resized. Its model path is the second "¦" field.
+                ' Every cached entry whose model file was written is resized. Its model path is the
+                ' second "¦" field.
+                Dim AllWritten As Boolean = True
                 For jjj = 0 To UBound(FS9ModelInfo)
                     myLine = Split(FS9ModelInfo(jjj), "¦")
-                    WriteMDLSize(myLine(1), txt_AC_NewRadius.Text)
-                    FS9ModelInfo(jjj) = FS9ModelInfo(jjj).Substring(0, InStrRev(FS9ModelInfo(jjj), "¦")) & txt_AC_NewRadius.Text
+                    If WriteMDLSize(myLine(1), txt_AC_NewRadius.Text) Then
+                        FS9ModelInfo(jjj) = FS9ModelInfo(jjj).Substring(0, InStrRev(FS9ModelInfo(jjj), "¦")) & txt_AC_NewRadius.Text
+                    Else
+                        AllWritten = False
+                    End If
                 Next
-                txt_AC_Radius.Text = txt_AC_NewRadius.Text
-                txt_AC_NewRadius.Text = Nothing
-                txt_AC_NewRadius.BackColor = Color.White
+                If AllWritten Then
+                    txt_AC_Radius.Text = txt_AC_NewRadius.Text
+                    txt_AC_NewRadius.Text = Nothing
+                    txt_AC_NewRadius.BackColor = Color.White
+                Else
+                    ' The box shows the selected model's cached radius, which matches its file.
+                    Cmb_fs9_models_SelectedIndexChanged(cmb_fs9_models, EventArgs.Empty)
+                    MsgBox("The size change could not be written to the model!", vbCritical + vbMsgBoxSetForeground, Nothing)
+                End If
         End Select
 
     End Sub
