@@ -72,7 +72,9 @@ Partial Public Class frm_AIAE
 
                     ReadOWLBackup()
 
-                    ' Reload from the restored file so the editor shows its contents.
+                    ' Reload from the restored file so the editor shows its contents. The general
+                    ' fields are emptied first, so keys the restored file lacks show empty.
+                    GeneralSectionReset()
                     ReadINIFile(aiae_helper.ThisAircraftPath & "aircraft.cfg")
                     FillFltsimDetails()
 

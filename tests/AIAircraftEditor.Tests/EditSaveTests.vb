@@ -284,13 +284,14 @@ Public Class EditSaveTests
 
     <Fact>
     Public Sub Rule_RestoreDiscardsOnlyTheBackupsNewerThanTheChosenOne()
-        Dim ac = MakeAircraft()
+        Dim ac = MakeAircraft(Fixtures.Cfg.Replace("exit.0=", "exit.1=1, 2, 3, 4, 5" & vbLf & "exit.0="))
         ' Made newest first, so the folder's order differs from the time order.
         For Each n In {5, 1, 4, 2, 3}
             File.WriteAllText(Path.Combine(ac, $"aircraft.cfg.2020-01-0{n}_00-00-00.owl"), Fixtures.Cfg.Replace("Test 737 KLM", "Version " & n) & "[owl]" & vbCrLf & "change=v" & n & vbCrLf)
         Next
         Ui.SelectFolder(ac, "No")
         Dim f = Ui.MainForm()
+        Assert.Equal("1", Ui.Get(Function() f.txt_Exit_1_0.Text))
         Assert.Equal("v1,v2,v3,v4,v5", Ui.Get(Function() String.Join(",", f.DataGridView3.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells(1).Value))))
         Ui.Run(Sub() ClickCell(f.DataGridView3, "OnCellContentClick", 3, 2), "Yes")
         Assert.Contains("title=Version 3", CfgOf(ac))
@@ -298,6 +299,8 @@ Public Class EditSaveTests
         Assert.Equal({"aircraft.cfg.2020-01-01_00-00-00.owl", "aircraft.cfg.2020-01-02_00-00-00.owl"}, left.Take(2))
         Assert.Equal(3, left.Length) ' plus the Auto-Backup made before restoring
         Assert.Equal("Version 3", Ui.Get(Function() CStr(f.DataGridView1.Rows(0).Cells(2).Value)))
+        ' The restored file has no exit.1, so its boxes are empty.
+        Assert.Equal("", Ui.Get(Function() f.txt_Exit_1_0.Text & f.txt_Exit_1_4.Text))
     End Sub
 
     <Fact>
