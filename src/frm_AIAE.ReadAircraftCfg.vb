@@ -403,10 +403,9 @@ Restart:
         Next
 
         If ThisConfigFile <> "sim.cfg" Then
-            ' IsExitsOK is False only when the exact lowercase "[exits]" header is among the
-            ' duplicates. The same exact match decides below whether the exit fields are filled at
-            ' all.
-            IsExitsOK = Not Array.IndexOf(Duplic.ToArray, "[exits]") <> -1
+            ' IsExitsOK is False only when an "[exits]" header, in any case, is among the
+            ' duplicates. The same match decides below whether the exit fields are filled at all.
+            IsExitsOK = Not Array.IndexOf(Duplic.Select(Function(x) x.ToLower).ToArray, "[exits]") <> -1
 
             SectionTxt = Nothing
 

@@ -68,12 +68,12 @@ Public Class LoadTests
         Assert.Equal("Test 737 KLM", Ui.Get(Function() f.txt_title.Text))
     End Sub
 
-    ' A missing .air file makes the aircraft NOK and is named in the error list; a key on the
-    ' header line moves below it as written; an aircraft without errors (its texture a folder
-    ' below a texture folder) gets the congratulation instead.
+    ' A missing .air file and a doubled [EXITS] make the aircraft NOK and are named in the error
+    ' list; a key on the header line moves below it as written; an aircraft without errors (its
+    ' texture a folder below a texture folder) gets the congratulation instead.
     <Fact>
     Public Sub ErrorListNamesTheMissingAirFile()
-        Dim b = MakeAircraft(Fixtures.Cfg.Replace("[fltsim.1]" & vbLf & "title=Test 737 DLH" & vbLf & "sim=B737", "[fltsim.1] title=Test 737 DLH" & vbLf & "sim=B777"))
+        Dim b = MakeAircraft(Fixtures.Cfg.Replace("[fltsim.1]" & vbLf & "title=Test 737 DLH" & vbLf & "sim=B737", "[fltsim.1] title=Test 737 DLH" & vbLf & "sim=B777").Replace("[exits]", "[EXITS]") & "[EXITS]" & vbLf)
         Ui.SelectFolder(b)
         Dim f = Ui.MainForm()
         Assert.Contains("title=Test 737 DLH", File.ReadAllLines(Path.Combine(b, "aircraft.cfg")))
@@ -86,6 +86,7 @@ Public Class LoadTests
                    Assert.True(errors.Visible)
                    Assert.Contains("aircraft.cfg", errors.RichTextBox1.Text)
                    Assert.Contains("Error - the air file specified in [fltsim.1] sim=B777 does not exist", errors.RichTextBox1.Text)
+                   Assert.Contains("Error - duplicate [exits] sctions found", errors.RichTextBox1.Text)
                    errors.Close()
                End Sub)
 
